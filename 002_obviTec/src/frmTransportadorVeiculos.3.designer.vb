@@ -1,0 +1,57 @@
+Partial Class frmTransportadorVeiculos
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_Placa_Reboque_Extra As TextBox
+    Friend WithEvents stb_Usuarios As StatusStrip
+    Friend WithEvents ed_DtCadastro As ToolStripStatusLabel
+    Friend WithEvents lbl_DtCadastro As ToolStripStatusLabel
+    Friend WithEvents ed_Usuario_Cadastro As ToolStripStatusLabel
+    Friend WithEvents lbl_Usuario As ToolStripStatusLabel
+    Friend WithEvents ed_DtAtualizacao As ToolStripStatusLabel
+    Friend WithEvents lbl_DtAtualizacao As ToolStripStatusLabel
+    Friend WithEvents ed_Usuario_Atualizou As ToolStripStatusLabel
+    Friend WithEvents lbl_UsuarioAt As ToolStripStatusLabel
+    Friend WithEvents btn_Historico_Alteracoes As ToolStripButton
+    Friend WithEvents txt_Quilometragem As TextBox
+    Friend WithEvents Label30 As Label
+    Friend WithEvents txt_NrSerie As TextBox
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents txt_Ano_Modelo As TextBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents txt_Ano_Fabricacao As TextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents txt_RENAVAM As TextBox
+    Friend WithEvents Label37 As Label
+    Friend WithEvents txt_OBS As TextBox
+    Friend WithEvents Label124 As Label
+    Friend WithEvents cmb_Ativo As ComboBox
+    Friend WithEvents txt_Numero_Chassi As TextBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents lbl_Modelo As Label
+    Friend WithEvents btn_Modelo As Button
+    Friend WithEvents Label9 As Label
+    Friend WithEvents txt_Modelo As TextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label20 As Label
+    Friend WithEvents txt_NrMotor As TextBox
+    Friend WithEvents Label21 As Label
+    Friend WithEvents txt_Potencia As TextBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents txt_Cambio As TextBox
+    Friend WithEvents cmb_Combustivel As ComboBox
+    Friend WithEvents lbl_Proprietario As Label
+    Friend WithEvents btn_Proprietario As Button
+    Friend WithEvents Label25 As Label
+    Friend WithEvents txt_Proprietario As TextBox
+    Friend WithEvents txt_NrPeso_Bruto As TextBox
+    Friend WithEvents Label24 As Label
+    Friend WithEvents pnl_Principal As Panel
+    Friend WithEvents txt_Codigo As TextBox
+    Friend WithEvents txt_Vl_Aquisicao As TextBox
+    Friend WithEvents Label26 As Label
+    Friend WithEvents cmb_TipoHorimetro As ComboBox
+    Friend WithEvents Label27 As Label
+    Friend WithEvents lbl_Conta_Gerencial As Label
+    Friend WithEvents btn_Conta_Gerencial As Button
+End Class

@@ -1,0 +1,57 @@
+Partial Class frm_Cereais_Operacoes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents bar_Menu As ToolStrip
+    Friend WithEvents btn_Novo As ToolStripButton
+    Friend WithEvents btn_Editar As ToolStripButton
+    Friend WithEvents btn_Excluir As ToolStripButton
+    Friend WithEvents separador1 As ToolStripSeparator
+    Friend WithEvents btn_Pesquisar As ToolStripButton
+    Friend WithEvents btn_Imprimir As ToolStripButton
+    Friend WithEvents separador2 As ToolStripSeparator
+    Friend WithEvents btn_Salvar As ToolStripButton
+    Friend WithEvents btn_Cancelar As ToolStripButton
+    Friend WithEvents separador3 As ToolStripSeparator
+    Friend WithEvents btn_Ajuda As ToolStripButton
+    Friend WithEvents btn_Informacao As ToolStripButton
+    Friend WithEvents separador4 As ToolStripSeparator
+    Friend WithEvents btn_Sair As ToolStripButton
+    Friend WithEvents Label1 As Label
+    Friend WithEvents txt_Operacao As TextBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents lbl_Cod As Label
+    Friend WithEvents lbl_CME As Label
+    Friend WithEvents btn_CME As Button
+    Friend WithEvents Label7 As Label
+    Friend WithEvents txt_CME As TextBox
+    Friend WithEvents Label11 As Label
+    Friend WithEvents cmb_Funrural As ComboBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents cmb_Royaltie As ComboBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents cmb_Estoque As ComboBox
+    Friend WithEvents txt_TipoDoc As TextBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents btn_TipoDoc As Button
+    Friend WithEvents lbl_TipoDoc As Label
+    Friend WithEvents cmb_Geracao_NF As ComboBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents cmb_Tabela_Impureza As ComboBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents cmb_Tabela_Umidade As ComboBox
+    Friend WithEvents Label15 As Label
+    Friend WithEvents txt_Operacao_Relatorios As TextBox
+    Friend WithEvents stb_Usuarios As StatusStrip
+    Friend WithEvents ed_DtCadastro As ToolStripStatusLabel
+    Friend WithEvents lbl_DtCadastro As ToolStripStatusLabel
+    Friend WithEvents ed_Usuario_Cadastro As ToolStripStatusLabel
+    Friend WithEvents lbl_Usuario As ToolStripStatusLabel
+    Friend WithEvents ed_DtAtualizacao As ToolStripStatusLabel
+    Friend WithEvents lbl_DtAtualizacao As ToolStripStatusLabel
+    Friend WithEvents ed_Usuario_Atualizou As ToolStripStatusLabel
+    Friend WithEvents lbl_UsuarioAt As ToolStripStatusLabel
+    Friend WithEvents btn_Serie_Padrao_NF As Button
+    Friend WithEvents lbl_Serie_Padrao_NF As Label
+    Friend WithEvents Label4 As Label
+End Class

@@ -1,0 +1,51 @@
+Partial Class frm_Cereais_Transferencia_Produtor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_Produtor_Entrada As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txt_Vl_Desconto As System.Windows.Forms.TextBox
+    Friend WithEvents txt_DtLancamento As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txt_Safra As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents btn_Safra As System.Windows.Forms.Button
+    Friend WithEvents lbl_Safra As System.Windows.Forms.Label
+    Friend WithEvents stb_Usuarios As System.Windows.Forms.StatusStrip
+    Friend WithEvents ed_DtCadastro As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lbl_DtCadastro As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ed_Usuario_Cadastro As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lbl_Usuario As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ed_DtAtualizacao As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lbl_DtAtualizacao As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ed_Usuario_Atualizou As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lbl_UsuarioAt As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents btn_Historico_Alteracoes As ToolStripButton
+    Friend WithEvents btnGerarNota As ToolStripButton
+    Friend WithEvents lblNotaSaida As Label
+    Friend WithEvents lblNotaEntrada As Label
+    Friend WithEvents lblUnidadeProdutivaSaida As Label
+    Friend WithEvents btnUnidadeProdutivaSaida As Button
+    Friend WithEvents Label5 As Label
+    Friend WithEvents txtUnidadeProdutivaSaida As TextBox
+    Friend WithEvents lblUnidadeProdutivaEntrada As Label
+    Friend WithEvents btnUnidadeProdutivaEntrada As Button
+    Friend WithEvents Label8 As Label
+    Friend WithEvents txtUnidadeProdutivaEntrada As TextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents txtValorUnitario As TextBox
+    Friend WithEvents txtVariedade As TextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents btnVariedade As Button
+    Friend WithEvents lblVariedade As Label
+    Friend WithEvents txtRendimentoFinal As TextBox
+    Friend WithEvents Label69 As Label
+    Friend WithEvents Label72 As Label
+    Friend WithEvents Label67 As Label
+    Friend WithEvents ed_RendimentoResultado As TextBox
+    Friend WithEvents txtRendimentoInicial As TextBox
+    Friend WithEvents cmb_Soja_Monsanto As ComboBox
+    Friend WithEvents LabelSojaMonsano As Label
+    Friend WithEvents cmb_Resultado_Teste As ComboBox
+    Friend WithEvents LabelResultadoTeste As Label
+    Friend WithEvents txt_Cod_Outro_Recebedor As TextBox
+End Class

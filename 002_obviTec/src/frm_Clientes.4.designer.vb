@@ -1,0 +1,50 @@
+Partial Class frm_Clientes
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents txt_Endereco_Cobranca As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents txt_Numero_Cobranca As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents txt_Letra_Cobranca As System.Windows.Forms.TextBox
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents txt_CxPostal_Cobranca As System.Windows.Forms.TextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents txt_Complemento_Cobranca As System.Windows.Forms.TextBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents txt_Bairro_Cobranca As System.Windows.Forms.TextBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents txt_OBS As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_Importar_Doc As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txt_NrMelhor_Dia As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_Vincular_Conta_CTB As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnu_Vincular_Conta_Ctb As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents txt_Contato As System.Windows.Forms.TextBox
+    Friend WithEvents cmb_FaturamentoBloqueado As System.Windows.Forms.ComboBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents lkb_EnderecoCobranca As System.Windows.Forms.LinkLabel
+    Friend WithEvents lbl_Tipo As System.Windows.Forms.Label
+    Friend WithEvents btn_Tipo As System.Windows.Forms.Button
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents txt_Tipo As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Classificacao As System.Windows.Forms.Label
+    Friend WithEvents btn_Classificacao As System.Windows.Forms.Button
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents txt_Classificacao As System.Windows.Forms.TextBox
+    Friend WithEvents btn_LimitesCreditoMovimentacao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txt_IEProdutor_Rural As System.Windows.Forms.TextBox
+    Friend WithEvents lab_IEProdutor_Rural As System.Windows.Forms.Label
+    Friend WithEvents cmb_Produtor As System.Windows.Forms.ComboBox
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents pnl_Cabecalho As System.Windows.Forms.Panel
+    Friend WithEvents cmb_Ativo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label124 As System.Windows.Forms.Label
+    Friend WithEvents stb_Usuarios As System.Windows.Forms.StatusStrip
+    Friend WithEvents ed_DtCadastro As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lbl_DtCadastro As System.Windows.Forms.ToolStripStatusLabel
+End Class

@@ -1,0 +1,49 @@
+Partial Class frm_Principal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents st_Status As ToolStripStatusLabel
+    Friend WithEvents sta_Menu As StatusStrip
+    Friend WithEvents menu As MenuStrip
+    Friend WithEvents mnu_Cadastros As ToolStripMenuItem
+    Friend WithEvents img_Menus As ImageList
+    Friend WithEvents menu_Suspenso As ToolStrip
+    Friend WithEvents st_Empresa As ToolStripStatusLabel
+    Friend WithEvents st_Usuario As ToolStripStatusLabel
+    Friend WithEvents st_Versao As ToolStripStatusLabel
+    Friend WithEvents ErrorProvider As ErrorProvider
+    Friend WithEvents st_Periodo As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents st_UF As ToolStripStatusLabel
+    Friend WithEvents mnu_Cadastros_Operacoes As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Areas As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Silos As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Safras As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Lavouras As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Variedades As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Culturas As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_TabelaDeDescontos As ToolStripMenuItem
+    Friend WithEvents mnu_Administracao As ToolStripMenuItem
+    Friend WithEvents mnu_Administracao_Programas As ToolStripMenuItem
+    Friend WithEvents mnu_Pesagem As ToolStripMenuItem
+    Friend WithEvents mnu_Pesagem_Ticket_Pesagem As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_TabelaDeMelhoriasDePH As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Classes As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Lotes As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Marcas As ToolStripMenuItem
+    Friend WithEvents mnu_Aviacao As ToolStripMenuItem
+    Friend WithEvents mnu_Aviacao_Cadastros As ToolStripMenuItem
+    Friend WithEvents mnu_Aviacao_Cadastros_Aeronaves As ToolStripMenuItem
+    Friend WithEvents mnu_Aviacao_Cadastros_Tipo_Servico As ToolStripMenuItem
+    Friend WithEvents mnu_Aviacao_Cadastros_Culturas As ToolStripMenuItem
+    Friend WithEvents mnu_Aviacao_Cadastros_Equipes As ToolStripMenuItem
+    Friend WithEvents mnu_Aviacao_Relatorios_Aplicacao As ToolStripMenuItem
+    Friend WithEvents mnu_Cadastros_Cliente As ToolStripMenuItem
+    Friend WithEvents mnu_Pesagem_Transferencia_Produtor As ToolStripMenuItem
+    Friend WithEvents mnu_Pesagem_Ticket_Pendentes_Pesagem As ToolStripMenuItem
+    Friend WithEvents st_Logoff As ToolStripStatusLabel
+    Friend WithEvents btnEmpresas As ToolStripButton
+    Friend WithEvents btnClientes As ToolStripButton
+    Friend WithEvents btn_Ticket_Pesagem As ToolStripButton
+    Friend WithEvents mnu_Pesagem_Relatorios As ToolStripMenuItem
+    Friend WithEvents mnu_Pesagem_Relatorios_Extrato_Produtor As ToolStripMenuItem
+    Friend WithEvents mnu_Pesagem_Relatorios_Extrato_Produtor_Layout1 As ToolStripMenuItem
+End Class

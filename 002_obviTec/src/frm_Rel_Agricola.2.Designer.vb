@@ -1,0 +1,50 @@
+Partial Class frm_Rel_Agricola
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents cmb_Modelo As ComboBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents cmb_Layout As ComboBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents cmb_Relatorio As ComboBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents bar_Menu As ToolStrip
+    Friend WithEvents btn_Ajuda As ToolStripButton
+    Friend WithEvents btn_Executar As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents btn_Sair As ToolStripButton
+    Friend WithEvents lbl_Empresa As Label
+    Friend WithEvents btn_Empresa As Button
+    Friend WithEvents lab_Empresa As Label
+    Friend WithEvents txt_Empresa As TextBox
+    Friend WithEvents lbl_Filial As Label
+    Friend WithEvents btn_Filial As Button
+    Friend WithEvents lab_Filial As Label
+    Friend WithEvents txt_Filial As TextBox
+    Friend WithEvents lbl_SubGrupo As Label
+    Friend WithEvents btn_SubGrupo As Button
+    Friend WithEvents lab_SubGrupo As Label
+    Friend WithEvents txt_SubGrupo As TextBox
+    Friend WithEvents lbl_Entidade As Label
+    Friend WithEvents btn_Entidade As Button
+    Friend WithEvents lab_Entidade As Label
+    Friend WithEvents txt_Entidade As TextBox
+    Friend WithEvents lbl_Produto As Label
+    Friend WithEvents btn_Produto As Button
+    Friend WithEvents lab_Produto As Label
+    Friend WithEvents txt_Produto As TextBox
+    Friend WithEvents txt_DtInicial As TextBox
+    Friend WithEvents txt_DtFinal As TextBox
+    Friend WithEvents lbl_Operacao As Label
+    Friend WithEvents btn_Operacao As Button
+    Friend WithEvents Label7 As Label
+    Friend WithEvents txt_Operacao As TextBox
+    Friend WithEvents lbl_Status As Label
+    Friend WithEvents lab_Status As Label
+    Friend WithEvents txt_Status As TextBox
+    Friend WithEvents lbl_Classe As Label
+    Friend WithEvents btn_Classe As Button
+    Friend WithEvents lab_Classe As Label
+    Friend WithEvents txt_Classe As TextBox
+End Class

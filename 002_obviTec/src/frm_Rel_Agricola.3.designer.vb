@@ -1,0 +1,49 @@
+Partial Class frm_Rel_Agricola
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_Variedade As System.Windows.Forms.TextBox
+    Friend WithEvents lab_Variedade As System.Windows.Forms.Label
+    Friend WithEvents btn_Variedade As System.Windows.Forms.Button
+    Friend WithEvents lbl_Variedade As System.Windows.Forms.Label
+    Friend WithEvents txt_Safra As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Servicos As System.Windows.Forms.TextBox
+    Friend WithEvents lab_Safra As System.Windows.Forms.Label
+    Friend WithEvents lbl_Safra As System.Windows.Forms.Label
+    Friend WithEvents lab_PrServicos As System.Windows.Forms.Label
+    Friend WithEvents btn_Safra As System.Windows.Forms.Button
+    Friend WithEvents txt_Area As System.Windows.Forms.TextBox
+    Friend WithEvents lab_Area As System.Windows.Forms.Label
+    Friend WithEvents btn_Area As System.Windows.Forms.Button
+    Friend WithEvents lbl_Area As System.Windows.Forms.Label
+    Friend WithEvents lbl_Transportador As System.Windows.Forms.Label
+    Friend WithEvents btn_Transportador As System.Windows.Forms.Button
+    Friend WithEvents lab_Transportador As System.Windows.Forms.Label
+    Friend WithEvents txt_Transportador As System.Windows.Forms.TextBox
+    Friend WithEvents btn_Informacao As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txt_Lavoura As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents btn_Lavoura As System.Windows.Forms.Button
+    Friend WithEvents lbl_Lavoura As System.Windows.Forms.Label
+    Friend WithEvents cmb_Modo_Impressao As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents pnl_Principal As System.Windows.Forms.Panel
+    Friend WithEvents gb_Filtro As System.Windows.Forms.GroupBox
+    Friend WithEvents lbl_Contrato As System.Windows.Forms.Label
+    Friend WithEvents btn_Contrato As System.Windows.Forms.Button
+    Friend WithEvents lab_Contrato As System.Windows.Forms.Label
+    Friend WithEvents txt_Contrato As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Outro_Recebedor As System.Windows.Forms.Label
+    Friend WithEvents btn_Outro_Recebedor As System.Windows.Forms.Button
+    Friend WithEvents lab_Outro_Recebedor As System.Windows.Forms.Label
+    Friend WithEvents txt_Outro_Recebedor As System.Windows.Forms.TextBox
+    Friend WithEvents cmb_Resultado_Teste As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmb_Soja_Monsanto As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblUnidadeProdutiva As System.Windows.Forms.Label
+    Friend WithEvents btnUnidadeProdutiva As System.Windows.Forms.Button
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtUnidadeProdutiva As System.Windows.Forms.TextBox
+    Friend WithEvents lblVeiculo As Windows.Forms.Label
+    Friend WithEvents btnVeiculo As Windows.Forms.Button
+End Class

@@ -1,0 +1,4 @@
+Partial Class frm_Rel_Aplicacao_Aerea
+    Inherits System.Windows.Forms.Form
+
+End Class

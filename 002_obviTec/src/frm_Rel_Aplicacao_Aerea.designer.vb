@@ -1,0 +1,92 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frm_Rel_Aplicacao_Aerea
+    Inherits System.Windows.Forms.Form
+
+    'Descartar substituições de formulário para limpar a lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Exigido pelo Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents cmb_Modelo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmb_Layout As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cmb_Relatorio As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents bar_Menu As System.Windows.Forms.ToolStrip
+    Friend WithEvents btn_Ajuda As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_Executar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_Sair As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lbl_Empresa As System.Windows.Forms.Label
+    Friend WithEvents btn_Empresa As System.Windows.Forms.Button
+    Friend WithEvents lab_Empresa As System.Windows.Forms.Label
+    Friend WithEvents txt_Empresa As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Filial As System.Windows.Forms.Label
+    Friend WithEvents btn_Filial As System.Windows.Forms.Button
+    Friend WithEvents lab_Filial As System.Windows.Forms.Label
+    Friend WithEvents txt_Filial As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Cidade As System.Windows.Forms.Label
+    Friend WithEvents btn_Cidade As System.Windows.Forms.Button
+    Friend WithEvents lab_Cidade As System.Windows.Forms.Label
+    Friend WithEvents txt_Cidade As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Entidade As System.Windows.Forms.Label
+    Friend WithEvents btn_Entidade As System.Windows.Forms.Button
+    Friend WithEvents lab_Entidade As System.Windows.Forms.Label
+    Friend WithEvents txt_Entidade As System.Windows.Forms.TextBox
+    Friend WithEvents txt_DtInicial As System.Windows.Forms.TextBox
+    Friend WithEvents txt_DtFinal As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Produto As System.Windows.Forms.Label
+    Friend WithEvents btn_Produto As System.Windows.Forms.Button
+    Friend WithEvents lab_Produto As System.Windows.Forms.Label
+    Friend WithEvents txt_Produto As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Piloto As System.Windows.Forms.Label
+    Friend WithEvents btn_Piloto As System.Windows.Forms.Button
+    Friend WithEvents lab_Piloto As System.Windows.Forms.Label
+    Friend WithEvents txt_Piloto As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Executor As System.Windows.Forms.TextBox
+    Friend WithEvents lab_Executor As System.Windows.Forms.Label
+    Friend WithEvents btn_Executor As System.Windows.Forms.Button
+    Friend WithEvents lbl_Executor As System.Windows.Forms.Label
+    Friend WithEvents txt_Safra As System.Windows.Forms.TextBox
+    Friend WithEvents lab_Safra As System.Windows.Forms.Label
+    Friend WithEvents lbl_Safra As System.Windows.Forms.Label
+    Friend WithEvents btn_Safra As System.Windows.Forms.Button
+    Friend WithEvents txt_Responsavel As System.Windows.Forms.TextBox
+    Friend WithEvents lab_Responsavel As System.Windows.Forms.Label
+    Friend WithEvents btn_Responsavel As System.Windows.Forms.Button
+    Friend WithEvents lbl_Responsavel As System.Windows.Forms.Label
+    Friend WithEvents lbl_Tipo_Servico As System.Windows.Forms.Label
+    Friend WithEvents btn_Tipo_Servico As System.Windows.Forms.Button
+    Friend WithEvents lab_Tipo_Servico As System.Windows.Forms.Label
+    Friend WithEvents txt_Tipo_Servico As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Status As System.Windows.Forms.Label
+    Friend WithEvents lab_Status As System.Windows.Forms.Label
+    Friend WithEvents txt_Status As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Aeronave As System.Windows.Forms.Label
+    Friend WithEvents btn_Aeronave As System.Windows.Forms.Button
+    Friend WithEvents lab_Aeronave As System.Windows.Forms.Label
+    Friend WithEvents txt_Aeronave As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Equipe As System.Windows.Forms.Label
+    Friend WithEvents btn_Equipe As System.Windows.Forms.Button
+    Friend WithEvents lab_Equipe As System.Windows.Forms.Label
+    Friend WithEvents txt_Equipe As System.Windows.Forms.TextBox
+    Friend WithEvents btn_Status As System.Windows.Forms.Button
+    Friend WithEvents btn_Informacao As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmb_Modo_Impressao As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents pnl_Principal As System.Windows.Forms.Panel
+    Friend WithEvents gb_Filtro As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class frm_Transportador
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_InscMunicipal As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Origem As System.Windows.Forms.Label
+    Friend WithEvents btn_Origem As System.Windows.Forms.Button
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents txt_Origem As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Regiao As System.Windows.Forms.Label
+    Friend WithEvents btn_Regiao As System.Windows.Forms.Button
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents txt_Regiao As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Cidade As System.Windows.Forms.Label
+    Friend WithEvents btn_Cidade As System.Windows.Forms.Button
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents txt_Cidade As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Atividade As System.Windows.Forms.Label
+    Friend WithEvents btn_Atividade As System.Windows.Forms.Button
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents txt_Atividade As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents gb_PessoaFisica As System.Windows.Forms.GroupBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents txt_Profissao As System.Windows.Forms.TextBox
+    Friend WithEvents txt_DtAniversario As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents txt_Naturalidade As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents txt_Escolaridade As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txt_EmpresaTrabalho As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents txt_Conjuge As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents txt_Mae As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents txt_Pai As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents btn_Validar As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txt_RG As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txt_RNTRC As System.Windows.Forms.TextBox
+    Friend WithEvents btn_Importar_Doc As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents txt_Contato As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Codigo As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_Cod As System.Windows.Forms.Label
+    Friend WithEvents btn_Detalhamento As ToolStripDropDownButton
+    Friend WithEvents btn_ClassificarEntidade As ToolStripMenuItem
+    Friend WithEvents btn_Historico_Alteracoes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_Contatos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label124 As Label
+End Class
