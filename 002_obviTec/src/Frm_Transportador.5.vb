@@ -29,7 +29,7 @@ Partial Public Class frm_Transportador
             frm_Principal.st_Status.Text = "Aguarde... Buscando Registro."
 
             ' Lets the status bar repaint before the blocking query runs.
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
 
             Loading_Inicia()
 
@@ -165,7 +165,7 @@ Partial Public Class frm_Transportador
 
                 frm_Principal.st_Status.Text = "Aguarde... Atualizando Relacionamentos."
 
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
 
                 If (Not IsDBNull(.Fields("DS_LOGIN").Value)) Then lbl_Usuario.Text = .Fields("DS_LOGIN").Value
 
@@ -207,7 +207,7 @@ Partial Public Class frm_Transportador
     ''' </summary>
     Private Function RetornarCodigoTransportador() As String
 
-        If Application.OpenForms.OfType(Of frm_Cereais_Movimento_Entrada_Saida).Count() > 0 Then
+        If System.Windows.Forms.Application.OpenForms.OfType(Of frm_Cereais_Movimento_Entrada_Saida).Count() > 0 Then
 
             If IsNumeric(frm_Cereais_Movimento_Entrada_Saida.txt_Transportador.Text) = True Then
                 Return frm_Cereais_Movimento_Entrada_Saida.txt_Transportador.Text
@@ -223,7 +223,7 @@ Partial Public Class frm_Transportador
 
             frm_Principal.st_Status.Text = "Aguarde... Adicionando Novo Registro."
 
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
 
             ' Only command 0 checks the New button and offers to save. Command 2 only closes the
             ' recordset, and other values do neither.

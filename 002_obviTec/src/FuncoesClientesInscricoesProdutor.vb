@@ -49,7 +49,7 @@ Module FuncoesClientesInscricoesProdutor
         Return True
     End Function
 
-    Sub Get_CEP(txt_CEP As TextBox, txt_Cidade As TextBox, lbl_Cidade As Label, txt_Bairro As TextBox, txt_Endereco As TextBox, ByRef Ds_UF As String, ByRef X_Estrangeira As Boolean, X_Obrigatorio As Boolean)
+    Sub Get_CEP(txt_CEP As TextBox, txt_Cidade As TextBox, lbl_Cidade As Label, txt_Bairro As TextBox, txt_Endereco As TextBox, Optional ByRef Ds_UF As String = "", Optional ByRef X_Estrangeira As Boolean = False, Optional X_Obrigatorio As Boolean = False)
 
         Try
             If Trim(txt_CEP.Text) = "" Then

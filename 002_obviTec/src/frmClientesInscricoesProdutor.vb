@@ -586,7 +586,7 @@ Public Class frmClientesInscricoesProdutor
     ''' Shared by txtCidade and txtNumero. Each typed character is passed through Funcoes.Numeros.
     ''' </summary>
     Private Sub txtCidade_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCidade.KeyPress, txtNumero.KeyPress
-        e.KeyChar = Funcoes.Numeros(Asc(e.KeyChar))
+        e.KeyChar = ChrW(Funcoes.Numeros(Asc(e.KeyChar)))
     End Sub
     ''' <summary>
     ''' The RowCount test keeps a double-click on an empty grid from reading a missing row.
@@ -628,10 +628,10 @@ Public Class frmClientesInscricoesProdutor
     End Sub
 
     Private Sub txtInscricaoProdutor_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtInscricaoProdutor.KeyPress
-        e.KeyChar = Funcoes.Numeros(Asc(e.KeyChar))
+        e.KeyChar = ChrW(Funcoes.Numeros(Asc(e.KeyChar)))
     End Sub
     Private Sub txtCep_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCep.KeyPress
-        e.KeyChar = Funcoes.Numeros(Asc(e.KeyChar))
+        e.KeyChar = ChrW(Funcoes.Numeros(Asc(e.KeyChar)))
     End Sub
     ''' <summary>
     ''' Needs a looked-up city, because the state used to check the inscription comes from that

@@ -399,7 +399,7 @@ Public Class frmPesqTransportadorVeiculos
 
         Try
             ' EVENTO: Inclui pontuação e valor zerado padrão 
-            Call ComFocus(txt_Texto)
+            Call ComFocus(txt_Texto, "", 0)
             ' Exibe Mensagem
             Select Case cmb_Campos.SelectedIndex
                 Case 0 ' CÓDIGO

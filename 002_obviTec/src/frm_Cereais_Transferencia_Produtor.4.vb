@@ -233,7 +233,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
             End Select
 
             btnGerarNota.Enabled = False
-            Call New TabOrder(Me)
+            Dim ordemTabulacao As New TabOrder(Me)
 
         Catch ex As Exception
             Call Procedures.Trata_Erros(ex.Message & vbCrLf &

@@ -70,7 +70,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
                 cmb_Resultado_Teste.SelectedIndex = 3
                 cmb_Resultado_Teste.Enabled = False
             End If
-            Call New Mivorio.FormBase.TabOrder(Me)
+            Dim ordemTabulacao As New Mivorio.FormBase.TabOrder(Me)
         Catch ex As Exception
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod().Name, "")
         End Try

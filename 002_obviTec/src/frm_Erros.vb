@@ -254,7 +254,7 @@ Partial Public Class frm_Erros
         End Try
     End Sub
 
-    Private Sub btn_Corrigir_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Corrigir_Click(sender As Object, e As EventArgs) Handles btn_Corrigir_Problema.Click
         ' Answering No leaves the dialog open.
         If MsgBox("Confirmar Corrigir o Problema?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Application.Info.Title) = MsgBoxResult.No Then
             Exit Sub

@@ -138,7 +138,7 @@ Public Class frm_PesqContas_Contabeis_Entidades
     End Sub
     Private Sub txt_Texto_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Texto.GotFocus
         Try
-            Call ComFocus(txt_Texto)
+            Call ComFocus(txt_Texto, "", 0)
             Select Case cmb_Campos.SelectedIndex
                 Case 0
                     st_Pesquisa.Text = "Código da Conta Contábil."

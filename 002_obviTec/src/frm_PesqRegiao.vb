@@ -34,29 +34,28 @@ Partial Public Class frm_PesqRegiao
             filtro = "(CD_REGIAO > 0)"
             'separando por filtros
             If Trim(txt_Texto.Text) <> "" Then
-                ' Controls are read through the default instance of frm_PesqRegiao, so this form
-                ' must be shown as that instance for the typed text and choices to be seen.
-                Select Case frm_PesqRegiao.cmb_Campos.SelectedIndex
+                ' Controls are read through Me, the instance that is shown.
+                Select Case Me.cmb_Campos.SelectedIndex
                     Case 0
                         ' A code search is always exact, whatever cmb_Metodo holds, which is why
                         ' choosing the code field disables cmb_Metodo.
                         filtro = filtro + " AND (CD_REGIAO = ?)"
-                        parametros.Add(frm_PesqRegiao.txt_Texto.Text)
+                        parametros.Add(Me.txt_Texto.Text)
                     Case 1
-                        If frm_PesqRegiao.cmb_Metodo.SelectedIndex = 0 Then
+                        If Me.cmb_Metodo.SelectedIndex = 0 Then
                             filtro = filtro + " AND (DS_REGIAO Like ?)"
                             ' For "SUL" this sends "SUL%", matching names starting with SUL. The
                             ' branch below sends "%SUL%", matching names holding it anywhere.
-                            parametros.Add(frm_PesqRegiao.txt_Texto.Text & "%")
+                            parametros.Add(Me.txt_Texto.Text & "%")
                         Else
                             filtro = filtro + " AND (DS_REGIAO Like ?)"
-                            parametros.Add("%" & frm_PesqRegiao.txt_Texto.Text & "%")
+                            parametros.Add("%" & Me.txt_Texto.Text & "%")
                         End If
                 End Select
             End If
             'CONSULTANDO AGORA
             consulta = "SELECT CD_REGIAO, DS_REGIAO FROM DBO.SEL_REGIAO WHERE (" & filtro & ") ORDER BY CD_REGIAO"
-            frm_PesqRegiao.sta_Info.Text = "Aguarde... Pesquisando Dados."
+            Me.sta_Info.Text = "Aguarde... Pesquisando Dados."
 
             Loading_Inicia()
             ' The adapter gets a connection string, not an open connection, so Fill opens and
@@ -73,20 +72,20 @@ Partial Public Class frm_PesqRegiao
             bind_src.DataMember = dats.Tables("SEL_REGIAO").TableName
             ' Navigator and grid share one BindingSource, so moving with the arrows or the
             ' position box changes the CurrentRow that Selecionar reads.
-            frm_PesqRegiao.Nav_Bar.BindingSource = bind_src
-            frm_PesqRegiao.dgv_Pesquisa.DataSource = bind_src
+            Me.Nav_Bar.BindingSource = bind_src
+            Me.dgv_Pesquisa.DataSource = bind_src
             ' AllowUserToAddRows is False, so an empty result gives a RowCount of zero with no
             ' placeholder row.
-            If frm_PesqRegiao.dgv_Pesquisa.RowCount = 0 Then
+            If Me.dgv_Pesquisa.RowCount = 0 Then
                 MsgBox("Nenhum Registro Localizado." & Chr(13) & "Verifique seus Critérios de Pesquisa.", MsgBoxStyle.Information, My.Application.Info.Title)
             Else
-                frm_PesqRegiao.dgv_Pesquisa.Focus()
+                Me.dgv_Pesquisa.Focus()
             End If
             Loading_Fim()
             'Limpando as variáveis
             filtro = String.Empty
             consulta = String.Empty
-            frm_PesqRegiao.sta_Info.Text = "Pronto."
+            Me.sta_Info.Text = "Pronto."
         Catch ex As Exception
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")
         End Try
@@ -94,41 +93,41 @@ Partial Public Class frm_PesqRegiao
     Private Sub Multi_Selecao()
         Try
             Dim intIndex As Integer = 0
-            If frm_PesqRegiao.dgv_Pesquisa.RowCount <= 0 Then Exit Sub
-            frm_PesqRegiao.sta_Info.Text = "Aguarde... Selecionando Dados."
-            If frm_PesqRegiao.dgv_Pesquisa.RowCount <= 0 Then
+            If Me.dgv_Pesquisa.RowCount <= 0 Then Exit Sub
+            Me.sta_Info.Text = "Aguarde... Selecionando Dados."
+            If Me.dgv_Pesquisa.RowCount <= 0 Then
                 Exit Sub
             Else
-                frm_PesqRegiao.sta_Info.Text = "Aguarde... Selecionando Dados."
+                Me.sta_Info.Text = "Aguarde... Selecionando Dados."
             End If
             'Pesquisando o método a ser executado
             Select Case Variaveis.frm_Chamou
                 Case "frm_Rel_Materiais"
-                    For intIndex = 0 To frm_PesqRegiao.dgv_Pesquisa.RowCount - 1
-                        If frm_PesqRegiao.dgv_Pesquisa.Rows(intIndex).Selected = True Then
+                    For intIndex = 0 To Me.dgv_Pesquisa.RowCount - 1
+                        If Me.dgv_Pesquisa.Rows(intIndex).Selected = True Then
                         End If
                     Next intIndex
             End Select
-            frm_PesqRegiao.Close()
+            Me.Close()
         Catch ex As Exception
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
     Private Sub Selecionar()
         Try
-            If frm_PesqRegiao.dgv_Pesquisa.RowCount <= 0 Then Exit Sub
-            frm_PesqRegiao.sta_Info.Text = "Aguarde... Selecionando Dados."
+            If Me.dgv_Pesquisa.RowCount <= 0 Then Exit Sub
+            Me.sta_Info.Text = "Aguarde... Selecionando Dados."
             'Pesquisando o método a ser executado
             Select Case Variaveis.frm_Chamou
                 Case "frm_Regiao"
-                    Codigo_Pesquisado = CLng(frm_PesqRegiao.dgv_Pesquisa.CurrentRow.Cells("CD_REGIAO").Value)
+                    Codigo_Pesquisado = CLng(Me.dgv_Pesquisa.CurrentRow.Cells("CD_REGIAO").Value)
                 Case "frm_Clientes"
-                    frm_Clientes.txt_Regiao.Text = CStr(frm_PesqRegiao.dgv_Pesquisa.CurrentRow.Cells("CD_REGIAO").Value)
-                    frm_Clientes.lbl_Regiao.Text = CStr(frm_PesqRegiao.dgv_Pesquisa.CurrentRow.Cells("DS_REGIAO").Value)
+                    frm_Clientes.txt_Regiao.Text = CStr(Me.dgv_Pesquisa.CurrentRow.Cells("CD_REGIAO").Value)
+                    frm_Clientes.lbl_Regiao.Text = CStr(Me.dgv_Pesquisa.CurrentRow.Cells("DS_REGIAO").Value)
                     Provider_Erro(frm_Principal.ErrorProvider, frm_Clientes.txt_Regiao, "")
                     SendKeys.Send("{TAB}")
             End Select
-            frm_PesqRegiao.Close()
+            Me.Close()
         Catch ex As Exception
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")
         End Try
@@ -136,10 +135,10 @@ Partial Public Class frm_PesqRegiao
     Private Sub Alinha_Header()
         Try
             'Alinhando ao centro o header da coluna ID do grid...
-            frm_PesqRegiao.dgv_Pesquisa.Columns.Item(0).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+            Me.dgv_Pesquisa.Columns.Item(0).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
             ' Set in Load, before Pesquisar first binds data, so the grid shows only the two
             ' designer columns bound by DataPropertyName.
-            frm_PesqRegiao.dgv_Pesquisa.AutoGenerateColumns = False
+            Me.dgv_Pesquisa.AutoGenerateColumns = False
         Catch ex As Exception
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")
         End Try

@@ -46,7 +46,7 @@ Public Class ParametrosPesquisa
         Return metodoPesquisaCampos(indiceComboBox)
     End Function
 
-    Public Sub AdicionarColunaGrid(ByVal campoParaUsuarioVer As String, ByVal campoTabela As String, ByVal tamanhoResponsivo As Boolean, ByVal tamanho As Integer, _
+    Public Sub AdicionarColunaGrid(ByVal campoParaUsuarioVer As String, ByVal campoTabela As String, Optional ByVal tamanhoResponsivo As Boolean = False, Optional ByVal tamanho As Integer = 100, _
                                    Optional ByVal campoParaPesquisa As Boolean = False, Optional ByVal campoVarchar As Boolean = False, Optional ByVal alinhamento As DataGridViewContentAlignment = DataGridViewContentAlignment.NotSet)
 
         AdicionarColuna(campoParaUsuarioVer, campoTabela, campoTabela, tamanhoResponsivo, tamanho, campoParaPesquisa, campoVarchar, alinhamento)

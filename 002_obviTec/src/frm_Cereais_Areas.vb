@@ -1,0 +1,12 @@
+''' <summary>
+''' The areas registration behind Cadastros > Areas. frm_PesqLog_Alteracoes reads its code from lbl_Cod.
+''' </summary>
+Public Class frm_Cereais_Areas
+    Inherits frm_Cadastro_Basico
+
+    Public Sub New()
+        MyBase.New("TBL_CEREAIS_AREAS", "CD_AREA", "DS_AREA", "Cadastro de Áreas", Function() frm_PesqCereais_Areas)
+        Me.Name = "frm_Cereais_Areas"
+    End Sub
+
+End Class

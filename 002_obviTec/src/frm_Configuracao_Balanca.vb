@@ -1,0 +1,38 @@
+''' <summary>
+''' The scale configuration behind Administração > Configuração Balança.
+''' Only what its callers use is here; the screen itself is not in the first commit.
+''' </summary>
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class frm_Configuracao_Balanca
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(600, 120)
+        Me.Name = "frm_Configuracao_Balanca"
+        Me.Text = "Configuração Balança"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
+    Private Sub frm_Configuracao_Balanca_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+        If e.KeyChar = ChrW(27) Then Me.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,427 @@
+Imports System.ComponentModel
+Imports System.Reflection
+
+''' <summary>
+''' Grain registrations (harvests, operations, discount table, price variation, pH table, lots), driven through the
+''' screens' own handlers against the database: each screen's job, and the grade and date range rules.
+''' </summary>
+Public Class CereaisTests
+
+    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
+
+    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
+        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
+    End Function
+
+    ''' <summary>The program's default instance of a form (My.Forms), which the search screens write into.</summary>
+    Private Shared Function Padrao(Of T As Form)() As T
+        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
+        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
+    End Function
+
+    Private Shared Function Campo(f As Form, nome As String) As Control
+        Return f.Controls.Find(nome, True)(0)
+    End Function
+
+    Private Shared Function Provedor() As ErrorProvider
+        Return CType(GetType(frm_Principal).GetProperty("ErrorProvider", Oculto).GetValue(Padrao(Of frm_Principal)()), ErrorProvider)
+    End Function
+
+    Private Shared Function Erro(f As Form, nome As String) As String
+        Return Provedor().GetError(Campo(f, nome))
+    End Function
+
+    ''' <summary>Presses one of the user's keys on the screen (its KeyDown handler, where the toolbar buttons lead).</summary>
+    Private Shared Sub Tecla(f As Form, tecla As Integer)
+        Chamar(f, f.GetType().Name & "_KeyDown", f, New KeyEventArgs(CType(tecla, Keys)))
+    End Sub
+
+    ''' <summary>Types into a field and leaves it (its Validating handler); returns whether the field let focus go.</summary>
+    Private Shared Function Digitar(f As Form, nome As String, texto As Object, Optional validacao As String = Nothing) As Boolean
+        Variaveis.txt_DescCampo = ""
+        Campo(f, nome).Text = CStr(texto)
+        Dim e As New CancelEventArgs
+        Chamar(f, If(validacao, nome & "_Validating"), f, e)
+        Return Not e.Cancel
+    End Function
+
+    Private Shared Function Valor(sql As String) As Object
+        Dim rs = ConexaoBd.CnBanco.Execute(sql)
+        Return If(rs.EOF, Nothing, rs.Fields(0).Value)
+    End Function
+
+    ''' <summary>Opens the screen as the menu does, after the seed user's login (ADMIN/admin) when none was made yet.</summary>
+    Private Shared Function Abrir(Of T As Form)() As T
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
+        Dialogos.Iniciar()
+        If Variaveis.Codigo_Usuario = 0 Then
+            Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
+            If Not IO.File.Exists(arquivo) Then
+                IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?><config><conection_obvitec><ip>localhost</ip><bd>obvitec</bd><user>obvitec</user><password>" &
+                                     New Cryptografia().clsCrypto("obvitec", True) & "</password></conection_obvitec><extras><dir_atualizador></dir_atualizador></extras></config>")
+            End If
+            Dialogos.Quando("frm_Logon", Sub(l)
+                                             Campo(l, "txt_Usuario").Text = "ADMIN"
+                                             Campo(l, "txt_Senha").Text = "admin"
+                                             CType(Campo(l, "btn_Entrar"), Button).PerformClick()
+                                         End Sub)
+        End If
+        Padrao(Of frm_Principal)()
+        ' The company the user picks after the login (frm_Empresa_Selecao): the seed's company and branch.
+        If Variaveis.Codigo_Empresa = 0 Then Variaveis.Codigo_Empresa = 1 : Variaveis.Codigo_Filial = 1
+        Dim f = Padrao(Of T)()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Closes a screen, answering No to its "not saved" question.</summary>
+    Private Shared Sub Fechar(f As Form)
+        Dialogos.Responder(DialogResult.No)
+        f.Close()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A search screen answered as a user would: the code searched and its row chosen.</summary>
+    Private Shared Sub Escolher(p As Form, codigo As Object)
+        CType(Campo(p, "cmb_Campos"), ComboBox).SelectedIndex = 0
+        Campo(p, "txt_Texto").Text = CStr(codigo)
+        Chamar(p, "Pesquisar")
+        Chamar(p, "Selecionar")
+        If p.Visible Then p.Close()
+    End Sub
+
+    ''' <summary>The search key on a new screen ("Salvar Registro?" answered No); the search screen finds and returns the code.</summary>
+    Private Shared Sub Pesquisar(f As Form, pesquisa As String, codigo As Object)
+        Dialogos.Quando(pesquisa, Sub(p) Escolher(p, codigo))
+        Dialogos.Responder(DialogResult.No)
+        Tecla(f, Variaveis.Cd_Pesquisar)
+        Dialogos.Iniciar()
+    End Sub
+
+    ''' <summary>Double-clicks the grid row of that code (the screen's own list of its records).</summary>
+    Private Shared Sub Abrir_Linha(f As Form, grade As String, coluna As String, codigo As Long)
+        Dim dgv = CType(Campo(f, grade), DataGridView)
+        dgv.CurrentCell = dgv.Rows.Cast(Of DataGridViewRow)().First(Function(l) CLng(l.Cells(coluna).Value) = codigo).Cells(coluna)
+        Chamar(f, grade & "_DoubleClick", dgv, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Saving with the required field empty is refused with its message and writes nothing.</summary>
+    Private Shared Sub Recusa_Vazio(f As Form, nome As String, mensagem As String, tabela As String)
+        Dim antes = Valor("SELECT COUNT(*) FROM DBO." & tabela)
+        Dialogos.Responder(DialogResult.OK)
+        Tecla(f, Variaveis.Cd_Salvar)
+        Assert.StartsWith("Existem Campos que ainda não Foram Válidados", Dialogos.UltimaMensagem())
+        Assert.Equal(mensagem, Erro(f, nome))
+        Assert.Equal(antes, Valor("SELECT COUNT(*) FROM DBO." & tabela))
+        Provedor().Clear()
+    End Sub
+
+    Private Shared Function Produto() As Object
+        Return Valor("SELECT MIN(CD_MATERIAL) FROM DBO.TBL_MATERIAIS")
+    End Function
+
+    <Fact>
+    Public Sub Safra_cadastrada_localizada_editada_e_excluida()
+        Dim f = Abrir(Of frm_Cereais_Safras)()
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Recusa_Vazio(f, "txt_Safra", "Nome da Safra é Obrigatório.", "TBL_CEREAIS_SAFRAS")
+            Assert.True(Digitar(f, "txt_Safra", "SAFRA TESTE 2030/2031"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
+            Assert.Equal("SAFRA TESTE 2030/2031", Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & codigo))
+
+            Tecla(f, Variaveis.Cd_Novo)
+            Pesquisar(f, "frm_PesqCereais_Safras", codigo)
+            Assert.Equal("SAFRA TESTE 2030/2031", Campo(f, "txt_Safra").Text)
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_Safra", "SAFRA TESTE 2031/2032"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("SAFRA TESTE 2031/2032", Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & codigo))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Null(Valor("SELECT CD_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & codigo))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Operacao_cadastrada_localizada_editada_e_excluida()
+        Dim f = Abrir(Of frm_Cereais_Operacoes)()
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Recusa_Vazio(f, "txt_Operacao", "Nome da Operação é Obrigatório.", "TBL_CEREAIS_OPERACOES")
+            CType(Campo(f, "cmb_Estoque"), ComboBox).SelectedIndex = 0
+            Assert.True(Digitar(f, "txt_CME", "1"))
+            Assert.Equal("ENTRADA PARA DEPÓSITO", Campo(f, "lbl_CME").Text)
+            Assert.True(Digitar(f, "txt_Operacao", "OPERAÇÃO TESTE"))
+            Assert.Equal("OPERAÇÃO TESTE", Campo(f, "txt_Operacao_Relatorios").Text)
+            CType(Campo(f, "cmb_Geracao_NF"), ComboBox).SelectedIndex = 2
+            CType(Campo(f, "cmb_Funrural"), ComboBox).SelectedIndex = 1
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
+            Assert.Equal(1, CInt(Valor("SELECT X_GERA_FUNRURAL FROM DBO.TBL_CEREAIS_OPERACOES WHERE CD_OPERACAO = " & codigo)))
+            Assert.Equal(3, CInt(Valor("SELECT CD_GERACAO_NF FROM DBO.TBL_CEREAIS_OPERACOES WHERE CD_OPERACAO = " & codigo)))
+
+            Tecla(f, Variaveis.Cd_Novo)
+            Pesquisar(f, "frm_PesqCereais_Operacoes", codigo)
+            Assert.Equal("OPERAÇÃO TESTE", Campo(f, "txt_Operacao").Text)
+            Assert.Equal(1, CType(Campo(f, "cmb_Funrural"), ComboBox).SelectedIndex)
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_Operacao_Relatorios", "OPER. TESTE"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("OPER. TESTE", Valor("SELECT DS_OPERACAO_RELATORIOS FROM DBO.TBL_CEREAIS_OPERACOES WHERE CD_OPERACAO = " & codigo))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Null(Valor("SELECT CD_OPERACAO FROM DBO.TBL_CEREAIS_OPERACOES WHERE CD_OPERACAO = " & codigo))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Grau_da_tabela_de_descontos_cadastrado_localizado_editado_e_excluido()
+        Dim f = Abrir(Of frm_Cereais_Tabela_Descontos)()
+        Dim material = Produto()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = 31")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Recusa_Vazio(f, "txt_Produto", "Código do Produto é Obrigatório.", "TBL_CEREAIS_TABELAS_DESCONTOS")
+            Assert.True(Digitar(f, "txt_Produto", material))
+            Assert.True(Digitar(f, "txt_Filial", "1"))
+            Assert.True(Digitar(f, "txt_Grau", "31"))
+            Assert.True(Digitar(f, "txt_Umidade", "3"))
+            Assert.True(Digitar(f, "txt_Impureza", "1"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
+            Assert.Equal(3D, CDec(Valor("SELECT NR_PR_DESCONTO_UMIDADE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_TABELA = " & codigo)))
+
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.True(Digitar(f, "txt_Produto", material))
+            Tecla(f, Variaveis.Cd_Pesquisar)
+            Abrir_Linha(f, "dgvTabelaDescontos", "CD_TABELA", codigo)
+            Assert.Equal(31.0, CDbl(Campo(f, "txt_Grau").Text))
+            Assert.Equal(1.0, CDbl(Campo(f, "txt_Impureza").Text))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_Umidade", "4"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(4D, CDec(Valor("SELECT NR_PR_DESCONTO_UMIDADE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_TABELA = " & codigo)))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Null(Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_TABELA = " & codigo))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Intervalos_de_grau_de_um_desconto_nao_se_sobrepoem()
+        Dim f = Abrir(Of frm_Cereais_Tabela_Descontos)()
+        Dim material = Produto()
+        Dim contar = "SELECT COUNT(*) FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_DESCONTO = 1 AND CD_FILIAL = 1 AND CD_MATERIAL = " & material
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_DESCONTO = 1 AND CD_FILIAL = 1 AND CD_MATERIAL = " & material)
+        Try
+            Dim Intervalo = Sub(inicial As String, final As String)
+                                Tecla(f, Variaveis.Cd_Novo)
+                                Assert.True(Digitar(f, "txt_Produto", material))
+                                Assert.True(Digitar(f, "txt_Filial", "1"))
+                                CType(Campo(f, "cmbUtilizaTabelaDescontos"), ComboBox).SelectedIndex = 1
+                                Assert.True(Digitar(f, "txtDesconto", "1"))
+                                Assert.True(Digitar(f, "txtGrau", inicial))
+                                Assert.True(Digitar(f, "txtGrauFinal", final))
+                                Assert.True(Digitar(f, "txtPerDesconto", "1,5"))
+                                Tecla(f, Variaveis.Cd_Salvar)
+                            End Sub
+            Intervalo("10", "14")
+            Assert.Equal(1, CInt(Valor(contar)))
+
+            Dialogos.Responder(DialogResult.OK)
+            Intervalo("13", "16")
+            Assert.Contains("INTERVALO DE GRAU JÁ CADASTRADO PARA ESTE DESCONTO", Dialogos.UltimaMensagem())
+            Assert.Equal(1, CInt(Valor(contar)))
+
+            Assert.True(Digitar(f, "txtGrau", "15"))
+            Assert.True(Digitar(f, "txtGrauFinal", "12"))
+            Assert.Equal("O Grau Final deve ser Maior que o Grau Inicial.", Erro(f, "txtGrauFinal"))
+            Assert.True(Digitar(f, "txtGrauFinal", "16"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(2, CInt(Valor(contar)))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_DESCONTO = 1 AND CD_FILIAL = 1 AND CD_MATERIAL = " & material)
+        End Try
+    End Sub
+
+    Private Shared Function Variacao(f As Form, inicio As Date, fim As Date, maximo As String) As Boolean
+        Tecla(f, Variaveis.Cd_Novo)
+        Assert.True(Digitar(f, "txt_Filial", "1"))
+        Assert.True(Digitar(f, "txt_Produto", Produto()))
+        Assert.True(Digitar(f, "txt_Operacao", "1"))
+        Assert.True(Digitar(f, "txt_VlMaximo", maximo, "txt_Grau_Validating"))
+        Assert.True(Digitar(f, "txt_DtInicial", inicio.ToShortDateString()))
+        Dialogos.Responder(DialogResult.No)
+        Digitar(f, "txt_DtFinal", fim.ToShortDateString())
+        Tecla(f, Variaveis.Cd_Salvar)
+        Return IsNumeric(Campo(f, "lbl_Cod").Text)
+    End Function
+
+    <Fact>
+    Public Sub Variacao_de_preco_cadastrada_localizada_editada_e_excluida()
+        Dim f = Abrir(Of frm_Cereais_Variacao_Precos)()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE DT_INICIO >= '2040-01-01'")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Recusa_Vazio(f, "txt_Filial", "Código da Filial é Obrigatório.", "TBL_CEREAIS_VARIACAO_PRECOS")
+            Assert.True(Variacao(f, New Date(2040, 3, 1), New Date(2040, 3, 31), "150"))
+            Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
+            Assert.Equal(150D, CDec(Valor("SELECT VL_MAXIMO FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE CD_VARIACAO_PRECO = " & codigo)))
+
+            Tecla(f, Variaveis.Cd_Novo)
+            Tecla(f, Variaveis.Cd_Pesquisar)
+            Abrir_Linha(f, "dgv_Detalhamento", "CD_VARIACAO_PRECO", codigo)
+            Assert.Equal(New Date(2040, 3, 31), CDate(Campo(f, "txt_DtFinal").Text))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_VlMaximo", "175", "txt_Grau_Validating"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(175D, CDec(Valor("SELECT VL_MAXIMO FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE CD_VARIACAO_PRECO = " & codigo)))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Null(Valor("SELECT CD_VARIACAO_PRECO FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE CD_VARIACAO_PRECO = " & codigo))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Variacao_de_preco_exige_data_final_depois_da_inicial_e_periodo_novo()
+        Dim f = Abrir(Of frm_Cereais_Variacao_Precos)()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE DT_INICIO >= '2040-01-01'")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.True(Digitar(f, "txt_DtInicial", New Date(2041, 5, 10).ToShortDateString()))
+            Digitar(f, "txt_DtFinal", New Date(2041, 5, 1).ToShortDateString())
+            Assert.Equal("A Data Final deve ser Maior que a Data Inicial.", Erro(f, "txt_DtFinal"))
+            Provedor().Clear()
+
+            Assert.True(Variacao(f, New Date(2041, 5, 1), New Date(2041, 5, 31), "150"))
+            Dialogos.Responder(DialogResult.No, DialogResult.OK)
+            Assert.False(Variacao(f, New Date(2041, 5, 10), New Date(2041, 5, 20), "160"))
+            Assert.Contains("INTERVALO DE VARIAÇÃO DE PREÇO JÁ CADASTRADO", Dialogos.UltimaMensagem())
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE DT_INICIO >= '2040-01-01'")))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE DT_INICIO >= '2040-01-01'")
+        End Try
+    End Sub
+
+    ''' <summary>The pH screen is left without its closing question: under Mono its interval fields fail to validate on the
+    ''' way out (their grid has no current row), which would stack an error window over that question.</summary>
+    Private Shared Sub Descartar(f As Form)
+        f.Dispose()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub Tabela_de_ph_cadastrada_localizada_editada_e_excluida()
+        Dim f = Abrir(Of frm_Melhoria_PH)()
+        Dim material = Produto()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE IN (14, 15)")
+        For Each grau In {14, 15}
+            If Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = " & grau) Is Nothing Then
+                ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_TABELAS_DESCONTOS (CD_MATERIAL, CD_FILIAL, NR_GRAU) VALUES (" & material & ", 1, " & grau & ")")
+            End If
+        Next
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Recusa_Vazio(f, "txt_Produto", "Código do Produto é Obrigatório.", "TBL_CEREAIS_PH")
+            Assert.True(Digitar(f, "txt_Produto", material))
+            Digitar(f, "txt_NrGrau_Umidade", "14")
+            Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
+            Assert.Equal(14D, CDec(Valor("SELECT NR_GRAU_UMIDADE FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo)))
+
+            Dialogos.Responder(DialogResult.No)
+            Tecla(f, Variaveis.Cd_Novo)
+            Pesquisar(f, "frm_PesqMelhoria_PH", codigo)
+            Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
+            Assert.Equal(14.0, CDbl(Campo(f, "txt_NrGrau_Umidade").Text))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Digitar(f, "txt_NrGrau_Umidade", "15")
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(15D, CDec(Valor("SELECT NR_GRAU_UMIDADE FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo)))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Null(Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo))
+        Finally
+            Descartar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Grau_de_umidade_do_ph_so_com_grau_na_tabela_de_descontos()
+        Dim f = Abrir(Of frm_Melhoria_PH)()
+        Dim material = Produto()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = 97")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.True(Digitar(f, "txt_Produto", material))
+            Dialogos.Responder(DialogResult.OK)
+            Digitar(f, "txt_NrGrau_Umidade", "97")
+            Assert.Equal("Nenhuma Tabela de Descontos Cadastrada com os Dados Fornecidos.", Dialogos.UltimaMensagem())
+            Assert.False(IsNumeric(Campo(f, "lbl_Cod").Text))
+        Finally
+            Descartar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Lote_cadastrado_localizado_editado_e_excluido()
+        Dim f = Abrir(Of frm_Lotes)()
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Recusa_Vazio(f, "txt_Lote", "Nome da Marca é Obrigatório.", "TBL_LOTES")
+            Assert.True(Digitar(f, "txt_Lote", "LOTE TESTE SOJA"))
+            Campo(f, "txt_NrLote").Text = "77"
+            Assert.True(Digitar(f, "txt_Safra", "1"))
+            Assert.True(Digitar(f, "txt_PrGerminacao", "92"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
+            Assert.Equal(77, CInt(Valor("SELECT NR_LOTE FROM DBO.TBL_LOTES WHERE CD_LOTE = " & codigo)))
+
+            Tecla(f, Variaveis.Cd_Novo)
+            Pesquisar(f, "frm_PesqLotes", codigo)
+            Assert.Equal("LOTE TESTE SOJA", Campo(f, "txt_Lote").Text)
+            Assert.Equal(92.0, CDbl(Campo(f, "txt_PrGerminacao").Text))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_Lote", "LOTE TESTE SOJA 2"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("LOTE TESTE SOJA 2", Valor("SELECT DS_LOTE FROM DBO.TBL_LOTES WHERE CD_LOTE = " & codigo))
+
+            Tecla(f, Variaveis.Cd_Editar)
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Null(Valor("SELECT CD_LOTE FROM DBO.TBL_LOTES WHERE CD_LOTE = " & codigo))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+End Class

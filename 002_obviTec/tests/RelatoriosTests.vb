@@ -1,0 +1,242 @@
+Imports System.ComponentModel
+Imports System.Reflection
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' Reports: each report screen opened from its menu entry, filled as a user would and run through its own
+''' handlers; the report engine's stand-in receives what the screen computed (report file, selection formula,
+''' formula fields, parameters), and the rows the screen copied for the user are read back.
+''' </summary>
+Public Class RelatoriosTests
+
+    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
+
+    Public Sub New()
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
+        Dialogos.Iniciar()
+        Principal()
+    End Sub
+
+    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
+        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
+    End Function
+
+    ''' <summary>The main screen (the program's default instance); made with the seed user's login when the tests have none yet.</summary>
+    Private Shared Function Principal() As frm_Principal
+        Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
+        If Not IO.File.Exists(arquivo) Then
+            IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?><config><conection_obvitec><ip>localhost</ip><bd>obvitec</bd><user>obvitec</user>" &
+                                 "<password>" & New Cryptografia().clsCrypto("obvitec", True) & "</password></conection_obvitec><extras><dir_atualizador></dir_atualizador></extras></config>")
+        End If
+        Dialogos.Quando("frm_Logon", Sub(f)
+                                         f.Controls.Find("txt_Usuario", True)(0).Text = "ADMIN"
+                                         f.Controls.Find("txt_Senha", True)(0).Text = "admin"
+                                         CType(f.Controls.Find("btn_Entrar", True)(0), Button).PerformClick()
+                                     End Sub)
+        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
+        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
+        Dim tela = CType(formularios.GetType().GetProperty("frm_Principal").GetValue(formularios), frm_Principal)
+        If Not tela.Visible Then tela.Show()
+        Return tela
+    End Function
+
+    Private Shared Function Campo(f As Form, nome As String) As Control
+        Return f.Controls.Find(nome, True)(0)
+    End Function
+
+    Private Shared Function Provedor() As ErrorProvider
+        Return CType(GetType(frm_Principal).GetProperty("ErrorProvider", Oculto).GetValue(Principal()), ErrorProvider)
+    End Function
+
+    Private Shared Function Erro(f As Form, nome As String) As String
+        Return Provedor().GetError(Campo(f, nome))
+    End Function
+
+    Private Shared Function Digitar(f As Form, nome As String, texto As Object) As Boolean
+        Variaveis.txt_DescCampo = ""
+        Campo(f, nome).Text = CStr(texto)
+        Dim e As New CancelEventArgs
+        Chamar(f, nome & "_Validating", f, e)
+        Return Not e.Cancel
+    End Function
+
+    Private Shared Sub Datas(f As Form, inicial As Date, final As Date, Optional nomeInicial As String = "txt_DtInicial", Optional nomeFinal As String = "txt_DtFinal")
+        Campo(f, nomeInicial).Text = inicial.ToShortDateString()
+        Campo(f, nomeFinal).Text = final.ToShortDateString()
+    End Sub
+
+    Private Shared Function Valor(sql As String) As Object
+        Dim rs = ConexaoBd.CnBanco.Execute(sql)
+        Return If(rs.EOF, Nothing, rs.Fields(0).Value)
+    End Function
+
+    Private Shared Function Entidade() As Long
+        Return CLng(Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.TBL_ENTIDADES"))
+    End Function
+
+    ''' <summary>The report files are not in the commit; the screens that look for one on disk find an empty one.</summary>
+    Private Shared Sub ArquivoRelatorio(nome As String)
+        Dim pasta = IO.Path.Combine(My.Application.Info.DirectoryPath, "rpt", "grafico")
+        IO.Directory.CreateDirectory(pasta)
+        IO.File.WriteAllText(IO.Path.Combine(pasta, nome), "")
+    End Sub
+
+    ''' <summary>Clicks an entry of the main screen's menu and returns the screen it opened (by its name).</summary>
+    Private Shared Function Menu(entrada As String, tela As String) As Form
+        Dialogos.Iniciar()
+        Dim p = Principal()
+        CType(p.GetType().GetProperty(entrada, Oculto).GetValue(p), ToolStripMenuItem).PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = tela)
+    End Function
+
+    ''' <summary>Runs the screen's Executar button; returns the report its new report window shows (Nothing when none opened).</summary>
+    Private Shared Function Executar(f As Form) As ReportDocument
+        Dim antes = Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().ToList()
+        Chamar(f, "btn_Executar_Click", f, EventArgs.Empty)
+        Application.DoEvents()
+        Dim janela = Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().FirstOrDefault(Function(j) Not antes.Contains(j))
+        If janela Is Nothing Then Return Nothing
+        Dim relatorio = CType(janela.Viewer.ReportSource, ReportDocument)
+        Assert.Contains(relatorio.RecordSelectionFormula, janela.Viewer.TextoRelatorio)
+        Return relatorio
+    End Function
+
+    Private Shared Function Parametro(relatorio As ReportDocument, nome As String) As String
+        Return CStr(relatorio.ParameterFields.Find(nome).CurrentValue)
+    End Function
+
+    <Fact>
+    Public Sub Diario_de_pesagem_por_data_copia_so_o_periodo_a_entidade_e_o_produto()
+        Dim e = Entidade(), p = CLng(Valor("SELECT MIN(CD_MATERIAL) FROM DBO.SEL_MATERIAIS"))
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.SRE_CEREAIS_EXTRATO_PRODUTOR (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES " &
+                                  $"(990001, {e}, {p}, 2, CURRENT_DATE), (990002, {e}, {p}, 2, CURRENT_DATE - 40), (990003, {e + 1000000}, {p}, 2, CURRENT_DATE)")
+        Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
+        Try
+            Datas(f, Date.Today.AddDays(-7), Date.Today)
+            Assert.True(Digitar(f, "txt_Entidade", e))
+            Assert.True(Digitar(f, "txt_Produto", p))
+
+            Dim relatorio = Executar(f)
+
+            Assert.Equal("990001", CStr(Valor("SELECT string_agg(CD_LANCAMENTO::text, ',') FROM DBO.TMP_CEREAIS_EXTRATO_PRODUTOR WHERE CD_USUARIO = " & Variaveis.Codigo_Usuario)))
+            Assert.EndsWith("rel_Cereais_Diario_Pessagem_Data.lay", relatorio.FilePath)
+            Assert.Equal("{TMP_CEREAIS_EXTRATO_PRODUTOR.CD_USUARIO} = " & Variaveis.Codigo_Usuario, relatorio.RecordSelectionFormula)
+            Assert.Equal("'DIÁRIO DE PESAGEM.'", relatorio.DataDefinition.FormulaFields("Titulo_Relatorio").Text)
+        Finally
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.SRE_CEREAIS_EXTRATO_PRODUTOR WHERE CD_LANCAMENTO BETWEEN 990001 AND 990003")
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Extrato_sem_produtor_e_com_data_final_anterior_e_recusado()
+        Dim f = Menu("mnu_Pesagem_Relatorios_Extrato_Produtor_Layout2", "frm_Rel_Agricola_Extrato_Produtor_Layout_2")
+        Try
+            Datas(f, Date.Today, Date.Today.AddDays(-1))
+
+            Assert.Null(Executar(f))
+
+            Assert.Equal("Existem Campos que ainda não Foram Válidados. Favor Corrigir!", Dialogos.UltimaMensagem())
+            Assert.Equal("Data Final inferior a Data Inicial.", Erro(f, "txt_DtInicial"))
+            Assert.Equal("Código do Produtor é Obrigatório.", Erro(f, "txt_Entidade"))
+        Finally
+            Provedor().Clear()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Saldos_por_entidade_entrega_periodo_usuario_e_filtro_monsanto()
+        Dim e = Entidade()
+        ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.SRE_CEREAIS_EXTRATO_PRODUTOR (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES (990011, {e}, 1, 5, CURRENT_DATE)")
+        ArquivoRelatorio("rel_Cereais_Saldos_Entidade.lay")
+        Dim f = Menu("mnu_Pesagem_Relatorios_Saldos_Entidade", "frm_Rel_Agricola_Saldos_Entidade")
+        Try
+            Datas(f, Date.Today, Date.Today)
+            Assert.True(Digitar(f, "txt_Entidade", e))
+            CType(Campo(f, "cmb_Soja_Monsanto"), ComboBox).SelectedIndex = 1
+
+            Dim relatorio = Executar(f)
+
+            Assert.EndsWith("rel_Cereais_Saldos_Entidade.lay", relatorio.FilePath)
+            Assert.Equal(Date.Today.ToShortDateString(), Parametro(relatorio, "dataInicial"))
+            Assert.Equal(CStr(Variaveis.Codigo_Usuario), Parametro(relatorio, "codigoUsuario"))
+            Assert.Equal(" AND (TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA.NR_MONSANTO_SOJA = 1)", Parametro(relatorio, "filtroMonsanto"))
+            Assert.Equal("'AGRUPADO POR ENTIDADE'", relatorio.DataDefinition.FormulaFields("Titulo_Relatorio").Text)
+        Finally
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.SRE_CEREAIS_EXTRATO_PRODUTOR WHERE CD_LANCAMENTO = 990011")
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Aplicacao_aerea_por_cliente_copia_os_relatorios_do_cliente()
+        Dim e = Entidade()
+        ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.TBL_AVIACAO_RELATORIO_APLICACAO (NR_RELATORIO_APLICACAO, CD_CLIENTE, CD_PRODUTO, CD_STATUS, DT_LANCAMENTO) VALUES (990021, {e}, 1, 1, CURRENT_DATE)")
+        Dim f = Menu("mnu_Aviacao_Relatorios_Aviacao_Cliente", "frm_Rel_Aplicacao_Aerea_Cliente")
+        Try
+            Datas(f, Date.Today, Date.Today)
+            Assert.True(Digitar(f, "txt_Entidade", e))
+
+            Dim relatorio = Executar(f)
+
+            Assert.Equal("1", CStr(Valor("SELECT COUNT(*) FROM DBO.TMP_AVIACAO_RELATORIO_APLICACAO WHERE NR_RELATORIO_APLICACAO = 990021 AND CD_USUARIO = " & Variaveis.Codigo_Usuario)))
+            Assert.EndsWith("rel_Aviacao_Cliente.lay", relatorio.FilePath)
+            Assert.Equal("{TMP_AVIACAO_RELATORIO_APLICACAO.CD_USUARIO} = " & Variaveis.Codigo_Usuario, relatorio.RecordSelectionFormula)
+        Finally
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_AVIACAO_RELATORIO_APLICACAO WHERE NR_RELATORIO_APLICACAO = 990021")
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Diario_de_pesagem_de_devolucao_seleciona_tipo_periodo_produtor_e_produto()
+        Dim e = Entidade(), p = CLng(Valor("SELECT MIN(CD_MATERIAL) FROM DBO.TBL_MATERIAIS"))
+        Dim f = Menu("DevoluçãoToolStripMenuItem", "frmRelatoriosDiarioPesagem")
+        Try
+            Datas(f, New Date(2026, 12, 1), New Date(2026, 12, 14), "txtDataInicial", "txtDataFinal")
+            Assert.True(Digitar(f, "txtProdutor", e))
+            Assert.True(Digitar(f, "txtMaterial", p))
+
+            Dim relatorio = Executar(f)
+
+            Assert.EndsWith("rel_Cereais_Diario_Pesagem_Devolucao.lay", relatorio.FilePath)
+            Assert.Equal("{SEL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA.NR_TIPO_OPERACAO} = 2 AND Date({SEL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA.DT_ENTRADA}) in Date(2026, 12, 1) to Date(2026, 12, 14)" &
+                         $" AND {{SEL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA.CD_ENTIDADE}} = {e} AND {{SEL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA.CD_PRODUTO}} = {p}", relatorio.RecordSelectionFormula)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Relatorio_de_contratos_entrega_o_filtro_do_produtor_e_o_envia_por_email()
+        Dim e = Entidade()
+        ArquivoRelatorio("rel_contratos_rcv.lay")
+        Dim f = Menu("tsmContratos", "frmRelatorioContrato")
+        Try
+            Assert.True(Digitar(f, "txtProdutor", e))
+
+            Dim relatorio = Executar(f)
+
+            Assert.Equal($" AND TBL_CEREAIS_CONTRATOS.CD_ENTIDADE in ({e})", Parametro(relatorio, "filtros"))
+
+            ' The report window's e-mail entry attaches the report, exported as the viewer shows it.
+            Dim anexos As New List(Of String)
+            Dim ler As Action(Of Form) = Sub(m)
+                                             anexos.AddRange(CType(Campo(m, "lst_Anexos"), ListBox).Items.Cast(Of String)())
+                                             m.Close()
+                                         End Sub
+            ' The e-mail screen may be answered while its Load still runs (Load lets messages through); it is read once shown.
+            Dialogos.Quando("frm_Email", Sub(m)
+                                             If m.Tag Is Nothing Then AddHandler m.Shown, Sub() ler(m) Else ler(m)
+                                         End Sub)
+            Dim janela = Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().Last()
+            Chamar(janela, "mnu_Relatorios_Email_Click", janela, EventArgs.Empty)
+            Assert.Contains("filtros = " & Parametro(relatorio, "filtros"), IO.File.ReadAllText(anexos.Single()))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+End Class
