@@ -212,6 +212,14 @@ Public Class CereaisTests
             Assert.Equal(31.0, CDbl(Campo(f, "txt_Grau").Text))
             Assert.Equal(1.0, CDbl(Campo(f, "txt_Impureza").Text))
 
+            ' Printed: the report window shows the product's discount table.
+            Dim antes = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().ToList()
+            Tecla(f, Variaveis.Cd_Imprimir)
+            Dim janela = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().First(Function(j) Not antes.Contains(j))
+            Assert.Equal("{DBO.SEL_CEREAIS_TABELAS_DESCONTOS.CD_MATERIAL} = " & material,
+                         CType(janela.Viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).RecordSelectionFormula)
+            janela.Close()
+
             Tecla(f, Variaveis.Cd_Editar)
             Assert.True(Digitar(f, "txt_Umidade", "4"))
             Tecla(f, Variaveis.Cd_Salvar)

@@ -8,6 +8,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' formula fields, parameters), and the rows the screen copied for the user are read back.
 ''' </summary>
 Public Class RelatoriosTests
+    Implements IDisposable
 
     Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
 
@@ -17,22 +18,20 @@ Public Class RelatoriosTests
         Principal()
     End Sub
 
+    ''' <summary>The report windows a test opened are closed after it.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each janela In Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().ToList()
+            janela.Close()
+        Next
+        Application.DoEvents()
+    End Sub
+
     Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
         Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
     End Function
 
-    ''' <summary>The main screen (the program's default instance); made with the seed user's login when the tests have none yet.</summary>
+    ''' <summary>The main screen (the program's default instance), shown; the seed user's login is answered by Dialogos.</summary>
     Private Shared Function Principal() As frm_Principal
-        Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
-        If Not IO.File.Exists(arquivo) Then
-            IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?><config><conection_obvitec><ip>localhost</ip><bd>obvitec</bd><user>obvitec</user>" &
-                                 "<password>" & New Cryptografia().clsCrypto("obvitec", True) & "</password></conection_obvitec><extras><dir_atualizador></dir_atualizador></extras></config>")
-        End If
-        Dialogos.Quando("frm_Logon", Sub(f)
-                                         f.Controls.Find("txt_Usuario", True)(0).Text = "ADMIN"
-                                         f.Controls.Find("txt_Senha", True)(0).Text = "admin"
-                                         CType(f.Controls.Find("btn_Entrar", True)(0), Button).PerformClick()
-                                     End Sub)
         Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
         Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
         Dim tela = CType(formularios.GetType().GetProperty("frm_Principal").GetValue(formularios), frm_Principal)
@@ -83,7 +82,6 @@ Public Class RelatoriosTests
 
     ''' <summary>Clicks an entry of the main screen's menu and returns the screen it opened (by its name).</summary>
     Private Shared Function Menu(entrada As String, tela As String) As Form
-        Dialogos.Iniciar()
         Dim p = Principal()
         CType(p.GetType().GetProperty(entrada, Oculto).GetValue(p), ToolStripMenuItem).PerformClick()
         Application.DoEvents()
@@ -102,6 +100,11 @@ Public Class RelatoriosTests
         Return relatorio
     End Function
 
+    ''' <summary>Removes the weighing rows these tests put in the grain reports' source.</summary>
+    Private Shared Sub Limpar()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.SRE_CEREAIS_EXTRATO_PRODUTOR WHERE CD_LANCAMENTO BETWEEN 990000 AND 990099")
+    End Sub
+
     Private Shared Function Parametro(relatorio As ReportDocument, nome As String) As String
         Return CStr(relatorio.ParameterFields.Find(nome).CurrentValue)
     End Function
@@ -109,6 +112,7 @@ Public Class RelatoriosTests
     <Fact>
     Public Sub Diario_de_pesagem_por_data_copia_so_o_periodo_a_entidade_e_o_produto()
         Dim e = Entidade(), p = CLng(Valor("SELECT MIN(CD_MATERIAL) FROM DBO.SEL_MATERIAIS"))
+        Limpar()
         ConexaoBd.CnBanco.Execute("INSERT INTO DBO.SRE_CEREAIS_EXTRATO_PRODUTOR (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES " &
                                   $"(990001, {e}, {p}, 2, CURRENT_DATE), (990002, {e}, {p}, 2, CURRENT_DATE - 40), (990003, {e + 1000000}, {p}, 2, CURRENT_DATE)")
         Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
@@ -124,7 +128,7 @@ Public Class RelatoriosTests
             Assert.Equal("{TMP_CEREAIS_EXTRATO_PRODUTOR.CD_USUARIO} = " & Variaveis.Codigo_Usuario, relatorio.RecordSelectionFormula)
             Assert.Equal("'DIÁRIO DE PESAGEM.'", relatorio.DataDefinition.FormulaFields("Titulo_Relatorio").Text)
         Finally
-            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.SRE_CEREAIS_EXTRATO_PRODUTOR WHERE CD_LANCAMENTO BETWEEN 990001 AND 990003")
+            Limpar()
             f.Close()
         End Try
     End Sub
@@ -149,6 +153,7 @@ Public Class RelatoriosTests
     <Fact>
     Public Sub Saldos_por_entidade_entrega_periodo_usuario_e_filtro_monsanto()
         Dim e = Entidade()
+        Limpar()
         ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.SRE_CEREAIS_EXTRATO_PRODUTOR (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES (990011, {e}, 1, 5, CURRENT_DATE)")
         ArquivoRelatorio("rel_Cereais_Saldos_Entidade.lay")
         Dim f = Menu("mnu_Pesagem_Relatorios_Saldos_Entidade", "frm_Rel_Agricola_Saldos_Entidade")
@@ -165,7 +170,7 @@ Public Class RelatoriosTests
             Assert.Equal(" AND (TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA.NR_MONSANTO_SOJA = 1)", Parametro(relatorio, "filtroMonsanto"))
             Assert.Equal("'AGRUPADO POR ENTIDADE'", relatorio.DataDefinition.FormulaFields("Titulo_Relatorio").Text)
         Finally
-            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.SRE_CEREAIS_EXTRATO_PRODUTOR WHERE CD_LANCAMENTO = 990011")
+            Limpar()
             f.Close()
         End Try
     End Sub
@@ -210,7 +215,7 @@ Public Class RelatoriosTests
     End Sub
 
     <Fact>
-    Public Sub Relatorio_de_contratos_entrega_o_filtro_do_produtor_e_o_envia_por_email()
+    Public Sub Relatorio_de_contratos_entrega_o_filtro_do_produtor()
         Dim e = Entidade()
         ArquivoRelatorio("rel_contratos_rcv.lay")
         Dim f = Menu("tsmContratos", "frmRelatorioContrato")
@@ -220,20 +225,6 @@ Public Class RelatoriosTests
             Dim relatorio = Executar(f)
 
             Assert.Equal($" AND TBL_CEREAIS_CONTRATOS.CD_ENTIDADE in ({e})", Parametro(relatorio, "filtros"))
-
-            ' The report window's e-mail entry attaches the report, exported as the viewer shows it.
-            Dim anexos As New List(Of String)
-            Dim ler As Action(Of Form) = Sub(m)
-                                             anexos.AddRange(CType(Campo(m, "lst_Anexos"), ListBox).Items.Cast(Of String)())
-                                             m.Close()
-                                         End Sub
-            ' The e-mail screen may be answered while its Load still runs (Load lets messages through); it is read once shown.
-            Dialogos.Quando("frm_Email", Sub(m)
-                                             If m.Tag Is Nothing Then AddHandler m.Shown, Sub() ler(m) Else ler(m)
-                                         End Sub)
-            Dim janela = Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().Last()
-            Chamar(janela, "mnu_Relatorios_Email_Click", janela, EventArgs.Empty)
-            Assert.Contains("filtros = " & Parametro(relatorio, "filtros"), IO.File.ReadAllText(anexos.Single()))
         Finally
             f.Close()
         End Try

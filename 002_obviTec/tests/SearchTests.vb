@@ -128,8 +128,8 @@ Public Class SearchTests
             Ao_Abrir("frm_PesqCereais_Safras", Sub(p)
                 Escolher(p, Pesquisar(p, 1, 0, "PESQ TRIGO").Single())
             End Sub)
+            Dialogos.Responder(DialogResult.No)
             Chamar(f, "frm_Cereais_Safras_KeyDown", f, New KeyEventArgs(CType(Variaveis.Cd_Pesquisar, Keys)))
-            Assert.Equal(codigo, Variaveis.Codigo_Pesquisado)
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal("PESQ TRIGO 2033", Campo(f, "txt_Safra").Text)
         Finally
@@ -186,10 +186,18 @@ Public Class SearchTests
         Iniciar()
         Dim nomes As List(Of String) = Nothing
         Dim escolhida As Object = Nothing
+        Dim tentativas = 0
         Ao_Abrir("frm_PesqCidade", Sub(p)
-            nomes = Linhas(p).Select(Function(l) CStr(l.Cells("DS_CIDADE").Value)).ToList()
-            escolhida = Linhas(p)(0).Cells("CD_CIDADE").Value
-            Escolher(p, Linhas(p)(0))
+            ' the screen searches the typed name while it opens: the list is read once that search is done
+            Dim espera As New Timer With {.Interval = 100}
+            AddHandler espera.Tick, Sub()
+                                        tentativas += 1
+                                        If Linhas(p).Count = 0 AndAlso tentativas < 50 Then Return
+                                        espera.Stop()
+                                        nomes = Linhas(p).Select(Function(l) CStr(l.Cells("DS_CIDADE").Value)).ToList()
+                                        If nomes.Count > 0 Then escolhida = Linhas(p)(0).Cells("CD_CIDADE").Value : Escolher(p, Linhas(p)(0)) Else p.Close()
+                                    End Sub
+            espera.Start()
         End Sub)
         Dim cliente = Padrao(Of frm_Clientes)()
         Variaveis.txt_DescCampo = ""

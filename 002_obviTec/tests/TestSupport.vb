@@ -18,18 +18,10 @@ Public Module Dialogos
 
     ''' <summary>
     ''' Starts answering on the calling thread (the one whose forms open the dialogs) and forgets earlier answers.
-    ''' The login that frm_Principal's constructor shows is answered with the seed user, from the conexao.xml entry
-    ''' that frm_Login_Configuracao would write for the local database.
+    ''' The login that frm_Principal's constructor shows is answered with the seed user (conexao.xml's connection).
     ''' </summary>
     Public Sub Iniciar()
         Mensagens.Clear() : Respostas.Clear() : Acoes.Clear() : Tratados.Clear()
-        Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
-        If Not IO.File.Exists(arquivo) Then
-            IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf & "<config>" & vbCrLf &
-                                 "<conection_obvitec>" & vbCrLf & "<ip>localhost</ip>" & vbCrLf & "<bd>obvitec</bd>" & vbCrLf & "<user>obvitec</user>" & vbCrLf &
-                                 "<password>" & New Cryptografia().clsCrypto("obvitec", True) & "</password>" & vbCrLf & "</conection_obvitec>" & vbCrLf &
-                                 "<extras>" & vbCrLf & "<dir_atualizador></dir_atualizador>" & vbCrLf & "</extras>" & vbCrLf & "</config>" & vbCrLf)
-        End If
         Quando("frm_Logon", Sub(f)
                                 f.Controls.Find("txt_Usuario", True)(0).Text = "ADMIN"
                                 f.Controls.Find("txt_Senha", True)(0).Text = "admin"
@@ -70,7 +62,9 @@ Public Module Dialogos
                 If Respostas.Count > 0 Then f.DialogResult = Respostas.Dequeue() Else botao.PerformClick()
             ElseIf Acoes.ContainsKey(f.Name) Then
                 Tratados.Add(f)
-                Acoes(f.Name)(f)
+                ' Posted, so that a message box the action opens is answered by the next tick.
+                Dim acao = Acoes(f.Name)
+                f.BeginInvoke(Sub() acao(f))
             Else
                 Tratados.Add(f)
                 f.Close()

@@ -5,7 +5,7 @@
 CREATE TABLE dbo.tbl_log (
     cd_log              serial PRIMARY KEY,
     cd_usuario          integer,
-    cd_chave_tabela     varchar(100),
+    cd_chave_tabela     bigint,
     cd_formulario       integer,
     ds_formulario       varchar(200),
     ds_nomeform         varchar(200),
