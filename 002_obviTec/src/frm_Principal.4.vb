@@ -23,7 +23,7 @@ Partial Public Class frm_Principal
 
     ''' <summary>
     ''' After the login: the company in use (the first active one), the period shown to the
-    ''' reports, the session row in TBL_USUARIOS_LOGIN and the licence check of the assistant.
+    ''' reports, the session row in TBL_USUARIOS_LOGIN and the direct-client licence check.
     ''' </summary>
     Private Sub frm_Principal_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
@@ -41,14 +41,13 @@ Partial Public Class frm_Principal
 
             Call Registra_Login()
 
-            ' Without a licence VerificaListaDirect cannot read a reseller code; the assistant is
-            ' offered to the direct clients only.
+            ' Without a licence VerificaListaDirect cannot read a reseller code, and the client is
+            ' not a direct one.
             Try
                 Call VerificaListaDirect()
             Catch ex As Exception
                 X_Cliente_Direct = False
             End Try
-            btnAssistenteIA.Visible = X_Cliente_Direct
 
             st_Status.Text = "Pronto."
         Catch ex As Exception
