@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Reflection
 
 ''' <summary>
 ''' Agricultural aviation: the aircraft screen, the application report and its flight hours, driven through the
@@ -7,80 +6,6 @@ Imports System.Reflection
 ''' screens write their choice into them; controls and handlers are Friend/Private there, so they are reached by name.
 ''' </summary>
 Public Class AviacaoTests
-
-    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
-
-    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
-    End Function
-
-    ''' <summary>The program's default instance of a form (My.Forms).</summary>
-    Private Shared Function Padrao(Of T As Form)() As T
-        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
-        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
-    End Function
-
-    Private Shared Function Campo(f As Form, nome As String) As Control
-        Return f.Controls.Find(nome, True)(0)
-    End Function
-
-    Private Shared Function Erro(f As Form, nome As String) As String
-        Dim provedor = CType(GetType(frm_Principal).GetProperty("ErrorProvider", Oculto).GetValue(Padrao(Of frm_Principal)()), ErrorProvider)
-        Return provedor.GetError(Campo(f, nome))
-    End Function
-
-    ''' <summary>Presses one of the user's keys on the screen (its KeyDown handler).</summary>
-    Private Shared Sub Tecla(f As Form, tecla As Integer)
-        Chamar(f, f.GetType().Name & "_KeyDown", f, New KeyEventArgs(CType(tecla, Keys)))
-    End Sub
-
-    ''' <summary>Types into a field and leaves it (its Validating handler); returns whether the field let focus go.</summary>
-    Private Shared Function Digitar(f As Form, nome As String, texto As Object) As Boolean
-        Variaveis.txt_DescCampo = ""
-        Campo(f, nome).Text = CStr(texto)
-        Dim e As New CancelEventArgs
-        Chamar(f, nome & "_Validating", f, e)
-        Return Not e.Cancel
-    End Function
-
-    Private Shared Function Valor(sql As String) As Object
-        Dim rs = ConexaoBd.CnBanco.Execute(sql)
-        Return If(rs.EOF OrElse IsDBNull(rs.Fields(0).Value), Nothing, rs.Fields(0).Value)
-    End Function
-
-    Private Shared Function Abrir(Of T As Form)() As T
-        ' The screens read and write dates and amounts as a Brazilian user's machine does.
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
-        Dialogos.Iniciar()
-        ' The first screen builds the main window, which asks for the login (the seed user).
-        Dialogos.Quando("frm_Logon", Sub(l)
-                                         Campo(l, "txt_Usuario").Text = "ADMIN"
-                                         Campo(l, "txt_Senha").Text = "admin"
-                                         CType(Campo(l, "btn_Entrar"), Button).PerformClick()
-                                     End Sub)
-        Padrao(Of frm_Principal)()
-        Dim f = Padrao(Of T)()
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    ''' <summary>Closes a screen; one left in edit (Editar off) asks whether to save: No.</summary>
-    Private Shared Sub Fechar(f As Form)
-        If Not CType(Campo(f, "bar_Menu"), ToolStrip).Items("btn_Editar").Enabled Then Dialogos.Responder(DialogResult.No)
-        f.Close()
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>A search screen answered as a user would: the code searched and its row chosen.</summary>
-    Private Shared Sub Escolher(p As Form, codigo As Object)
-        CType(Campo(p, "cmb_Campos"), ComboBox).SelectedIndex = 0
-        Campo(p, "txt_Texto").Text = CStr(codigo)
-        Chamar(p, "Pesquisar")
-        Chamar(p, "Selecionar")
-        If p.Visible Then p.Close()
-    End Sub
 
     <Fact>
     Public Sub Aeronave_cadastrada_localizada_editada_e_excluida()
@@ -108,8 +33,7 @@ Public Class AviacaoTests
 
             ' Found again through its search screen, from a new empty screen.
             Tecla(f, Variaveis.Cd_Novo)
-            Dialogos.Quando("frm_PesqAviacao_Aeronave", Sub(p) Escolher(p, codigo))
-            Tecla(f, Variaveis.Cd_Pesquisar)
+            Localizar(f, "frm_PesqAviacao_Aeronave", codigo)
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal("PR-AVT", Campo(f, "txt_Prefixo").Text)
 
@@ -160,8 +84,7 @@ Public Class AviacaoTests
 
             Tecla(f, Variaveis.Cd_Novo)
             Assert.Equal("", Campo(f, "txt_Cliente").Text)
-            Dialogos.Quando("frm_PesqAviacao_Relatorio_Aplicacao", Sub(p) Escolher(p, codigo))
-            Tecla(f, Variaveis.Cd_Pesquisar)
+            Localizar(f, "frm_PesqAviacao_Relatorio_Aplicacao", codigo)
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal("4711", Campo(f, "txt_Numero_Relatorio").Text)
             Assert.Equal("PENDENTE", Campo(f, "lbl_Status").Text)

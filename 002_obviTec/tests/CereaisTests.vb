@@ -1,104 +1,8 @@
-Imports System.ComponentModel
-Imports System.Reflection
-
 ''' <summary>
 ''' Grain registrations (harvests, operations, discount table, price variation, pH table, lots), driven through the
 ''' screens' own handlers against the database: each screen's job, and the grade and date range rules.
 ''' </summary>
 Public Class CereaisTests
-
-    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
-
-    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
-    End Function
-
-    ''' <summary>The program's default instance of a form (My.Forms), which the search screens write into.</summary>
-    Private Shared Function Padrao(Of T As Form)() As T
-        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
-        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
-    End Function
-
-    Private Shared Function Campo(f As Form, nome As String) As Control
-        Return f.Controls.Find(nome, True)(0)
-    End Function
-
-    Private Shared Function Provedor() As ErrorProvider
-        Return CType(GetType(frm_Principal).GetProperty("ErrorProvider", Oculto).GetValue(Padrao(Of frm_Principal)()), ErrorProvider)
-    End Function
-
-    Private Shared Function Erro(f As Form, nome As String) As String
-        Return Provedor().GetError(Campo(f, nome))
-    End Function
-
-    ''' <summary>Presses one of the user's keys on the screen (its KeyDown handler, where the toolbar buttons lead).</summary>
-    Private Shared Sub Tecla(f As Form, tecla As Integer)
-        Chamar(f, f.GetType().Name & "_KeyDown", f, New KeyEventArgs(CType(tecla, Keys)))
-    End Sub
-
-    ''' <summary>Types into a field and leaves it (its Validating handler); returns whether the field let focus go.</summary>
-    Private Shared Function Digitar(f As Form, nome As String, texto As Object, Optional validacao As String = Nothing) As Boolean
-        Variaveis.txt_DescCampo = ""
-        Campo(f, nome).Text = CStr(texto)
-        Dim e As New CancelEventArgs
-        Chamar(f, If(validacao, nome & "_Validating"), f, e)
-        Return Not e.Cancel
-    End Function
-
-    Private Shared Function Valor(sql As String) As Object
-        Dim rs = ConexaoBd.CnBanco.Execute(sql)
-        Return If(rs.EOF, Nothing, rs.Fields(0).Value)
-    End Function
-
-    ''' <summary>Opens the screen as the menu does, after the seed user's login (ADMIN/admin) when none was made yet.</summary>
-    Private Shared Function Abrir(Of T As Form)() As T
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
-        Dialogos.Iniciar()
-        If Variaveis.Codigo_Usuario = 0 Then
-            Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
-            If Not IO.File.Exists(arquivo) Then
-                IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?><config><conection_obvitec><ip>localhost</ip><bd>obvitec</bd><user>obvitec</user><password>" &
-                                     New Cryptografia().clsCrypto("obvitec", True) & "</password></conection_obvitec><extras><dir_atualizador></dir_atualizador></extras></config>")
-            End If
-            Dialogos.Quando("frm_Logon", Sub(l)
-                                             Campo(l, "txt_Usuario").Text = "ADMIN"
-                                             Campo(l, "txt_Senha").Text = "admin"
-                                             CType(Campo(l, "btn_Entrar"), Button).PerformClick()
-                                         End Sub)
-        End If
-        Padrao(Of frm_Principal)()
-        ' The company the user picks after the login (frm_Empresa_Selecao): the seed's company and branch.
-        If Variaveis.Codigo_Empresa = 0 Then Variaveis.Codigo_Empresa = 1 : Variaveis.Codigo_Filial = 1
-        Dim f = Padrao(Of T)()
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    ''' <summary>Closes a screen, answering No to its "not saved" question.</summary>
-    Private Shared Sub Fechar(f As Form)
-        Dialogos.Responder(DialogResult.No)
-        f.Close()
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>A search screen answered as a user would: the code searched and its row chosen.</summary>
-    Private Shared Sub Escolher(p As Form, codigo As Object)
-        CType(Campo(p, "cmb_Campos"), ComboBox).SelectedIndex = 0
-        Campo(p, "txt_Texto").Text = CStr(codigo)
-        Chamar(p, "Pesquisar")
-        Chamar(p, "Selecionar")
-        If p.Visible Then p.Close()
-    End Sub
-
-    ''' <summary>The search key on a new screen ("Salvar Registro?" answered No); the search screen finds and returns the code.</summary>
-    Private Shared Sub Pesquisar(f As Form, pesquisa As String, codigo As Object)
-        Dialogos.Quando(pesquisa, Sub(p) Escolher(p, codigo))
-        Dialogos.Responder(DialogResult.No)
-        Tecla(f, Variaveis.Cd_Pesquisar)
-        Dialogos.Iniciar()
-    End Sub
 
     ''' <summary>Double-clicks the grid row of that code (the screen's own list of its records).</summary>
     Private Shared Sub Abrir_Linha(f As Form, grade As String, coluna As String, codigo As Long)
@@ -134,7 +38,7 @@ Public Class CereaisTests
             Assert.Equal("SAFRA TESTE 2030/2031", Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & codigo))
 
             Tecla(f, Variaveis.Cd_Novo)
-            Pesquisar(f, "frm_PesqCereais_Safras", codigo)
+            Localizar(f, "frm_PesqCereais_Safras", codigo)
             Assert.Equal("SAFRA TESTE 2030/2031", Campo(f, "txt_Safra").Text)
 
             Tecla(f, Variaveis.Cd_Editar)
@@ -170,7 +74,7 @@ Public Class CereaisTests
             Assert.Equal(3, CInt(Valor("SELECT CD_GERACAO_NF FROM DBO.TBL_CEREAIS_OPERACOES WHERE CD_OPERACAO = " & codigo)))
 
             Tecla(f, Variaveis.Cd_Novo)
-            Pesquisar(f, "frm_PesqCereais_Operacoes", codigo)
+            Localizar(f, "frm_PesqCereais_Operacoes", codigo)
             Assert.Equal("OPERAÇÃO TESTE", Campo(f, "txt_Operacao").Text)
             Assert.Equal(1, CType(Campo(f, "cmb_Funrural"), ComboBox).SelectedIndex)
 
@@ -364,7 +268,7 @@ Public Class CereaisTests
 
             Dialogos.Responder(DialogResult.No)
             Tecla(f, Variaveis.Cd_Novo)
-            Pesquisar(f, "frm_PesqMelhoria_PH", codigo)
+            Localizar(f, "frm_PesqMelhoria_PH", codigo)
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal(14.0, CDbl(Campo(f, "txt_NrGrau_Umidade").Text))
 
@@ -414,7 +318,7 @@ Public Class CereaisTests
             Assert.Equal(77, CInt(Valor("SELECT NR_LOTE FROM DBO.TBL_LOTES WHERE CD_LOTE = " & codigo)))
 
             Tecla(f, Variaveis.Cd_Novo)
-            Pesquisar(f, "frm_PesqLotes", codigo)
+            Localizar(f, "frm_PesqLotes", codigo)
             Assert.Equal("LOTE TESTE SOJA", Campo(f, "txt_Lote").Text)
             Assert.Equal(92.0, CDbl(Campo(f, "txt_PrGerminacao").Text))
 

@@ -1,96 +1,9 @@
-Imports System.ComponentModel
-Imports System.Reflection
-
 ''' <summary>
 ''' Contracts (frm_Contratos, FrmContratoRcvPendente) and clients (frm_Clientes), driven through the screens' own
 ''' handlers against the database: a contract saved, found and invoiced, the balance rule of a purchase contract, a transfer between producers,
 ''' a client saved with its CPF/IE checks, and the CNPJ/CPF rules.
 ''' </summary>
 Public Class ContratosTests
-
-    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
-
-    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
-    End Function
-
-    ''' <summary>The program's default instance of a form (My.Forms).</summary>
-    Private Shared Function Padrao(Of T As Form)() As T
-        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
-        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
-    End Function
-
-    Private Shared Function Campo(f As Form, nome As String) As Control
-        Return f.Controls.Find(nome, True)(0)
-    End Function
-
-    Private Shared Function Erro(f As Form, nome As String) As String
-        Dim provedor = CType(GetType(frm_Principal).GetProperty("ErrorProvider", Oculto).GetValue(Padrao(Of frm_Principal)()), ErrorProvider)
-        Return provedor.GetError(Campo(f, nome))
-    End Function
-
-    ''' <summary>Presses one of the user's keys on the screen (its KeyDown handler, as the toolbar does).</summary>
-    Private Shared Sub Tecla(f As Form, tecla As Integer)
-        Chamar(f, f.GetType().Name & "_KeyDown", f, New KeyEventArgs(CType(tecla, Keys)))
-    End Sub
-
-    ''' <summary>Types into a field and leaves it (its Validating handler); returns whether the field let focus go.</summary>
-    Private Shared Function Digitar(f As Form, nome As String, texto As Object) As Boolean
-        Variaveis.txt_DescCampo = ""
-        Campo(f, nome).Text = CStr(texto)
-        Dim e As New CancelEventArgs
-        Chamar(f, nome & "_Validating", f, e)
-        Return Not e.Cancel
-    End Function
-
-    Private Shared Function Valor(sql As String) As Object
-        Dim rs = ConexaoBd.CnBanco.Execute(sql)
-        Return If(rs.EOF, Nothing, rs.Fields(0).Value)
-    End Function
-
-    ''' <summary>conexao.xml beside the tests, as frm_Login_Configuracao writes it (localhost, obvitec).</summary>
-    Private Shared Sub Garantir_Conexao()
-        Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
-        If IO.File.Exists(arquivo) Then Return
-        IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf & "<config>" & vbCrLf &
-                             "<conection_obvitec>" & vbCrLf & "<ip>localhost</ip>" & vbCrLf & "<bd>obvitec</bd>" & vbCrLf & "<user>obvitec</user>" & vbCrLf &
-                             "<password>" & New Cryptografia().clsCrypto("obvitec", True) & "</password>" & vbCrLf & "</conection_obvitec>" & vbCrLf &
-                             "<extras>" & vbCrLf & "<dir_atualizador></dir_atualizador>" & vbCrLf & "</extras>" & vbCrLf & "</config>" & vbCrLf)
-    End Sub
-
-    ''' <summary>The main window, logged in as the seed user (ADMIN / admin) of company 1, branch 1.</summary>
-    Private Shared Sub Iniciar()
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
-        Garantir_Conexao()
-        Dialogos.Iniciar()
-        Dialogos.Quando("frm_Logon", Sub(f)
-                                         f.Controls.Find("txt_Usuario", True)(0).Text = "ADMIN"
-                                         f.Controls.Find("txt_Senha", True)(0).Text = "admin"
-                                         CType(f.Controls.Find("btn_Entrar", True)(0), Button).PerformClick()
-                                     End Sub)
-        Padrao(Of frm_Principal)()
-        ' The company and branch a user picks after the login.
-        Variaveis.Codigo_Empresa = 1 : Variaveis.Codigo_Filial = 1
-        Variaveis.frm_Nome = "" : Variaveis.frm_Chamou = "" : Variaveis.Codigo_Pesquisado = 0
-    End Sub
-
-    ''' <summary>A fresh screen, so nothing a screen of an earlier test kept (its located record) carries over.</summary>
-    Private Shared Function Abrir(Of T As {Form, New})() As T
-        Iniciar()
-        Dim f As New T
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    ''' <summary>Closes a screen, answering No to its "not saved" question.</summary>
-    Private Shared Sub Fechar(f As Form)
-        Dialogos.Responder(DialogResult.No)
-        f.Close()
-        Application.DoEvents()
-        If Not f.IsDisposed Then f.Dispose()
-    End Sub
 
     ''' <summary>A new contract of the seed producer for 100 (or the quantity given) of soy at 10,00, wallet CARTEIRA, cash payment.</summary>
     Private Shared Sub Preencher_Contrato(f As frm_Contratos, tipo As Integer, Optional quantidade As Integer = 100)
@@ -101,6 +14,15 @@ Public Class ContratosTests
         Assert.True(Digitar(f, "txt_FrPagto", Valor("SELECT CD_FORMA_PAGAMENTO FROM DBO.TBL_FINANCEIRO_FORMAS_PAGAMENTO WHERE DS_FORMA_PAGAMENTO = 'A VISTA'")))
         Assert.True(Digitar(f, "txt_NrQuantidade", quantidade))
         Assert.True(Digitar(f, "txt_VlUnitario", 10))
+    End Sub
+
+    ''' <summary>The credit authorization asked for answered by the seed user.</summary>
+    Private Shared Sub Autorizar()
+        Dialogos.Quando("frm_Autoriza_Credito", Sub(a)
+                                                    Campo(a, "txt_Login").Text = "ADMIN"
+                                                    Campo(a, "txt_Senha").Text = "admin"
+                                                    CType(Campo(a, "btn_Confirmar"), Button).PerformClick()
+                                                End Sub)
     End Sub
 
     <Fact>
@@ -165,11 +87,7 @@ Public Class ContratosTests
             ' Far above whatever balance the producer has stored.
             Preencher_Contrato(f, 2, 900000)
             Dialogos.Responder(DialogResult.Yes)
-            Dialogos.Quando("frm_Autoriza_Credito", Sub(a)
-                                                        Campo(a, "txt_Login").Text = "ADMIN"
-                                                        Campo(a, "txt_Senha").Text = "admin"
-                                                        CType(Campo(a, "btn_Confirmar"), Button).PerformClick()
-                                                    End Sub)
+            Autorizar()
             Tecla(f, Variaveis.Cd_Salvar)
             Dim codigo = Campo(f, "txtCodigo").Text
             Assert.True(IsNumeric(codigo), Dialogos.UltimaMensagem())
@@ -193,11 +111,7 @@ Public Class ContratosTests
 
             ' The weight is above the producer's balance: the transfer goes on with a credit authorization.
             Dialogos.Responder(DialogResult.Yes)
-            Dialogos.Quando("frm_Autoriza_Credito", Sub(a)
-                                                        Campo(a, "txt_Login").Text = "ADMIN"
-                                                        Campo(a, "txt_Senha").Text = "admin"
-                                                        CType(Campo(a, "btn_Confirmar"), Button).PerformClick()
-                                                    End Sub)
+            Autorizar()
             Tecla(f, Variaveis.Cd_Salvar)
 
             Dim codigo = Campo(f, "lbl_Cod").Text

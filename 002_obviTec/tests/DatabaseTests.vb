@@ -7,23 +7,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class DatabaseTests
 
-    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
-
-    ''' <summary>The program's default instance of a form (My.Forms).</summary>
-    Private Shared Function Padrao(Of T As Form)() As T
-        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
-        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
-    End Function
-
-    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
-    End Function
-
-    Private Shared Function Campo(f As Form, nome As String) As Control
-        Return f.Controls.Find(nome, True)(0)
-    End Function
-
     ''' <summary>The program's folder, where frm_Login_Configuracao keeps conexao.xml.</summary>
     Private Shared Function PastaPrograma() As String
         Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
@@ -31,34 +14,7 @@ Public Class DatabaseTests
         Return CStr(aplicacao.Info.DirectoryPath)
     End Function
 
-    ''' <summary>
-    ''' The main window as the program starts it: the seed user's login (ADMIN/admin) on the conexao.xml entry for
-    ''' localhost opens CnBanco (once per run; the window stays).
-    ''' </summary>
-    Private Shared Sub Entrar()
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
-        Dialogos.Iniciar()
-        If Variaveis.Codigo_Usuario = 0 Then
-            Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
-            If Not IO.File.Exists(arquivo) Then
-                IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?><config><conection_obvitec><ip>localhost</ip><bd>obvitec</bd><user>obvitec</user><password>" &
-                                     New Cryptografia().clsCrypto("obvitec", True) & "</password></conection_obvitec><extras><dir_atualizador></dir_atualizador></extras></config>")
-            End If
-            Dialogos.Quando("frm_Logon", Sub(l)
-                                             Campo(l, "txt_Usuario").Text = "ADMIN"
-                                             Campo(l, "txt_Senha").Text = "admin"
-                                             CType(Campo(l, "btn_Entrar"), Button).PerformClick()
-                                         End Sub)
-        End If
-        Padrao(Of frm_Principal)()
-    End Sub
-
-    Private Shared Function Valor(sql As String) As Object
-        Dim rs = ConexaoBd.CnBanco.Execute(sql)
-        Return If(rs.EOF, Nothing, rs.Fields(0).Value)
-    End Function
-
-    Private Shared Function Abrir(sql As String, trava As ADODB.LockTypeEnum) As ADODB.Recordset
+    Private Shared Function Recordset(sql As String, trava As ADODB.LockTypeEnum) As ADODB.Recordset
         Dim rs As New ADODB.Recordset
         rs.ActiveConnection = ConexaoBd.CnBanco
         rs.CursorLocation = ADODB.CursorLocationEnum.adUseClient
@@ -116,7 +72,7 @@ Public Class DatabaseTests
     Public Sub Recordset_inclui_edita_cancela_e_exclui_o_que_outro_Recordset_le()
         Entrar()
         Limpar()
-        Dim rs = Abrir("SELECT * FROM DBO.TBL_EMPRESAS_FILIAIS WHERE (CD_FILIAL = 0)", ADODB.LockTypeEnum.adLockPessimistic)
+        Dim rs = Recordset("SELECT * FROM DBO.TBL_EMPRESAS_FILIAIS WHERE (CD_FILIAL = 0)", ADODB.LockTypeEnum.adLockPessimistic)
         rs.AddNew()
         rs.Fields("CD_EMPRESA").Value = "1"
         rs.Fields("DS_FILIAL").Value = "TESTE BANCO NOVA"
@@ -127,7 +83,7 @@ Public Class DatabaseTests
         rs.Close()
 
         ' A second recordset, on the branch view as the screens read it, edits and then cancels an edit.
-        Dim vista = Abrir("SELECT * FROM DBO.SEL_EMPRESAS_FILIAIS WHERE (CD_FILIAL = " & codigo & ")", ADODB.LockTypeEnum.adLockPessimistic)
+        Dim vista = Recordset("SELECT * FROM DBO.SEL_EMPRESAS_FILIAIS WHERE (CD_FILIAL = " & codigo & ")", ADODB.LockTypeEnum.adLockPessimistic)
         Assert.Equal(1, vista.RecordCount)
         Assert.Equal(True, vista.Fields("X_ATIVA").Value)
         Assert.Equal("ARMAZÉNS GERAIS EXEMPLO LTDA", vista("DS_EMPRESA"))
@@ -138,13 +94,13 @@ Public Class DatabaseTests
         vista.CancelUpdate()
         Assert.Equal("TESTE BANCO EDITADA", vista.Fields("DS_FILIAL").Value)
 
-        Dim leitura = Abrir("SELECT DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE CD_FILIAL = " & codigo, ADODB.LockTypeEnum.adLockReadOnly)
+        Dim leitura = Recordset("SELECT DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE CD_FILIAL = " & codigo, ADODB.LockTypeEnum.adLockReadOnly)
         Assert.Equal("TESTE BANCO EDITADA", leitura.Fields("DS_FILIAL").Value)
         leitura.Close()
 
         vista.Delete()
         vista.Close()
-        leitura = Abrir("SELECT DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE CD_FILIAL = " & codigo, ADODB.LockTypeEnum.adLockReadOnly)
+        leitura = Recordset("SELECT DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE CD_FILIAL = " & codigo, ADODB.LockTypeEnum.adLockReadOnly)
         Assert.True(leitura.EOF)
         Assert.Equal(0, leitura.RecordCount)
     End Sub
@@ -152,7 +108,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub Recordset_somente_leitura_recusa_gravar()
         Entrar()
-        Dim rs = Abrir("SELECT * FROM DBO.TBL_EMPRESAS WHERE CD_EMPRESA = 1", ADODB.LockTypeEnum.adLockReadOnly)
+        Dim rs = Recordset("SELECT * FROM DBO.TBL_EMPRESAS WHERE CD_EMPRESA = 1", ADODB.LockTypeEnum.adLockReadOnly)
         Assert.ThrowsAny(Of Exception)(Sub() rs.Fields("DS_EMPRESA").Value = "OUTRA")
         Assert.Equal("ARMAZÉNS GERAIS EXEMPLO LTDA", Valor("SELECT DS_EMPRESA FROM DBO.TBL_EMPRESAS WHERE CD_EMPRESA = 1"))
     End Sub

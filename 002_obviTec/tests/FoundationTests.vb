@@ -8,14 +8,6 @@ Imports System.Reflection
 ''' </summary>
 Public Class FoundationTests
 
-    ''' <summary>Types the text into the control as the keyboard does (one WM_CHAR per character).</summary>
-    Private Shared Sub Digitar(campo As Control, texto As String)
-        Dim wndProc = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each c As Char In texto
-            wndProc.Invoke(campo, New Object() {Message.Create(campo.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
-        Next
-    End Sub
-
     <Fact>
     Public Sub Numeros_deixa_passar_digitos_e_teclas_de_controle_e_anula_o_resto()
         Assert.Equal(AscW("7"c), Funcoes.Numeros(AscW("7"c)))
@@ -53,7 +45,11 @@ Public Class FoundationTests
             tela.Controls.Add(campo)
             AddHandler campo.KeyPress, Sub(s, e) e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
             tela.Show()
-            Digitar(campo, "1a2b" & ChrW(8) & "3")
+            ' Typed as the keyboard does: one WM_CHAR per character.
+            Dim wndProc = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For Each c As Char In "1a2b" & ChrW(8) & "3"
+                wndProc.Invoke(campo, New Object() {Message.Create(campo.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+            Next
             Assert.Equal("13", campo.Text)
         End Using
     End Sub
@@ -126,9 +122,11 @@ Public Class FoundationTests
     Public Sub Trata_Erros_mostra_a_mensagem_e_a_tela_de_origem_em_frm_Erros()
         Dim mostrado As String = Nothing
         Dialogos.Iniciar()
+        ' Closed from its title bar: btn_OK disposes the dialog inside its own modal loop, which leaves Mono refusing to
+        ' close any window afterwards.
         Dialogos.Quando("frm_Erros", Sub(f)
-                                         mostrado = f.Controls.Find("txt_Erro", True)(0).Text
-                                         CType(f.Controls.Find("btn_OK", True)(0), Button).PerformClick()
+                                         mostrado = Campo(f, "txt_Erro").Text
+                                         f.Close()
                                      End Sub)
 
         Procedures.Trata_Erros("Falha de teste" & vbNewLine & "Natureza do Evento: Gravar", "frm_Cereais_Safras")

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.Reflection
 Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
@@ -10,12 +8,8 @@ Imports CrystalDecisions.CrystalReports.Engine
 Public Class RelatoriosTests
     Implements IDisposable
 
-    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
-
     Public Sub New()
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
-        Dialogos.Iniciar()
-        Principal()
+        Entrar()
     End Sub
 
     ''' <summary>The report windows a test opened are closed after it.</summary>
@@ -26,48 +20,10 @@ Public Class RelatoriosTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
-    End Function
-
-    ''' <summary>The main screen (the program's default instance), shown; the seed user's login is answered by Dialogos.</summary>
-    Private Shared Function Principal() As frm_Principal
-        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
-        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
-        Dim tela = CType(formularios.GetType().GetProperty("frm_Principal").GetValue(formularios), frm_Principal)
-        If Not tela.Visible Then tela.Show()
-        Return tela
-    End Function
-
-    Private Shared Function Campo(f As Form, nome As String) As Control
-        Return f.Controls.Find(nome, True)(0)
-    End Function
-
-    Private Shared Function Provedor() As ErrorProvider
-        Return CType(GetType(frm_Principal).GetProperty("ErrorProvider", Oculto).GetValue(Principal()), ErrorProvider)
-    End Function
-
-    Private Shared Function Erro(f As Form, nome As String) As String
-        Return Provedor().GetError(Campo(f, nome))
-    End Function
-
-    Private Shared Function Digitar(f As Form, nome As String, texto As Object) As Boolean
-        Variaveis.txt_DescCampo = ""
-        Campo(f, nome).Text = CStr(texto)
-        Dim e As New CancelEventArgs
-        Chamar(f, nome & "_Validating", f, e)
-        Return Not e.Cancel
-    End Function
-
     Private Shared Sub Datas(f As Form, inicial As Date, final As Date, Optional nomeInicial As String = "txt_DtInicial", Optional nomeFinal As String = "txt_DtFinal")
         Campo(f, nomeInicial).Text = inicial.ToShortDateString()
         Campo(f, nomeFinal).Text = final.ToShortDateString()
     End Sub
-
-    Private Shared Function Valor(sql As String) As Object
-        Dim rs = ConexaoBd.CnBanco.Execute(sql)
-        Return If(rs.EOF, Nothing, rs.Fields(0).Value)
-    End Function
 
     Private Shared Function Entidade() As Long
         Return CLng(Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.TBL_ENTIDADES"))
@@ -82,8 +38,7 @@ Public Class RelatoriosTests
 
     ''' <summary>Clicks an entry of the main screen's menu and returns the screen it opened (by its name).</summary>
     Private Shared Function Menu(entrada As String, tela As String) As Form
-        Dim p = Principal()
-        CType(p.GetType().GetProperty(entrada, Oculto).GetValue(p), ToolStripMenuItem).PerformClick()
+        Item(entrada).PerformClick()
         Application.DoEvents()
         Return Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = tela)
     End Function

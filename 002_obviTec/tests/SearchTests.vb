@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Reflection
 
 ''' <summary>
 ''' The search screens (frm_Pesq*), opened by their real callers: a search lists the view's rows, a filter narrows
@@ -9,78 +8,43 @@ Imports System.Reflection
 ''' </summary>
 Public Class SearchTests
 
-    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
-
-    Private Shared Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
-        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
-    End Function
-
-    Private Shared Function Padrao(Of T As Form)() As T
-        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
-        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
-    End Function
-
-    Private Shared Function Campo(f As Form, nome As String) As Control
-        Return f.Controls.Find(nome, True)(0)
-    End Function
-
-    Private Shared Function Valor(sql As String) As Object
-        Dim rs = ConexaoBd.CnBanco.Execute(sql)
-        Return If(rs.EOF, Nothing, rs.Fields(0).Value)
-    End Function
-
     Private Shared Function Linhas(p As Form) As List(Of DataGridViewRow)
         Return CType(Campo(p, "dgv_Pesquisa"), DataGridView).Rows.Cast(Of DataGridViewRow).ToList()
     End Function
 
     ''' <summary>Field and method chosen, text typed and Enter pressed, as a user searches.</summary>
-    Private Shared Function Pesquisar(p As Form, campo As Integer, metodo As Integer, texto As String) As List(Of DataGridViewRow)
-        CType(SearchTests.Campo(p, "cmb_Campos"), ComboBox).SelectedIndex = campo
-        CType(SearchTests.Campo(p, "cmb_Metodo"), ComboBox).SelectedIndex = metodo
-        SearchTests.Campo(p, "txt_Texto").Text = texto
+    Private Shared Function Pesquisar(p As Form, coluna As Integer, metodo As Integer, texto As String) As List(Of DataGridViewRow)
+        CType(Campo(p, "cmb_Campos"), ComboBox).SelectedIndex = coluna
+        CType(Campo(p, "cmb_Metodo"), ComboBox).SelectedIndex = metodo
+        Campo(p, "txt_Texto").Text = texto
         Chamar(p, "txt_Texto_KeyDown", p, New KeyEventArgs(Keys.Enter))
         Return Linhas(p)
     End Function
 
     ''' <summary>Enter on the grid's current row.</summary>
-    Private Shared Sub Escolher(p As Form, linha As DataGridViewRow)
+    Private Shared Sub Escolher_Linha(p As Form, linha As DataGridViewRow)
         Dim grade = CType(Campo(p, "dgv_Pesquisa"), DataGridView)
         grade.CurrentCell = linha.Cells(0)
         Chamar(p, "dgv_Pesquisa_KeyDown", grade, New KeyEventArgs(Keys.Enter))
         If p.Visible Then p.Close()
     End Sub
 
-    ''' <summary>What a user does on a search screen once it is open: posted, so it runs from the screen's own message
-    ''' loop after its Shown, and the message boxes it raises are answered like any other.</summary>
-    Private Shared Sub Ao_Abrir(nome As String, acao As Action(Of Form))
-        Dialogos.Quando(nome, Sub(p) p.BeginInvoke(New MethodInvoker(Sub() acao(p))))
-    End Sub
-
-    ''' <summary>The program started and logged in as Dialogos starts it, with the search hand-over globals cleared.</summary>
-    Private Shared Sub Iniciar()
-        Dialogos.Iniciar()
-        Padrao(Of frm_Principal)()
-        Variaveis.frm_Nome = "" : Variaveis.frm_Chamou = "" : Variaveis.Codigo_Pesquisado = 0
-        Variaveis.Codigo_Campo = 0 : Variaveis.X_Metodo = 0
-    End Sub
-
     <Fact>
     Public Sub Safra_pesquisada_filtrada_e_escolhida_volta_ao_relatorio()
-        Iniciar()
+        Entrar()
         ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_SAFRAS (DS_SAFRA) VALUES ('PESQ SOJA 2031/2032'), ('PESQ MILHO 2031/2032')")
         Try
             Dim todas = CInt(Valor("SELECT COUNT(*) FROM DBO.SEL_CEREAIS_SAFRAS WHERE CD_SAFRA > 0"))
             Dim soja = Valor("SELECT CD_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE DS_SAFRA = 'PESQ SOJA 2031/2032'")
             Dim vistas As New List(Of Integer)
-            Ao_Abrir("frm_PesqCereais_Safras", Sub(p)
+            Dialogos.Quando("frm_PesqCereais_Safras", Sub(p)
                 ' blank text lists every harvest
                 vistas.Add(Pesquisar(p, 1, 0, "").Count)
                 ' "CONTENDO" narrows to the names holding the text
                 vistas.Add(Pesquisar(p, 1, 1, "SOJA 2031").Count)
                 ' a code is matched exactly
                 vistas.Add(Pesquisar(p, 0, 0, CStr(soja)).Count)
-                Escolher(p, Linhas(p)(0))
+                Escolher_Linha(p, Linhas(p)(0))
             End Sub)
             Dim relatorio = Padrao(Of frm_Rel_Agricola)()
             Chamar(relatorio, "btn_Safra_Click", relatorio, EventArgs.Empty)
@@ -94,10 +58,10 @@ Public Class SearchTests
 
     <Fact>
     Public Sub Nada_encontrado_avisa_e_a_pesquisa_fica_aberta()
-        Iniciar()
+        Entrar()
         Dim avisos = 0, linhas = -1
         Dim aberta = False
-        Ao_Abrir("frm_PesqCereais_Safras", Sub(p)
+        Dialogos.Quando("frm_PesqCereais_Safras", Sub(p)
             Dim antes = Dialogos.Mensagens.Count
             linhas = Pesquisar(p, 1, 0, "NAO EXISTE NENHUMA").Count
             avisos = Dialogos.Mensagens.Count - antes
@@ -118,40 +82,35 @@ Public Class SearchTests
 
     <Fact>
     Public Sub Cadastro_de_safras_localiza_a_safra_escolhida()
-        Iniciar()
+        Dim f = Abrir(Of frm_Cereais_Safras)()
         ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_SAFRAS (DS_SAFRA) VALUES ('PESQ TRIGO 2033')")
-        Dim f = Padrao(Of frm_Cereais_Safras)()
         Try
             Dim codigo = CLng(Valor("SELECT CD_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE DS_SAFRA = 'PESQ TRIGO 2033'"))
-            f.Show()
-            Application.DoEvents()
-            Ao_Abrir("frm_PesqCereais_Safras", Sub(p)
-                Escolher(p, Pesquisar(p, 1, 0, "PESQ TRIGO").Single())
+            Dialogos.Quando("frm_PesqCereais_Safras", Sub(p)
+                Escolher_Linha(p, Pesquisar(p, 1, 0, "PESQ TRIGO").Single())
             End Sub)
             Dialogos.Responder(DialogResult.No)
-            Chamar(f, "frm_Cereais_Safras_KeyDown", f, New KeyEventArgs(CType(Variaveis.Cd_Pesquisar, Keys)))
+            Tecla(f, Variaveis.Cd_Pesquisar)
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal("PESQ TRIGO 2033", Campo(f, "txt_Safra").Text)
         Finally
-            Dialogos.Responder(DialogResult.No)
-            f.Close()
-            Application.DoEvents()
+            Fechar(f)
             ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_SAFRAS WHERE DS_SAFRA LIKE 'PESQ %'")
         End Try
     End Sub
 
     <Fact>
     Public Sub Fabricante_da_aeronave_so_lista_fornecedores()
-        Iniciar()
+        Entrar()
         ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_ENTIDADES (DS_ENTIDADE, X_FORNECEDOR, X_ATIVO) VALUES ('PESQ FORNECEDOR AGRICOLA', 1, 1)")
         Try
             Dim fornecedores = CInt(Valor("SELECT COUNT(*) FROM DBO.SEL_ENTIDADES WHERE CD_ENTIDADE > 0 AND X_FORNECEDOR = 1"))
             Dim escolhido As Object = Nothing
             Dim listadas As List(Of DataGridViewRow) = Nothing
-            Ao_Abrir("frm_PesqEntidades", Sub(p)
+            Dialogos.Quando("frm_PesqEntidades", Sub(p)
                 listadas = Pesquisar(p, 1, 0, "")
                 escolhido = listadas(0).Cells("CD_ENTIDADE").Value
-                Escolher(p, listadas(0))
+                Escolher_Linha(p, listadas(0))
             End Sub)
             Dim aeronave = Padrao(Of frm_Aviacao_Aeronave)()
             Chamar(aeronave, "btn_Fabricante_Click", aeronave, EventArgs.Empty)
@@ -166,28 +125,29 @@ Public Class SearchTests
 
     <Fact>
     Public Sub Subgrupos_escolhidos_juntos_voltam_separados_por_ponto_e_virgula()
-        Iniciar()
+        Entrar()
         Dim codigos As String = ""
-        Ao_Abrir("frm_PesqMateriais_SubGrupo", Sub(p)
+        Dialogos.Quando("frm_PesqMateriais_SubGrupo", Sub(p)
             Dim linhas = Pesquisar(p, 1, 0, "")
             linhas(0).Selected = True
             linhas(1).Selected = True
             codigos = linhas(0).Cells("CD_SUBGRUPO").Value & ";" & linhas(1).Cells("CD_SUBGRUPO").Value
             Chamar(p, "btn_MultiSelecao_Click", p, EventArgs.Empty)
         End Sub)
-        Dim relatorio = New frmRelatorioContrato()
-        Chamar(relatorio, "btnSubGrupo_Click", relatorio, EventArgs.Empty)
-        Assert.Equal(codigos, Campo(relatorio, "txtSubGrupo").Text)
-        Assert.Equal("[MULTI SELEÇÃO]", Campo(relatorio, "lblSubGrupo").Text)
+        Using relatorio As New frmRelatorioContrato()
+            Chamar(relatorio, "btnSubGrupo_Click", relatorio, EventArgs.Empty)
+            Assert.Equal(codigos, Campo(relatorio, "txtSubGrupo").Text)
+            Assert.Equal("[MULTI SELEÇÃO]", Campo(relatorio, "lblSubGrupo").Text)
+        End Using
     End Sub
 
     <Fact>
     Public Sub Cidade_digitada_pelo_nome_abre_a_pesquisa_ja_filtrada()
-        Iniciar()
+        Entrar()
         Dim nomes As List(Of String) = Nothing
         Dim escolhida As Object = Nothing
         Dim tentativas = 0
-        Ao_Abrir("frm_PesqCidade", Sub(p)
+        Dialogos.Quando("frm_PesqCidade", Sub(p)
             ' the screen searches the typed name while it opens: the list is read once that search is done
             Dim espera As New Timer With {.Interval = 100}
             AddHandler espera.Tick, Sub()
@@ -195,7 +155,7 @@ Public Class SearchTests
                                         If Linhas(p).Count = 0 AndAlso tentativas < 50 Then Return
                                         espera.Stop()
                                         nomes = Linhas(p).Select(Function(l) CStr(l.Cells("DS_CIDADE").Value)).ToList()
-                                        If nomes.Count > 0 Then escolhida = Linhas(p)(0).Cells("CD_CIDADE").Value : Escolher(p, Linhas(p)(0)) Else p.Close()
+                                        If nomes.Count > 0 Then escolhida = Linhas(p)(0).Cells("CD_CIDADE").Value : Escolher_Linha(p, Linhas(p)(0)) Else p.Close()
                                     End Sub
             espera.Start()
         End Sub)

@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -51,6 +52,8 @@ Public Module Dialogos
     Private Sub Relogio_Tick(sender As Object, e As EventArgs) Handles Relogio.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Modal OrElse Tratados.Contains(f) OrElse Not f.Visible Then Continue For
+            ' Mono may tick while it maps the window, before the form's Shown (where the search screens read who called them).
+            If Equals(GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), False) Then Continue For
             Dim texto = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If texto IsNot Nothing Then
                 ' Mono makes a message box's buttons when it first paints it.
@@ -70,6 +73,121 @@ Public Module Dialogos
                 f.Close()
             End If
         Next
+    End Sub
+
+End Module
+
+''' <summary>
+''' What the tests do on the program's screens as a user would, shared by every test file. Controls and handlers are
+''' Friend/Private in the screens, so they are reached by name.
+''' </summary>
+Public Module Telas
+
+    Private Const Oculto As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase
+
+    Public Function Chamar(f As Object, nome As String, ParamArray args() As Object) As Object
+        Return f.GetType().GetMethod(nome, Oculto).Invoke(f, args)
+    End Function
+
+    ''' <summary>The program's default instance of a form (My.Forms), which the search screens write into.</summary>
+    Public Function Padrao(Of T As Form)() As T
+        Dim meuProjeto = GetType(frm_Principal).Assembly.GetType("obviTec.My.MyProject")
+        Dim formularios = meuProjeto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
+    End Function
+
+    Public Function Campo(f As Form, nome As String) As Control
+        Return f.Controls.Find(nome, True)(0)
+    End Function
+
+    ''' <summary>First column of the first row (Nothing when no row or NULL).</summary>
+    Public Function Valor(sql As String) As Object
+        Dim rs = ConexaoBd.CnBanco.Execute(sql)
+        Return If(rs.EOF OrElse IsDBNull(rs.Fields(0).Value), Nothing, rs.Fields(0).Value)
+    End Function
+
+    Public Function Provedor() As ErrorProvider
+        Return CType(GetType(frm_Principal).GetProperty("ErrorProvider", Oculto).GetValue(Padrao(Of frm_Principal)()), ErrorProvider)
+    End Function
+
+    Public Function Erro(f As Form, nome As String) As String
+        Return Provedor().GetError(Campo(f, nome))
+    End Function
+
+    ''' <summary>An entry of the main window's menus or toolbars.</summary>
+    Public Function Item(nome As String) As ToolStripItem
+        Return CType(GetType(frm_Principal).GetProperty(nome, Oculto).GetValue(Padrao(Of frm_Principal)()), ToolStripItem)
+    End Function
+
+    ''' <summary>Presses one of the user's keys on the screen (its KeyDown handler, where the toolbar buttons lead).</summary>
+    Public Sub Tecla(f As Form, tecla As Integer)
+        Chamar(f, f.GetType().Name & "_KeyDown", f, New KeyEventArgs(CType(tecla, Keys)))
+    End Sub
+
+    ''' <summary>Types into a field and leaves it (its Validating handler); returns whether the field let focus go.</summary>
+    Public Function Digitar(f As Form, nome As String, texto As Object, Optional validacao As String = Nothing) As Boolean
+        Variaveis.txt_DescCampo = ""
+        Campo(f, nome).Text = CStr(texto)
+        Dim e As New CancelEventArgs
+        Chamar(f, If(validacao, nome & "_Validating"), f, e)
+        Return Not e.Cancel
+    End Function
+
+    ''' <summary>
+    ''' The program started as a Brazilian user starts it: conexao.xml for localhost, the main window shown (its login
+    ''' answered by Dialogos with the seed user), the seed's company and branch picked, no search hand-over pending.
+    ''' </summary>
+    Public Function Entrar() As frm_Principal
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.GetCultureInfo("pt-BR")
+        Dim arquivo = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conexao.xml")
+        If Not IO.File.Exists(arquivo) Then
+            IO.File.WriteAllText(arquivo, "<?xml version=""1.0"" encoding=""utf-8""?><config><conection_obvitec><ip>localhost</ip><bd>obvitec</bd><user>obvitec</user><password>" &
+                                 New Cryptografia().clsCrypto("obvitec", True) & "</password></conection_obvitec><extras><dir_atualizador></dir_atualizador></extras></config>")
+        End If
+        Dialogos.Iniciar()
+        Dim principal = Padrao(Of frm_Principal)()
+        If Not principal.Visible Then principal.Show()
+        Application.DoEvents()
+        Variaveis.Codigo_Empresa = 1 : Variaveis.Codigo_Filial = 1
+        Variaveis.frm_Nome = "" : Variaveis.frm_Chamou = "" : Variaveis.Codigo_Pesquisado = 0
+        Variaveis.Codigo_Campo = 0 : Variaveis.X_Metodo = 0
+        Return principal
+    End Function
+
+    ''' <summary>Opens the screen as the menu does: a new default instance, so nothing an earlier test left in one carries over.</summary>
+    Public Function Abrir(Of T As Form)() As T
+        Entrar()
+        Padrao(Of T)().Dispose()
+        Dim f = Padrao(Of T)()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Closes a screen, answering No to its "not saved" question; the next test gets a new one.</summary>
+    Public Sub Fechar(f As Form)
+        Dialogos.Responder(DialogResult.No)
+        f.Close()
+        Application.DoEvents()
+        If Not f.IsDisposed Then f.Dispose()
+        Provedor().Clear()
+    End Sub
+
+    ''' <summary>A search screen answered as a user would: the code searched and its row chosen.</summary>
+    Public Sub Escolher(p As Form, codigo As Object)
+        CType(Campo(p, "cmb_Campos"), ComboBox).SelectedIndex = 0
+        Campo(p, "txt_Texto").Text = CStr(codigo)
+        Chamar(p, "Pesquisar")
+        Chamar(p, "Selecionar")
+        If p.Visible Then p.Close()
+    End Sub
+
+    ''' <summary>The search key on the screen ("Salvar Registro?" answered No); the search screen finds and returns the code.</summary>
+    Public Sub Localizar(f As Form, pesquisa As String, codigo As Object)
+        Dialogos.Quando(pesquisa, Sub(p) Escolher(p, codigo))
+        Dialogos.Responder(DialogResult.No)
+        Tecla(f, Variaveis.Cd_Pesquisar)
+        Dialogos.Iniciar()
     End Sub
 
 End Module
