@@ -1,7 +1,6 @@
 Imports ADODB
 Imports cp = CrystalDecisions.CrystalReports.Engine
 Imports Mivorio.Empresarial.Entities
-Imports obviTec.UtilitariosRelatorio
 
 Partial Public Class frm_Rel_Agricola
     Inherits System.Windows.Forms.Form
