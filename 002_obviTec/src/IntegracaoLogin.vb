@@ -70,6 +70,8 @@ Public Class IntegracaoLogin
     Private Sub CriarConexaoBancoLegado()
 
         ConexaoBd.CnBanco = If(IsNothing(ConexaoBd.CnBanco), New ADODB.ConnectionClass, ConexaoBd.CnBanco)
+        ' frm_Login_Configuracao's Testar Conexão leaves it open; ADO takes a new ConnectionString only while closed.
+        If ConexaoBd.CnBanco.State = ADODB.ObjectStateEnum.adStateOpen Then ConexaoBd.CnBanco.Close()
         ' Both timeouts are 6000 seconds here, against 120 for the history connection.
         ConexaoBd.CnBanco.ConnectionTimeout = 6000
         ConexaoBd.CnBanco.CommandTimeout = 6000

@@ -33,7 +33,8 @@ Namespace Global.Mivorio.Empresarial.DBO
 
         ''' <summary>The ADO/SqlClient-style connection string the calls use (password in clear).</summary>
         Public Shared Function StringConexao() As String
-            Dim entrada = ConfigurationManager.ConnectionStrings("Empresarial")
+            ' Read from the file as IntegracaoLogin saved it: Mono's RefreshSection keeps the section read at start.
+            Dim entrada = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None).ConnectionStrings.ConnectionStrings("Empresarial")
             If entrada IsNot Nothing AndAlso Not String.IsNullOrEmpty(entrada.ConnectionString) Then
                 Dim b As New Common.DbConnectionStringBuilder()
                 b.ConnectionString = entrada.ConnectionString
