@@ -260,6 +260,7 @@ Partial Public Class frm_Erros
             Exit Sub
         End If
 
-        Dispose()
+        ' The repair of the screen the error came from; it closes this dialog once done, and leaves it open on an error.
+        Call Carrega_Vetor_Correcoes(frm_Nome)
     End Sub
 End Class

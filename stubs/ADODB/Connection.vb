@@ -74,7 +74,7 @@ Public Class Connection
     Friend Function Executar(ByVal texto As String, ByVal valores As IList(Of Object), ByRef afetados As Object, ByVal timeout As Integer) As Recordset
         Dim rs As New Recordset()
         Using cmd As NpgsqlCommand = PostgreSql.Comando(NpgsqlConexao, _tr, texto, valores, timeout)
-            Using leitor As NpgsqlDataReader = cmd.ExecuteReader()
+            Using leitor As NpgsqlDataReader = PostgreSql.Ler(cmd)
                 Dim tabela As DataTable = Nothing
                 Do
                     If leitor.FieldCount > 0 AndAlso tabela Is Nothing Then tabela = PostgreSql.Carregar(leitor)

@@ -242,6 +242,18 @@ Public NotInheritable Class PostgreSql
         Return tabela
     End Function
 
+    ''' <summary>Runs the command's query; PostgreSQL's errors for a missing table, view or column are worded as SQL Server
+    ''' words them ("Invalid object name 'X'.", "Invalid column name 'X'."), which the program reads (frm_Erros).</summary>
+    Public Shared Function Ler(ByVal cmd As NpgsqlCommand) As NpgsqlDataReader
+        Try
+            Return cmd.ExecuteReader()
+        Catch ex As PostgresException When ex.SqlState = "42P01" OrElse ex.SqlState = "42703"
+            Dim nome As String = Regex.Match(ex.MessageText, "^\w+ ""?([\w.]+)").Groups(1).Value.ToUpperInvariant()
+            If ex.SqlState = "42P01" Then Throw New InvalidOperationException("Invalid object name '" & nome & "'.", ex)
+            Throw New InvalidOperationException("Invalid column name '" & nome.Substring(nome.LastIndexOf("."c) + 1) & "'.", ex)
+        End Try
+    End Function
+
     ''' <summary>A command on the connection (and its open transaction), T-SQL rewritten, ? markers bound by position.</summary>
     Public Shared Function Comando(ByVal cn As NpgsqlConnection, ByVal tr As NpgsqlTransaction, ByVal tsql As String, ByVal valores As IList(Of Object), Optional ByVal timeoutSegundos As Integer = -1) As NpgsqlCommand
         Dim texto As String = Sql(tsql)

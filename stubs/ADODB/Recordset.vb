@@ -68,7 +68,7 @@ Public Class Recordset
         Dim texto As String = CStr(Me.Source)
         If Options = CommandTypeEnum.adCmdTable OrElse Options = CommandTypeEnum.adCmdTableDirect Then texto = "SELECT * FROM " & texto
         Using cmd As NpgsqlCommand = PostgreSql.Comando(_conexao.NpgsqlConexao, _conexao.Transacao, texto, valores, _conexao.CommandTimeout)
-            Using leitor As NpgsqlDataReader = cmd.ExecuteReader()
+            Using leitor As NpgsqlDataReader = PostgreSql.Ler(cmd)
                 ' A statement that returns no rows runs and leaves the Recordset closed, as in ADO.
                 If leitor.FieldCount > 0 Then Carregado(_conexao, texto, PostgreSql.Carregar(leitor), Me.LockType)
             End Using
