@@ -98,3 +98,24 @@ CREATE TABLE dbo.tbl_usuarios_permissoes (
     x_excluir     integer DEFAULT 0,
     PRIMARY KEY (cd_codusuario, cd_formulario)
 );
+
+-- The e-mails sent from frm_Email (one row for the whole recipient text) and their attached files.
+CREATE TABLE dbo.tbl_email_enviado (
+    cd_email              serial PRIMARY KEY,
+    ds_assunto            varchar(200),
+    ds_email_destinatario varchar(1000),
+    ds_email_remetente    varchar(150),
+    ds_mensagem           text,
+    x_enviado_sucesso     integer DEFAULT 0,
+    cd_usuario            integer,
+    cd_usuarioat          integer,
+    dt_cadastro           timestamp(3) DEFAULT LOCALTIMESTAMP(3)
+);
+
+CREATE TABLE dbo.tbl_email_enviado_anexo (
+    cd_email        integer NOT NULL REFERENCES dbo.tbl_email_enviado (cd_email),
+    cd_item         integer NOT NULL,
+    ds_nome_arquivo varchar(100),
+    im_anexo        bytea,
+    PRIMARY KEY (cd_email, cd_item)
+);

@@ -1,7 +1,8 @@
 -- Start: the first user (login ADMIN, password admin), its keys and the system defaults. The licence row is
 -- empty: no licence key of any kind.
-INSERT INTO dbo.tbl_usuarios (cd_codusuario, ds_login, ds_nome, ds_senha, ds_email, x_ativo, x_administrador, cd_usuario, cd_usuarioat)
-VALUES (1, 'ADMIN', 'ADMINISTRADOR', 'B483051F310752918C5AA31B767B0653', 'admin@localhost', 1, 1, 1, 1);
+-- Its e-mail goes to an SMTP server on this machine (the local sink of the README, port 8025).
+INSERT INTO dbo.tbl_usuarios (cd_codusuario, ds_login, ds_nome, ds_senha, ds_email, x_ativo, x_administrador, ds_smtp, nr_porta, x_ssl, cd_usuario, cd_usuarioat)
+VALUES (1, 'ADMIN', 'ADMINISTRADOR', 'B483051F310752918C5AA31B767B0653', 'admin@localhost', 1, 1, 'localhost', 8025, 0, 1, 1);
 SELECT setval(pg_get_serial_sequence('dbo.tbl_usuarios', 'cd_codusuario'), (SELECT max(cd_codusuario) FROM dbo.tbl_usuarios));
 
 -- F2 novo, F3 editar, F4 excluir, F6 pesquisar, F7 imprimir, F8 salvar, F9 cancelar, F1 ajuda, F11 informação,

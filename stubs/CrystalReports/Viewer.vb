@@ -25,6 +25,19 @@ Namespace Global.CrystalDecisions.Windows.Forms
             Controls.Add(_texto)
         End Sub
 
+        ''' <summary>The program docks the viewer (Fill) after its tool strips; in front of them it fills the space they leave.</summary>
+        Protected Overrides Sub OnParentChanged(e As EventArgs)
+            MyBase.OnParentChanged(e)
+            If Parent IsNot Nothing Then BringToFront()
+        End Sub
+
+        ''' <summary>The text fills the viewer, so it offers the viewer's context menu (the program's) instead of its own.</summary>
+        Protected Overrides Sub OnContextMenuStripChanged(e As EventArgs)
+            MyBase.OnContextMenuStripChanged(e)
+            _texto.ContextMenu = Nothing ' Mono's text box menu (Copy, Paste...) comes ahead of a strip
+            _texto.ContextMenuStrip = ContextMenuStrip
+        End Sub
+
         Public Property ActiveViewIndex As Integer
         Public Property DisplayStatusBar As Boolean
         Public Property DisplayToolbar As Boolean
