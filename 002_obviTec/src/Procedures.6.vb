@@ -291,7 +291,7 @@ Partial Module Procedures
     ''' <summary>
     ''' The control that has the focus, looked for through nested containers.
     ''' </summary>
-    Private Function Controle_Ativo(ByVal Formulario As Control) As Control
+    Friend Function Controle_Ativo(ByVal Formulario As Control) As Control
         Dim Ativo As Control = TryCast(Formulario, ContainerControl)?.ActiveControl
         While TypeOf Ativo Is ContainerControl AndAlso CType(Ativo, ContainerControl).ActiveControl IsNot Nothing
             Ativo = CType(Ativo, ContainerControl).ActiveControl

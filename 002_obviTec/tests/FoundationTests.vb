@@ -228,4 +228,22 @@ Public Class FoundationTests
         Assert.Equal("224/3658792", Funcoes.Mascara_IE("RS", "2243658792"))
     End Sub
 
+    ''' <summary>The toolbar buttons send the user's keys (SendKeys): a click does what the key does on the screen.</summary>
+    <Fact>
+    Public Sub Botoes_da_barra_fazem_o_que_a_tecla_do_usuario_faz()
+        Dim f = Abrir(Of frm_Cereais_Safras)()
+        Try
+            Dim clicar = Sub(nome As String)
+                             CType(f.GetType().GetProperty(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), ToolStripButton).PerformClick()
+                             Application.DoEvents()
+                         End Sub
+            clicar("btn_Novo")
+            Campo(f, "txt_Safra").Text = "SAFRA PELA BARRA"
+            clicar("btn_Salvar")
+            Assert.Equal("SAFRA PELA BARRA", Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & CLng(Campo(f, "lbl_Cod").Text)))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
 End Class
