@@ -185,4 +185,63 @@ Public Class RelatoriosTests
         End Try
     End Sub
 
+    ''' <summary>One message received as an SMTP server on this machine would take it (the user's server for the test).</summary>
+    Private Shared Function Receber(servidor As Net.Sockets.TcpListener) As String
+        Using cliente = servidor.AcceptTcpClient(), fluxo = cliente.GetStream(), leitor As New IO.StreamReader(fluxo), escritor As New IO.StreamWriter(fluxo) With {.AutoFlush = True, .NewLine = vbCrLf}
+            Dim mensagem As New Text.StringBuilder, dados As Boolean
+            escritor.WriteLine("220 localhost")
+            Do
+                Dim linha = leitor.ReadLine()
+                If linha Is Nothing OrElse (Not dados AndAlso linha.StartsWith("QUIT")) Then Exit Do
+                If dados AndAlso linha <> "." Then
+                    mensagem.AppendLine(linha)
+                Else
+                    escritor.WriteLine(If(linha.StartsWith("DATA"), "354 Fim com .", "250 OK"))
+                    dados = linha.StartsWith("DATA")
+                End If
+            Loop
+            Return mensagem.ToString()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A report e-mailed from its window (the menu its viewer offers, Enviar Relatório por Email) reaches the user's
+    ''' SMTP server with the report attached, and the e-mail is recorded with its attachment.
+    ''' </summary>
+    <Fact>
+    Public Sub Relatorio_enviado_por_email_chega_ao_servidor_SMTP_com_o_relatorio_anexado()
+        Dim servidor As New Net.Sockets.TcpListener(Net.Dns.GetHostAddresses("localhost").First(Function(a) a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork), 0)
+        servidor.Start()
+        Dim porta = Valor("SELECT NR_PORTA FROM DBO.TBL_USUARIOS WHERE CD_CODUSUARIO = 1")
+        ConexaoBd.CnBanco.Execute("UPDATE DBO.TBL_USUARIOS SET NR_PORTA = " & CType(servidor.LocalEndpoint, Net.IPEndPoint).Port & " WHERE CD_CODUSUARIO = 1")
+        Limpar()
+        ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.SRE_CEREAIS_EXTRATO_PRODUTOR (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES (990061, {Entidade()}, 1, 2, CURRENT_DATE)")
+        Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
+        Try
+            Datas(f, Date.Today, Date.Today)
+            Dim relatorio = Executar(f)
+            Dim recebido = Task.Run(Function() Receber(servidor))
+            Dialogos.Quando("frm_Email", Sub(m)
+                                             Campo(m, "txt_Destinatario").Text = "cliente@localhost"
+                                             Campo(m, "txt_Assunto").Text = "Diário de pesagem"
+                                             Campo(m, "txt_Mensagem").Text = "Segue o relatório."
+                                             CType(Campo(m, "btn_Enviar"), Button).PerformClick()
+                                             CType(Campo(m, "btn_Cancelar"), Button).PerformClick()
+                                         End Sub)
+
+            Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().Last().Viewer.ContextMenuStrip.Items("mnu_Relatorios_Email").PerformClick()
+
+            Assert.True(recebido.Wait(10000))
+            Dim anexo = Text.RegularExpressions.Regex.Match(recebido.Result, "filename=Relatorio\.pdf\r?\n\r?\n([A-Za-z0-9+/=\r\n]+)").Groups(1).Value
+            Assert.Contains(relatorio.RecordSelectionFormula, Text.Encoding.UTF8.GetString(Convert.FromBase64String(anexo)))
+            Assert.Contains("E-mail Enviado com Sucesso!", Dialogos.Mensagens)
+            Assert.Equal("Relatorio.pdf", Valor("SELECT DS_NOME_ARQUIVO FROM DBO.TBL_EMAIL_ENVIADO_ANEXO WHERE CD_EMAIL = (SELECT MAX(CD_EMAIL) FROM DBO.TBL_EMAIL_ENVIADO WHERE X_ENVIADO_SUCESSO = 1)"))
+        Finally
+            servidor.Stop()
+            ConexaoBd.CnBanco.Execute("UPDATE DBO.TBL_USUARIOS SET NR_PORTA = " & CStr(If(porta, "NULL")) & " WHERE CD_CODUSUARIO = 1")
+            Limpar()
+            f.Close()
+        End Try
+    End Sub
+
 End Class
