@@ -27,7 +27,7 @@ Partial Module Procedures
 
             Dim Frm_Erro As New frm_Erros
             Frm_Erro.txt_Erro.Text = Mensagem & If(Trim(Formulario) <> "", vbNewLine & "Formulário: " & Formulario, "")
-            Frm_Erro.ShowDialog()
+            Call Mostrar_Dialogo(Frm_Erro)
 
             If Not Frm_Erro.IsDisposed Then Frm_Erro.Dispose()
 
@@ -64,6 +64,7 @@ Partial Module Procedures
             Form_Filho.MdiParent = Form_Pai
             Form_Filho.AutoScroll = True
             Form_Filho.KeyPreview = True
+            Call Prepara_Tela(Form_Filho)
             Form_Filho.Show()
 
             If Form_Filho.WindowState = FormWindowState.Minimized Then
@@ -150,11 +151,30 @@ Partial Module Procedures
             Formulario.KeyPreview = True
             Formulario.StartPosition = FormStartPosition.CenterScreen
             Formulario.ShowInTaskbar = False
-            Formulario.ShowDialog()
+            Call Mostrar_Dialogo(Formulario)
 
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows Formulario modal. On Mono the windows a modal dialog disables come back only when it
+    ''' closes; one that ends itself with Me.Dispose() (frm_Erros, frm_Email) left every window of
+    ''' the program disabled, so they are enabled again here.
+    ''' </summary>
+    Private Sub Mostrar_Dialogo(ByVal Formulario As Form)
+
+        Dim Janelas As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(Janela) Janela IsNot Formulario AndAlso Janela.Enabled).ToList()
+
+        Formulario.ShowDialog()
+
+        If Formulario.IsDisposed Then
+            For Each Janela As Form In Janelas
+                If Not Janela.IsDisposed Then Janela.Enabled = True
+            Next
+        End If
 
     End Sub
 
@@ -220,17 +240,69 @@ Partial Module Procedures
 
     ''' <summary>
     ''' Sets a screen up the same way for every screen: its shortcut keys reach the form first
-    ''' (KeyPreview), and a child of frm_Principal carries the program's icon.
+    ''' (KeyPreview), a child of frm_Principal carries the program's icon, and Prepara_Tela.
     ''' </summary>
     Public Sub Carrega_Configuracoes_Formulario(ByVal Formulario As Form)
 
         Try
             Formulario.KeyPreview = True
             If Formulario.IsMdiChild Then Formulario.Icon = Formulario.MdiParent.Icon
+            Call Prepara_Tela(Formulario)
 
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, Formulario.Name)
         End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' What every screen needs on Mono. Its grids' rows are made tall enough for their font: Mono
+    ''' draws a cell's text only when a whole line fits in the row less 5 pixels, and the screens'
+    ''' rows of 16 pixels (RowTemplate.Height) are too short for the font that stands in for
+    ''' Tahoma here, so they showed no text. And when a dialog or message box it opened closes,
+    ''' Mono enables the screen again but gives the keyboard to none: the field that had the focus
+    ''' takes it back.
+    ''' </summary>
+    Private Sub Prepara_Tela(ByVal Formulario As Form)
+
+        For Each Grade As DataGridView In Grades(Formulario)
+            Dim Fonte As Font = If(Grade.RowsDefaultCellStyle.Font, If(Grade.DefaultCellStyle.Font, Grade.Font))
+            Grade.RowTemplate.Height = Math.Max(Grade.RowTemplate.Height, Fonte.Height + 5)
+        Next
+
+        RemoveHandler Formulario.EnabledChanged, AddressOf Devolve_Foco
+        AddHandler Formulario.EnabledChanged, AddressOf Devolve_Foco
+
+    End Sub
+
+    Private Iterator Function Grades(ByVal Container As Control) As IEnumerable(Of DataGridView)
+        For Each Controle As Control In Container.Controls
+            If TypeOf Controle Is DataGridView Then Yield CType(Controle, DataGridView)
+            For Each Grade As DataGridView In Grades(Controle)
+                Yield Grade
+            Next
+        Next
+    End Function
+
+    ''' <summary>
+    ''' The screen is enabled again after a dialog: once the dialog is gone, its field takes the
+    ''' focus back, unless another dialog is still open over it or, for a child of frm_Principal,
+    ''' another child is the active one.
+    ''' </summary>
+    Private Sub Devolve_Foco(ByVal sender As Object, ByVal e As EventArgs)
+
+        Dim Formulario As Form = CType(sender, Form)
+        If Not Formulario.Enabled OrElse Not Formulario.IsHandleCreated Then Exit Sub
+
+        Formulario.BeginInvoke(New MethodInvoker(
+            Sub()
+                If Formulario.IsDisposed OrElse Not Formulario.Enabled OrElse Not Formulario.Visible Then Exit Sub
+                If Application.OpenForms.Cast(Of Form)().Any(Function(Janela) Janela IsNot Formulario AndAlso Janela.Modal AndAlso Janela.Visible) Then Exit Sub
+                If Formulario.IsMdiChild AndAlso Formulario.MdiParent.ActiveMdiChild IsNot Formulario Then Exit Sub
+
+                Dim Ativo As Control = Controle_Ativo(Formulario)
+                If Ativo Is Nothing OrElse Not Ativo.Focus() Then Formulario.Focus()
+            End Sub))
 
     End Sub
 

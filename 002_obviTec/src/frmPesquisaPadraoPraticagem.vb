@@ -318,9 +318,9 @@ Public Class frmPesquisaPadraoPraticagem
                 Codigos_Pesquisados = Convert.ToString(Codigo_Pesquisado)
             End If
 
-            ' The flag is set before Dispose so the caller can read it once the form is gone.
+            ' The flag is set before Close so the caller can read it once the form is gone.
             SelecionouRegistroPesquisa = True
-            Me.Dispose()
+            Me.Close()
 
         Catch ex As Exception
             Trata_Erros(String.Format("{0}{1}Natureza do Evento: {2}", ex.Message, vbNewLine, System.Reflection.MethodBase.GetCurrentMethod().Name), Me.Name)
