@@ -115,9 +115,9 @@ Public Module Funcoes
     End Function
 
     ''' <summary>
-    ''' Checks a typed date and writes it back as dd/MM/yyyy. Takes the digits alone ("14122026",
-    ''' "141226") or with separators ("14/12/2026", "1/2/26"). A text that is no date shows "Data
-    ''' Inválida!" and returns False, leaving the text as typed.
+    ''' Checks a typed date and writes it back as dd/MM/yyyy, clearing the field's error mark. Takes
+    ''' the digits alone ("14122026", "141226") or with separators ("14/12/2026", "1/2/26"). A text
+    ''' that is no date shows "Data Inválida!" and returns False, leaving the text as typed.
     ''' </summary>
     Public Function Format_Data(ByVal Campo As Control, ByVal Texto As String) As Boolean
 
@@ -126,6 +126,7 @@ Public Module Funcoes
 
         If DateTime.TryParseExact(Trim(Texto), Formatos, CultureInfo.GetCultureInfo("pt-BR"), DateTimeStyles.None, Data) Then
             Campo.Text = Data.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
+            Call Provider_Erro(frm_Principal.ErrorProvider, Campo, "")
             Return True
         End If
 
@@ -135,9 +136,9 @@ Public Module Funcoes
     End Function
 
     ''' <summary>
-    ''' Checks a typed time of day and writes it back as HH:mm (HH:mm:ss when seconds were typed).
-    ''' Takes "930", "0930", "9:30", "093015", "09:30:15". Anything else shows "Hora Inválida!" and
-    ''' returns False.
+    ''' Checks a typed time of day and writes it back as HH:mm (HH:mm:ss when seconds were typed),
+    ''' clearing the field's error mark. Takes "930", "0930", "9:30", "093015", "09:30:15". Anything
+    ''' else shows "Hora Inválida!" and returns False.
     ''' </summary>
     Public Function Format_Hora(ByVal Campo As Control, ByVal Texto As String) As Boolean
 
@@ -150,6 +151,7 @@ Public Module Funcoes
 
         If DateTime.TryParseExact(Texto, Formatos, CultureInfo.InvariantCulture, DateTimeStyles.NoCurrentDateDefault, Hora) Then
             Campo.Text = Hora.ToString(If(Len(Replace(Texto, ":", "")) > 4, "HH:mm:ss", "HH:mm"), CultureInfo.InvariantCulture)
+            Call Provider_Erro(frm_Principal.ErrorProvider, Campo, "")
             Return True
         End If
 

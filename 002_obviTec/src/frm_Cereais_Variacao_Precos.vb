@@ -1241,6 +1241,7 @@ Public Class frm_Cereais_Variacao_Precos
 
     Private Sub txt_Grau_Validating(sender As Object, e As CancelEventArgs) Handles txt_VlMaximo.Validating
         Call Formata_Campos()
+        If txt_VlMaximo.Text > 0 Then Call Provider_Erro(frm_Principal.ErrorProvider, txt_VlMaximo, "")
     End Sub
 
 #End Region

@@ -36,6 +36,8 @@ Partial Public Class frm_Rel_Agricola
             If IsDate(txt_DtInicial.Text) And IsDate(txt_DtFinal.Text) Then
                 If CDate(txt_DtFinal.Text) < CDate(txt_DtInicial.Text) Then
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_DtInicial, "Data Final inferior a Data Inicial.")
+                Else
+                    Call Provider_Erro(frm_Principal.ErrorProvider, txt_DtInicial, "")
                 End If
             End If
 

@@ -265,6 +265,8 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                 If CDate(Me.txt_DtFinal.Text) < CDate(Me.txt_DtInicial.Text) Then
                     ' The error is attached to the initial date field, not the final one.
                     Provider_Erro(frm_Principal.ErrorProvider,Me.txt_DtInicial, "Data Final Inferior a Data Inicial.")
+                Else
+                    Provider_Erro(frm_Principal.ErrorProvider, Me.txt_DtInicial, "")
                 End If
             End If
 

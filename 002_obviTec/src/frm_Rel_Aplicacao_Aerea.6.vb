@@ -24,6 +24,8 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
             If IsDate(txt_DtInicial.Text) And IsDate(txt_DtFinal.Text) Then 'Se as Datas Preenchidas for validas
                 If CDate(txt_DtFinal.Text) < CDate(txt_DtInicial.Text) Then
                     Provider_Erro(frm_Principal.ErrorProvider, Me.txt_DtInicial, "Data Final inferior a Data Inicial.")
+                Else
+                    Provider_Erro(frm_Principal.ErrorProvider, Me.txt_DtInicial, "")
                 End If
             End If
             ' Both date checks run first, so a single message covers every flagged field before

@@ -56,6 +56,7 @@ Public Class FoundationTests
 
     <Fact>
     Public Sub Format_Data_escreve_a_data_digitada_com_as_barras()
+        Dialogos.Iniciar()
         Using campo As New TextBox
             Assert.True(Funcoes.Format_Data(campo, "14122026"))
             Assert.Equal("14/12/2026", campo.Text)

@@ -1,0 +1,49 @@
+''' <summary>
+''' The rules every screen passes through (Procedures, Funcoes) as a user meets them on Mono, driven through the screens'
+''' own handlers.
+''' </summary>
+Public Class MonoTests
+
+    <Fact>
+    Public Sub Marca_de_erro_some_quando_o_campo_e_corrigido()
+        Entrar()
+        Item("mnu_Pesagem_Relatorios_Diario_Pesagem_Data").PerformClick()
+        Application.DoEvents()
+        Dim relatorio = Application.OpenForms.Cast(Of Form)().Last(Function(t) t.Name = "frm_Rel_Agricola_Diario_Pesagem_Data")
+        Dim aeronave = Abrir(Of frm_Aviacao_Aeronave)()
+        Dim variacao = Abrir(Of frm_Cereais_Variacao_Precos)()
+        Try
+            ' A date (Format_Data), then the period the report refused, mended by its final date.
+            Digitar(relatorio, "txt_DtInicial", "")
+            Assert.Equal("A Data Inicial é Obrigatório.", Erro(relatorio, "txt_DtInicial"))
+            Assert.True(Digitar(relatorio, "txt_DtInicial", "10032090"))
+            Assert.Equal("", Erro(relatorio, "txt_DtInicial"))
+            Assert.True(Digitar(relatorio, "txt_DtFinal", "01032090"))
+            Chamar(relatorio, "btn_Executar_Click", relatorio, EventArgs.Empty)
+            Assert.Equal("Data Final inferior a Data Inicial.", Erro(relatorio, "txt_DtInicial"))
+            Assert.True(Digitar(relatorio, "txt_DtFinal", "31032090"))
+            Chamar(relatorio, "btn_Executar_Click", relatorio, EventArgs.Empty)
+            Assert.Equal("", Erro(relatorio, "txt_DtInicial"))
+
+            ' An hour (Format_Hora).
+            Tecla(aeronave, Variaveis.Cd_Novo)
+            Digitar(aeronave, "txt_Horas_Totais", "")
+            Assert.Equal("O Total de Hora é Obrigatório.", Erro(aeronave, "txt_Horas_Totais"))
+            Assert.True(Digitar(aeronave, "txt_Horas_Totais", "0930"))
+            Assert.Equal("", Erro(aeronave, "txt_Horas_Totais"))
+
+            ' The maximum value of a refused save.
+            Tecla(variacao, Variaveis.Cd_Novo)
+            Digitar(variacao, "txt_VlMaximo", "0", "txt_Grau_Validating")
+            Tecla(variacao, Variaveis.Cd_Salvar)
+            Assert.Equal("Valor Máximo é Obrigatório.", Erro(variacao, "txt_VlMaximo"))
+            Assert.True(Digitar(variacao, "txt_VlMaximo", "150", "txt_Grau_Validating"))
+            Assert.Equal("", Erro(variacao, "txt_VlMaximo"))
+        Finally
+            Fechar(variacao)
+            Fechar(aeronave)
+            Fechar(relatorio)
+        End Try
+    End Sub
+
+End Class
