@@ -46,4 +46,23 @@ Public Class MonoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Janela_de_erro_e_pesquisa_que_se_encerram_com_Dispose_deixam_o_programa_usavel()
+        Dim principal = Entrar()
+        Dim f = Abrir(Of frm_Cereais_Operacoes)()
+        Try
+            Dialogos.Quando("frm_Erros", Sub(e) CType(Campo(e, "btn_OK"), Button).PerformClick())
+            Procedures.Trata_Erros("Falha de teste", f.Name)
+            Assert.True(principal.Enabled AndAlso f.Enabled)
+
+            Dialogos.Quando("frmPesquisaPadraoPraticagem", Sub(p) Escolher(p, 1))
+            Chamar(f, "btn_CME_Click", f, EventArgs.Empty)
+            Assert.Equal("1", Campo(f, "txt_CME").Text)
+            Assert.True(principal.Enabled AndAlso f.Enabled)
+        Finally
+            Fechar(f)
+        End Try
+        Assert.True(f.IsDisposed)
+    End Sub
+
 End Class
