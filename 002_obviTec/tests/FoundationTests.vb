@@ -123,8 +123,7 @@ Public Class FoundationTests
     Public Sub Trata_Erros_mostra_a_mensagem_e_a_tela_de_origem_em_frm_Erros()
         Dim mostrado As String = Nothing
         Dialogos.Iniciar()
-        ' Closed from its title bar: btn_OK disposes the dialog inside its own modal loop, which leaves Mono refusing to
-        ' close any window afterwards.
+        ' Closed from its title bar (MonoTests closes it with btn_OK).
         Dialogos.Quando("frm_Erros", Sub(f)
                                          mostrado = Campo(f, "txt_Erro").Text
                                          f.Close()
