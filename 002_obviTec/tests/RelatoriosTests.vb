@@ -231,7 +231,7 @@ Public Class RelatoriosTests
 
             Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().Last().Viewer.ContextMenuStrip.Items("mnu_Relatorios_Email").PerformClick()
 
-            Assert.True(recebido.Wait(10000))
+            Assert.True(recebido.Wait(10000), String.Join(" | ", Dialogos.Mensagens))
             Dim anexo = Text.RegularExpressions.Regex.Match(recebido.Result, "filename=Relatorio\.pdf\r?\n\r?\n([A-Za-z0-9+/=\r\n]+)").Groups(1).Value
             Assert.Contains(relatorio.RecordSelectionFormula, Text.Encoding.UTF8.GetString(Convert.FromBase64String(anexo)))
             Assert.Contains("E-mail Enviado com Sucesso!", Dialogos.Mensagens)
