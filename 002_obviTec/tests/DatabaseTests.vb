@@ -32,6 +32,7 @@ Public Class DatabaseTests
         Dim arquivo = IO.Path.Combine(PastaPrograma(), "conexao.xml")
         Dim anterior = If(IO.File.Exists(arquivo), IO.File.ReadAllText(arquivo), Nothing)
         Dim nomeAnterior = Variaveis.NomeConexao
+        Dim conexaoAnterior = ConexaoBd.CnBanco.ConnectionString
         Try
             If IO.File.Exists(arquivo) Then IO.File.Delete(arquivo)
             ConexaoBd.CnBanco.Close()
@@ -65,6 +66,9 @@ Public Class DatabaseTests
         Finally
             Variaveis.NomeConexao = nomeAnterior
             If anterior Is Nothing Then IO.File.Delete(arquivo) Else IO.File.WriteAllText(arquivo, anterior)
+            ' The next tests work on the login's database again, not on the one tested here.
+            If ConexaoBd.CnBanco.State = ADODB.ObjectStateEnum.adStateOpen Then ConexaoBd.CnBanco.Close()
+            ConexaoBd.CnBanco.Open(conexaoAnterior)
         End Try
     End Sub
 
