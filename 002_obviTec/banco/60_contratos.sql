@@ -344,6 +344,7 @@ CREATE TABLE dbo.tbl_entidades_veiculos (
     nr_antt_reboque              varchar(20),
     nr_antt_reboque_extra        varchar(20),
     cd_modelo_veiculo            integer,
+    ds_marca_veiculo             varchar(60),
     cd_cidade                    integer,
     cd_cidade_emplacamento       integer,
     ds_motorista                 varchar(100),

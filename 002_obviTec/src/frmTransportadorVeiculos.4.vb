@@ -164,6 +164,8 @@ Partial Public Class frmTransportadorVeiculos
             End If
 
             Type_Cast(Me)
+            ' Type_Cast empties the mileage, weight, value and tare boxes, which the save reads as numbers.
+            Formata_Campos()
 
             Controla_Botoes(1)
 
