@@ -15,6 +15,8 @@ Public Class TransportadorTests
     <Fact>
     Public Sub Transportador_cadastrado_pelo_ticket_volta_ao_ticket()
         Entrar()
+        Const Limpar = "DELETE FROM DBO.TBL_ENTIDADES WHERE DBO.NUMEROS_STRING(NR_CPFCNPJ) = '44555666000181'"
+        ConexaoBd.CnBanco.Execute(Limpar)
         Dim t = Ticket()
         Try
             t.txt_Transportador.Text = ""
@@ -46,6 +48,7 @@ Public Class TransportadorTests
             End Try
         Finally
             Fechar(t)
+            ConexaoBd.CnBanco.Execute(Limpar)
         End Try
     End Sub
 
@@ -104,6 +107,98 @@ Public Class TransportadorTests
             Fechar(t)
             ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_ENTIDADES_VEICULOS WHERE CD_TRANSPORTADOR IN (" & transportador & ", " & outro & ")")
             ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_ENTIDADES WHERE CD_ENTIDADE IN (" & transportador & ", " & outro & ")")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Starts a loopback stand-in of stubs/ (python3) on its port unless one already answers there; the process started is
+    ''' returned to be ended by the caller (Nothing when one was running).
+    ''' </summary>
+    Private Shared Function Servico(script As String, porta As Integer) As Diagnostics.Process
+        Dim escuta = Function()
+                         Try
+                             Using c As New Net.Sockets.TcpClient("127.0.0.1", porta)
+                                 Return True
+                             End Using
+                         Catch
+                             Return False
+                         End Try
+                     End Function
+        If escuta() Then Return Nothing
+        Dim raiz = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".."))
+        Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("python3", IO.Path.Combine(raiz, "stubs", script)) With {.UseShellExecute = False})
+        For i = 1 To 50
+            If escuta() Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return p
+    End Function
+
+    Private Shared Sub Parar(p As Diagnostics.Process)
+        If p IsNot Nothing AndAlso Not p.HasExited Then p.Kill()
+    End Sub
+
+    <Fact>
+    Public Sub Cnpj_consultado_no_servico_preenche_o_transportador()
+        Dim cnpj = Servico("CNPJ/cnpj_local.py", 8096)
+        Dim cep = Servico("ViaCep/viacep_local.py", 8095)
+        Dim f = Abrir(Of frm_Transportador)()
+        Try
+            Campo(f, "txt_NrCNPJ").Text = "11.222.333/0001-81"
+            Dialogos.Quando("frmBuscaCNPJReceitaWS", Sub(p) CType(Campo(p, "btn_Importar"), Button).PerformClick())
+            Chamar(f, "btnReceitaBigData_Click", f, EventArgs.Empty)
+            Assert.Equal("TRANSPORTES SERRA GAUCHA LTDA", Campo(f, "txt_Entidade").Text)
+            Assert.Equal("TRANSSERRA", Campo(f, "txt_Fantasia").Text)
+            Assert.Equal("99020-000", Campo(f, "txt_CEP").Text)
+            Assert.Equal("1500", Campo(f, "txt_Numero").Text)
+            Assert.Equal("54", Campo(f, "txt_DDD").Text)
+            Assert.Equal("33112200", Campo(f, "txt_Telefone").Text)
+            ' The caller's CEP validation fills the city.
+            Assert.Equal(CStr(Valor("SELECT CD_CIDADE FROM DBO.TBL_ENDERECO_CIDADES WHERE DS_CIDADE = 'PASSO FUNDO'")), Campo(f, "txt_Cidade").Text)
+        Finally
+            Fechar(f)
+            Parar(cnpj) : Parar(cep)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Cadastro_importado_por_cnpj_vira_transportador()
+        Dim cnpj = Servico("CNPJ/cnpj_local.py", 8096)
+        Dim f = Abrir(Of frm_Transportador)()
+        Try
+            ' SEFAZ-RS: a new carrier with its state registration and the city of its IBGE code, loaded on the screen.
+            Campo(f, "txt_NrCNPJ").Text = "77888999000181"
+            Dialogos.Quando("frm_Busca_Dados_SRF", Sub(p) CType(Campo(p, "btn_Importar"), Button).PerformClick())
+            Dialogos.Responder(DialogResult.No)
+            Chamar(f, "btn_Importar_Cadastro_Sefaz_RS_Click", f, EventArgs.Empty)
+            Dim codigo = CLng(Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '77.888.999/0001-81' AND X_TRANSPORTADOR = 1"))
+            Assert.Equal(CStr(codigo), Campo(f, "txt_Codigo").Text)
+            Assert.Equal("OESTE LOGISTICA AGRICOLA S.A.", Campo(f, "txt_Entidade").Text)
+            Assert.Equal("255123456", Campo(f, "txt_IE").Text)
+            Assert.Equal("CHAPECO/SC", Campo(f, "lbl_Cidade").Text)
+
+            ' An entity already registered under the CNPJ (a producer) becomes a carrier: no second row.
+            ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_ENTIDADES (CD_FILIAL, DS_ENTIDADE, DS_FANTASIA, NR_CPFCNPJ, NR_IE, X_PRODUTOR_RURAL, X_ATIVO) " &
+                                      "VALUES (1, 'PLANALTO JA CADASTRADA', 'PLANALTO', '20304050000170', 'ISENTO', 1, 1)")
+            Campo(f, "txt_NrCNPJ").Text = "20.304.050/0001-70"
+            Dialogos.Responder(DialogResult.No)
+            Chamar(f, "btn_Importar_Cadastro_Receita_Federal_Click", f, EventArgs.Empty)
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM DBO.TBL_ENTIDADES WHERE DBO.NUMEROS_STRING(NR_CPFCNPJ) = '20304050000170'")))
+            Assert.Equal("PLANALTO JA CADASTRADA", Campo(f, "txt_Entidade").Text)
+
+            ' A CNPJ the service doesn't know is refused with its message and imports nothing.
+            Dim antes = Valor("SELECT COUNT(*) FROM DBO.TBL_ENTIDADES")
+            Campo(f, "txt_NrCNPJ").Text = "11222333000182"
+            Dialogos.Quando("frm_Busca_Dados_SRF", Sub(p) p.Close())
+            Dialogos.Responder(DialogResult.No, DialogResult.OK)
+            Chamar(f, "btn_Importar_Cadastro_Receita_Federal_Click", f, EventArgs.Empty)
+            Assert.Equal("CNPJ não encontrado", Dialogos.UltimaMensagem())
+            Assert.Equal(antes, Valor("SELECT COUNT(*) FROM DBO.TBL_ENTIDADES"))
+            Assert.Equal("", Campo(f, "txt_Codigo").Text)
+        Finally
+            Fechar(f)
+            Parar(cnpj)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_ENTIDADES WHERE DBO.NUMEROS_STRING(NR_CPFCNPJ) IN ('77888999000181', '20304050000170')")
         End Try
     End Sub
 
