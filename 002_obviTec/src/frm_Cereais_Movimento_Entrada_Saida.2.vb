@@ -404,24 +404,40 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
         e.KeyChar = Letras(e.KeyChar)
     End Sub
 
-    ''' <summary>A weight, grade or value left: a number it is not is refused; else the net weight is worked out again.</summary>
-    Private Sub Valores_Validating(sender As Object, e As CancelEventArgs) Handles txt_Peso_Entrada.Validating, txt_Peso_Saida.Validating,
-        txt_Peso_NFP.Validating, txt_Umidade.Validating, txt_Impureza.Validating, txt_VlUnitario.Validating
+    Private Sub txt_Peso_Entrada_Validating(sender As Object, e As CancelEventArgs) Handles txt_Peso_Entrada.Validating
+        Call Valida_Valor(txt_Peso_Entrada, "#,##0", e)
+    End Sub
+
+    Private Sub txt_Peso_Saida_Validating(sender As Object, e As CancelEventArgs) Handles txt_Peso_Saida.Validating
+        Call Valida_Valor(txt_Peso_Saida, "#,##0", e)
+    End Sub
+
+    Private Sub txt_Peso_NFP_Validating(sender As Object, e As CancelEventArgs) Handles txt_Peso_NFP.Validating
+        Call Valida_Valor(txt_Peso_NFP, "#,##0", e)
+    End Sub
+
+    Private Sub txt_Umidade_Validating(sender As Object, e As CancelEventArgs) Handles txt_Umidade.Validating
+        Call Valida_Valor(txt_Umidade, "0.00", e)
+    End Sub
+
+    Private Sub txt_Impureza_Validating(sender As Object, e As CancelEventArgs) Handles txt_Impureza.Validating
+        Call Valida_Valor(txt_Impureza, "0.00", e)
+    End Sub
+
+    Private Sub txt_VlUnitario_Validating(sender As Object, e As CancelEventArgs) Handles txt_VlUnitario.Validating
+        Call Valida_Valor(txt_VlUnitario, "#,##0.0000", e)
+    End Sub
+
+    ''' <summary>A weight, grade or value left: what is not a number is refused; else the net weight is worked out again.</summary>
+    Private Sub Valida_Valor(Campo As TextBox, Formato As String, e As CancelEventArgs)
         Try
-            Dim Campo As TextBox = CType(sender, TextBox)
             If Trim(Campo.Text) <> "" AndAlso (Not IsNumeric(Campo.Text) OrElse CDbl(Campo.Text) < 0) Then
                 Call Provider_Erro(frm_Principal.ErrorProvider, Campo, "Valor Inválido.")
                 e.Cancel = True
                 Exit Sub
             End If
             Call Provider_Erro(frm_Principal.ErrorProvider, Campo, "")
-            If Trim(Campo.Text) <> "" Then
-                Select Case Campo.Name
-                    Case "txt_Umidade", "txt_Impureza" : Campo.Text = Format(CDbl(Campo.Text), "0.00")
-                    Case "txt_VlUnitario" : Campo.Text = Format(CDbl(Campo.Text), "#,##0.0000")
-                    Case Else : Campo.Text = Format(CDbl(Campo.Text), "#,##0")
-                End Select
-            End If
+            If Trim(Campo.Text) <> "" Then Campo.Text = Format(CDbl(Campo.Text), Formato)
             Call Calcula_Peso()
 
         Catch ex As Exception

@@ -399,12 +399,12 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
                 If IsDBNull(!DS_STATUS.Value) = False Then lbl_Status.Text = !DS_STATUS.Value
                 If IsDate(!DT_ENTRADA.Value) Then lbl_DtEntrada.Text = Format(!DT_ENTRADA.Value, "dd/MM/yyyy HH:mm")
                 If IsDate(!DT_SAIDA.Value) Then lbl_DtSaida.Text = Format(!DT_SAIDA.Value, "dd/MM/yyyy HH:mm")
-                txt_Peso_NFP.Text = Mostra_Peso(!NR_PESO_NFP.Value)
-                txt_Peso_Entrada.Text = Mostra_Peso(!NR_PESO_ENTRADA.Value)
-                txt_Peso_Saida.Text = Mostra_Peso(!NR_PESO_SAIDA.Value)
-                txt_Umidade.Text = Mostra_Grau(!NR_GRAU_UMIDADE.Value)
-                txt_Impureza.Text = Mostra_Grau(!NR_GRAU_IMPUREZA.Value)
-                txt_VlUnitario.Text = If(IsNumeric(!VL_UNITARIO.Value), Format(CDbl(!VL_UNITARIO.Value), "#,##0.0000"), "")
+                txt_Peso_NFP.Text = Mostra_Numero(!NR_PESO_NFP.Value, "#,##0")
+                txt_Peso_Entrada.Text = Mostra_Numero(!NR_PESO_ENTRADA.Value, "#,##0")
+                txt_Peso_Saida.Text = Mostra_Numero(!NR_PESO_SAIDA.Value, "#,##0")
+                txt_Umidade.Text = Mostra_Numero(!NR_GRAU_UMIDADE.Value, "0.00")
+                txt_Impureza.Text = Mostra_Numero(!NR_GRAU_IMPUREZA.Value, "0.00")
+                txt_VlUnitario.Text = Mostra_Numero(!VL_UNITARIO.Value, "#,##0.0000")
             End With
             Call Carrega_Operacao(If(IsNumeric(txt_Operacao.Text), Executar_Consulta(ConexaoBd.CnBanco, Sql_Operacao, CLng(txt_Operacao.Text)), Nothing))
 
@@ -438,13 +438,9 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
         Return 0
     End Function
 
-    Private Function Mostra_Peso(ByVal Valor As Object) As String
-        If IsNumeric(Valor) AndAlso CDbl(Valor) <> 0 Then Return Format(CDbl(Valor), "#,##0")
-        Return ""
-    End Function
-
-    Private Function Mostra_Grau(ByVal Valor As Object) As String
-        If IsNumeric(Valor) AndAlso CDbl(Valor) <> 0 Then Return Format(CDbl(Valor), "0.00")
+    ''' <summary>A weight, grade or value as its field shows it (empty when zero).</summary>
+    Private Function Mostra_Numero(ByVal Valor As Object, ByVal Formato As String) As String
+        If IsNumeric(Valor) AndAlso CDbl(Valor) <> 0 Then Return Format(CDbl(Valor), Formato)
         Return ""
     End Function
 
