@@ -185,4 +185,40 @@ Public Class RelatoriosTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Relatorios_de_pesagem_leem_os_tickets_e_filtram_pela_safra()
+        Dim e = Entidade(), p = CLng(Valor("SELECT MIN(CD_MATERIAL) FROM DBO.TBL_MATERIAIS"))
+        Dim safra = CLng(Valor("SELECT MIN(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS"))
+        Dim ticket = "DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA"
+        Dim usuario = " WHERE CD_USUARIO = " & Variaveis.Codigo_Usuario
+        ConexaoBd.CnBanco.Execute($"DELETE FROM {ticket} WHERE CD_LANCAMENTO = 990031")
+        ConexaoBd.CnBanco.Execute($"INSERT INTO {ticket} (CD_LANCAMENTO, CD_EMPRESA, CD_FILIAL, CD_STATUS, CD_OPERACAO, CD_ENTIDADE, CD_PRODUTO, CD_SAFRA, CD_CONTRATO, " &
+                                  $"NR_PESO_ENTRADA, NR_PESO_SAIDA, NR_PESO_TOTAL, NR_PESO_LIQUIDO, DT_ENTRADA) VALUES (990031, 1, 1, 2, 1, {e}, {p}, {safra}, 1, 30000, 12000, 18000, 17500, CURRENT_DATE)")
+        Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
+        Dim g = Menu("mnu_Pesagem_Relatorios_Saldos_Contratos", "frm_Rel_Agricola_Saldos_Contratos")
+        Try
+            ' The weighing diary (and the statement and balances, which copy the same source) takes the harvest's ticket.
+            Datas(f, Date.Today, Date.Today)
+            Assert.True(Digitar(f, "txt_Safra", safra))
+            Dim relatorio = Executar(f)
+            Assert.Equal("{TMP_CEREAIS_EXTRATO_PRODUTOR.CD_USUARIO} = " & Variaveis.Codigo_Usuario, relatorio.RecordSelectionFormula)
+            Assert.Equal(17500D, CDec(Valor("SELECT NR_PESO_LIQUIDO FROM DBO.TMP_CEREAIS_EXTRATO_PRODUTOR" & usuario & " AND CD_LANCAMENTO = 990031")))
+            ' Another harvest leaves it out.
+            ConexaoBd.CnBanco.Execute($"UPDATE {ticket} SET CD_SAFRA = NULL WHERE CD_LANCAMENTO = 990031")
+            Executar(f)
+            Assert.Null(Valor("SELECT CD_LANCAMENTO FROM DBO.TMP_CEREAIS_EXTRATO_PRODUTOR" & usuario & " AND CD_LANCAMENTO = 990031"))
+
+            ' The contract movement reads the contract's tickets (the print settings dialog answered again).
+            Dialogos.Iniciar()
+            Datas(g, Date.Today, Date.Today)
+            relatorio = Executar(g)
+            Assert.Equal("{SRE_TMP_CEREAIS_CONTRATOS.CD_USUARIO} = " & Variaveis.Codigo_Usuario, relatorio.RecordSelectionFormula)
+            Assert.Equal(1, CInt(Valor("SELECT CD_CONTRATO FROM DBO.SRE_TMP_CEREAIS_CONTRATOS" & usuario & " AND CD_LANCAMENTO = 990031")))
+        Finally
+            ConexaoBd.CnBanco.Execute($"DELETE FROM {ticket} WHERE CD_LANCAMENTO = 990031")
+            f.Close() : g.Close()
+        End Try
+    End Sub
+
 End Class
+
