@@ -202,4 +202,55 @@ Public Class TransportadorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Ticket_carregado_corrigido_e_excluido_na_manutencao()
+        Entrar()
+        Dim e = CLng(Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.TBL_ENTIDADES"))
+        ' A closed entry ticket: 30.000 in, 12.000 out, 3 % moisture discount.
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA (CD_EMPRESA, CD_FILIAL, CD_STATUS, CD_OPERACAO, CD_ENTIDADE, CD_PRODUTO, " &
+                                  "NR_PESO_ENTRADA, NR_PESO_SAIDA, NR_PESO_TOTAL, NR_PR_DESC_UMIDADE, NR_VL_DESC_UMIDADE, VL_DESCONTOS, NR_PESO_LIQUIDO, NR_PLACA, DT_ENTRADA) " &
+                                  $"VALUES (1, 1, 2, 1, {e}, 1, 30000, 12000, 18000, 3, 540, 540, 17460, 'ABC1D23', LOCALTIMESTAMP)")
+        Dim codigo = CLng(Valor("SELECT MAX(CD_LANCAMENTO) FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA"))
+        Dim liquido = Function() CDec(Valor("SELECT NR_PESO_LIQUIDO FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_LANCAMENTO = " & codigo))
+        Dim f = Abrir(Of frm_Cereais_Manutencao_Movimento_Entrada_Saida)()
+        Try
+            ' The company comes from its search; a code the company has no ticket under is refused.
+            Campo(f, "txt_Empresa").Text = ""
+            Dialogos.Quando("frm_PesqEmpresa", Sub(p) Escolher(p, 1))
+            Chamar(f, "btn_Empresa_Click", f, EventArgs.Empty)
+            Assert.Equal("1", Campo(f, "txt_Empresa").Text)
+            Assert.False(Digitar(f, "txt_Ticket", codigo + 1000))
+            Assert.Equal("Nenhum Ticket de Pesagem com este Código na Empresa.", Erro(f, "txt_Ticket"))
+            Assert.True(Digitar(f, "txt_Ticket", codigo))
+            Assert.Equal(CStr(codigo), Campo(f, "lbl_Cod").Text)
+            Assert.Equal("17.460", Campo(f, "lbl_Peso_Liquido").Text)
+
+            ' A second weight above the entry weight of an entry is refused and writes nothing.
+            Tecla(f, Variaveis.Cd_Editar)
+            Campo(f, "txt_Peso_Saida").Text = "31000"
+            Dialogos.Responder(DialogResult.OK)
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("Peso de Saída Maior que o Peso de Entrada.", Erro(f, "txt_Peso_Saida"))
+            Assert.Equal(17460D, liquido())
+            Tecla(f, Variaveis.Cd_Cancelar)
+
+            ' Corrected: the net weight comes again from the weights with the ticket's discount.
+            Tecla(f, Variaveis.Cd_Editar)
+            Campo(f, "txt_Peso_Saida").Text = "13000"
+            Campo(f, "txt_Placa").Text = "XYZ9A99"
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(16490D, liquido())
+            Assert.Equal("XYZ9A99", CStr(Valor("SELECT NR_PLACA FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_LANCAMENTO = " & codigo)))
+            Assert.Equal("16.490", Campo(f, "lbl_Peso_Liquido").Text)
+
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Null(Valor("SELECT CD_LANCAMENTO FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_LANCAMENTO = " & codigo))
+            Assert.Equal("", Campo(f, "lbl_Cod").Text)
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_LANCAMENTO = " & codigo)
+        End Try
+    End Sub
+
 End Class
