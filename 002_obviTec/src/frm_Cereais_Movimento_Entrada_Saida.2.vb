@@ -74,14 +74,14 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     ''' <summary>
     ''' Checks the code typed in Campo against Sql (its one "?" takes the code; the first columns are the code and the
     ''' description shown in Descricao). A code not found is refused with its message and keeps the focus; an empty
-    ''' field is refused with Obrigatorio when the ticket needs it. The row found, or Nothing.
+    ''' field is left (Gravar asks for the ones the ticket needs). The row found, or Nothing.
     ''' </summary>
-    Private Function Valida_Codigo(Campo As TextBox, Descricao As Label, Sql As String, Obrigatorio As String, e As CancelEventArgs) As ADODB.Recordset
+    Private Function Valida_Codigo(Campo As TextBox, Descricao As Label, Sql As String, e As CancelEventArgs) As ADODB.Recordset
         Valida_Codigo = Nothing
         Try
             If Trim(Campo.Text) = "" Then
                 Descricao.Text = ""
-                Call Provider_Erro(frm_Principal.ErrorProvider, Campo, Obrigatorio)
+                Call Provider_Erro(frm_Principal.ErrorProvider, Campo, "")
                 Exit Function
             End If
             If Campo.Text = txt_DescCampo AndAlso Descricao.Text <> "" Then Exit Function
@@ -111,8 +111,8 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Function
 
     ''' <summary>
-    ''' A search whose case for Chave returns only the code (Codigo_Pesquisado): the code goes into Campo and is
-    ''' checked as if typed.
+    ''' A search whose case for Chave returns only the code (Codigo_Pesquisado): the code goes into Campo, is
+    ''' checked as if typed, and the focus moves on (as the searches with a case for this screen do).
     ''' </summary>
     Private Sub Pesquisa_Codigo(Pesquisa As Form, Chave As String, Campo As TextBox, Validacao As CancelEventHandler)
         Try
@@ -124,7 +124,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
                 Codigo_Pesquisado = 0
                 txt_DescCampo = ""
                 Validacao(Campo, New CancelEventArgs)
-                Campo.Focus()
+                Me.SelectNextControl(Campo, True, True, True, True)
             End If
 
         Catch ex As Exception
@@ -156,7 +156,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     Private Sub txt_Filial_Validating(sender As Object, e As CancelEventArgs) Handles txt_Filial.Validating
         Try
             If Trim(txt_Filial.Text) = "" OrElse Not IsNumeric(txt_Filial.Text) Then
-                Valida_Codigo(txt_Filial, lbl_Filial, "", "Código da Filial é Obrigatório.", e)
+                Valida_Codigo(txt_Filial, lbl_Filial, "", e)
                 Exit Sub
             End If
             Dim TbRetorno As ADODB.Recordset = Executar_Consulta(ConexaoBd.CnBanco, "SELECT CD_FILIAL, DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE (CD_FILIAL = ?) AND (CD_EMPRESA = ?)", CLng(txt_Filial.Text), CLng(Codigo_Empresa))
@@ -177,7 +177,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Operacao_Validating(sender As Object, e As CancelEventArgs) Handles txt_Operacao.Validating
-        Dim TbRetorno = Valida_Codigo(txt_Operacao, lbl_Operacao, Sql_Operacao, "Código da Operação é Obrigatório.", e)
+        Dim TbRetorno = Valida_Codigo(txt_Operacao, lbl_Operacao, Sql_Operacao, e)
         If TbRetorno IsNot Nothing Then
             Call Carrega_Operacao(TbRetorno)
             Call Calcula_Peso()
@@ -189,7 +189,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Entidade_Validating(sender As Object, e As CancelEventArgs) Handles txt_Entidade.Validating
-        If Valida_Codigo(txt_Entidade, lbl_Entidade, "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE (CD_ENTIDADE = ?)", "Código do Produtor é Obrigatório.", e) IsNot Nothing Then
+        If Valida_Codigo(txt_Entidade, lbl_Entidade, "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE (CD_ENTIDADE = ?)", e) IsNot Nothing Then
             Call Mostra_Saldo_Contrato()
         End If
     End Sub
@@ -199,7 +199,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Produto_Validating(sender As Object, e As CancelEventArgs) Handles txt_Produto.Validating
-        If Valida_Codigo(txt_Produto, lbl_Produto, "SELECT CD_MATERIAL, DS_MATERIAL FROM DBO.SEL_MATERIAIS WHERE (CD_MATERIAL = ?)", "Código do Produto é Obrigatório.", e) IsNot Nothing Then
+        If Valida_Codigo(txt_Produto, lbl_Produto, "SELECT CD_MATERIAL, DS_MATERIAL FROM DBO.SEL_MATERIAIS WHERE (CD_MATERIAL = ?)", e) IsNot Nothing Then
             Call Calcula_Peso()
         End If
     End Sub
@@ -213,7 +213,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
 #Region "Safra - Área - Lavoura - Variedade - Classe - Silo - Lote"
 
     Private Sub txt_Safra_Validating(sender As Object, e As CancelEventArgs) Handles txt_Safra.Validating
-        Valida_Codigo(txt_Safra, lbl_Safra, "SELECT CD_SAFRA, DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE (CD_SAFRA = ?)", "", e)
+        Valida_Codigo(txt_Safra, lbl_Safra, "SELECT CD_SAFRA, DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE (CD_SAFRA = ?)", e)
     End Sub
 
     Private Sub btn_Safra_Click(sender As Object, e As EventArgs) Handles btn_Safra.Click
@@ -221,7 +221,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Area_Validating(sender As Object, e As CancelEventArgs) Handles txt_Area.Validating
-        Valida_Codigo(txt_Area, lbl_Area, "SELECT CD_AREA, DS_AREA FROM DBO.TBL_CEREAIS_AREAS WHERE (CD_AREA = ?)", "", e)
+        Valida_Codigo(txt_Area, lbl_Area, "SELECT CD_AREA, DS_AREA FROM DBO.TBL_CEREAIS_AREAS WHERE (CD_AREA = ?)", e)
     End Sub
 
     Private Sub btn_Area_Click(sender As Object, e As EventArgs) Handles btn_Area.Click
@@ -229,7 +229,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Lavoura_Validating(sender As Object, e As CancelEventArgs) Handles txt_Lavoura.Validating
-        Valida_Codigo(txt_Lavoura, lbl_Lavoura, "SELECT CD_LAVOURA, DS_LAVOURA FROM DBO.TBL_CEREAIS_LAVOURAS WHERE (CD_LAVOURA = ?)", "", e)
+        Valida_Codigo(txt_Lavoura, lbl_Lavoura, "SELECT CD_LAVOURA, DS_LAVOURA FROM DBO.TBL_CEREAIS_LAVOURAS WHERE (CD_LAVOURA = ?)", e)
     End Sub
 
     Private Sub btn_Lavoura_Click(sender As Object, e As EventArgs) Handles btn_Lavoura.Click
@@ -237,7 +237,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Variedade_Validating(sender As Object, e As CancelEventArgs) Handles txt_Variedade.Validating
-        Valida_Codigo(txt_Variedade, lbl_Variedade, "SELECT CD_VARIEDADE, DS_VARIEDADE FROM DBO.TBL_CEREAIS_VARIEDADES WHERE (CD_VARIEDADE = ?)", "", e)
+        Valida_Codigo(txt_Variedade, lbl_Variedade, "SELECT CD_VARIEDADE, DS_VARIEDADE FROM DBO.TBL_CEREAIS_VARIEDADES WHERE (CD_VARIEDADE = ?)", e)
         ' The discount table may hold grades of the variety.
         Call Calcula_Peso()
     End Sub
@@ -247,7 +247,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Classe_Validating(sender As Object, e As CancelEventArgs) Handles txt_Classe.Validating
-        Valida_Codigo(txt_Classe, lbl_Classe, "SELECT CD_CLASSE, DS_CLASSE FROM DBO.TBL_CEREAIS_CLASSES WHERE (CD_CLASSE = ?)", "", e)
+        Valida_Codigo(txt_Classe, lbl_Classe, "SELECT CD_CLASSE, DS_CLASSE FROM DBO.TBL_CEREAIS_CLASSES WHERE (CD_CLASSE = ?)", e)
     End Sub
 
     Private Sub btn_Classe_Click(sender As Object, e As EventArgs) Handles btn_Classe.Click
@@ -255,7 +255,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Silo_Validating(sender As Object, e As CancelEventArgs) Handles txt_Silo.Validating
-        Valida_Codigo(txt_Silo, lbl_Silo, "SELECT CD_SILO, DS_SILO FROM DBO.TBL_CEREAIS_SILOS WHERE (CD_SILO = ?)", "", e)
+        Valida_Codigo(txt_Silo, lbl_Silo, "SELECT CD_SILO, DS_SILO FROM DBO.TBL_CEREAIS_SILOS WHERE (CD_SILO = ?)", e)
     End Sub
 
     Private Sub btn_Silo_Click(sender As Object, e As EventArgs) Handles btn_Silo.Click
@@ -263,7 +263,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Lote_Validating(sender As Object, e As CancelEventArgs) Handles txt_Lote.Validating
-        Valida_Codigo(txt_Lote, lbl_Lote, "SELECT CD_LOTE, DS_LOTE FROM DBO.TBL_LOTES WHERE (CD_LOTE = ?)", "", e)
+        Valida_Codigo(txt_Lote, lbl_Lote, "SELECT CD_LOTE, DS_LOTE FROM DBO.TBL_LOTES WHERE (CD_LOTE = ?)", e)
     End Sub
 
     Private Sub btn_Lote_Click(sender As Object, e As EventArgs) Handles btn_Lote.Click
@@ -275,7 +275,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
 #Region "Contrato - Frete - Carteira - Forma de Pagamento"
 
     Private Sub txt_Contrato_Validating(sender As Object, e As CancelEventArgs) Handles txt_Contrato.Validating
-        Valida_Codigo(txt_Contrato, lbl_Contrato, "SELECT CD_CONTRATO, DS_ENTIDADE FROM DBO.SEL_CEREAIS_CONTRATOS WHERE (CD_CONTRATO = ?)", "", e)
+        Valida_Codigo(txt_Contrato, lbl_Contrato, "SELECT CD_CONTRATO, DS_ENTIDADE FROM DBO.SEL_CEREAIS_CONTRATOS WHERE (CD_CONTRATO = ?)", e)
         Call Mostra_Saldo_Contrato()
     End Sub
 
@@ -284,7 +284,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Frete_Validating(sender As Object, e As CancelEventArgs) Handles txt_Frete.Validating
-        Valida_Codigo(txt_Frete, lbl_Frete, "SELECT CD_FRETE, DS_FRETE FROM DBO.TBL_FRETES WHERE (CD_FRETE = ?)", "", e)
+        Valida_Codigo(txt_Frete, lbl_Frete, "SELECT CD_FRETE, DS_FRETE FROM DBO.TBL_FRETES WHERE (CD_FRETE = ?)", e)
     End Sub
 
     ''' <summary>frm_PesqFrete writes this screen's freight fields under the caller name frm_NotaFiscal_Entrada.</summary>
@@ -293,7 +293,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Carteira_Validating(sender As Object, e As CancelEventArgs) Handles txt_Carteira.Validating
-        Valida_Codigo(txt_Carteira, lbl_Carteira, "SELECT CD_CARTEIRA, DS_CARTEIRA FROM DBO.TBL_FINANCEIRO_CARTEIRA WHERE (CD_CARTEIRA = ?)", "", e)
+        Valida_Codigo(txt_Carteira, lbl_Carteira, "SELECT CD_CARTEIRA, DS_CARTEIRA FROM DBO.TBL_FINANCEIRO_CARTEIRA WHERE (CD_CARTEIRA = ?)", e)
     End Sub
 
     Private Sub btn_Carteira_Click(sender As Object, e As EventArgs) Handles btn_Carteira.Click
@@ -301,7 +301,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_FrPagto_Validating(sender As Object, e As CancelEventArgs) Handles txt_FrPagto.Validating
-        Valida_Codigo(txt_FrPagto, lbl_FrPagto, "SELECT CD_FORMA_PAGAMENTO, DS_FORMA_PAGAMENTO FROM DBO.TBL_FINANCEIRO_FORMAS_PAGAMENTO WHERE (CD_FORMA_PAGAMENTO = ?)", "", e)
+        Valida_Codigo(txt_FrPagto, lbl_FrPagto, "SELECT CD_FORMA_PAGAMENTO, DS_FORMA_PAGAMENTO FROM DBO.TBL_FINANCEIRO_FORMAS_PAGAMENTO WHERE (CD_FORMA_PAGAMENTO = ?)", e)
     End Sub
 
     Private Sub btn_FrPagto_Click(sender As Object, e As EventArgs) Handles btn_FrPagto.Click
@@ -313,7 +313,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
 #Region "Transportador - Veículo"
 
     Private Sub txt_Transportador_Validating(sender As Object, e As CancelEventArgs) Handles txt_Transportador.Validating
-        Valida_Codigo(txt_Transportador, lbl_Transportador, "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.SEL_TRANSPORTADORES WHERE (CD_ENTIDADE = ?)", "", e)
+        Valida_Codigo(txt_Transportador, lbl_Transportador, "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.SEL_TRANSPORTADORES WHERE (CD_ENTIDADE = ?)", e)
     End Sub
 
     Private Sub btn_Transportador_Click(sender As Object, e As EventArgs) Handles btn_Transportador.Click
@@ -337,7 +337,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
     End Sub
 
     Private Sub txt_Veiculo_Validating(sender As Object, e As CancelEventArgs) Handles txt_Veiculo.Validating
-        Dim TbRetorno = Valida_Codigo(txt_Veiculo, lbl_Veiculo, "SELECT CD_VEICULO, DS_VEICULO, NR_PLACA, DS_UF_SIGLA_PLACA, NR_ANTT, DS_MOTORISTA FROM DBO.SEL_ENTIDADES_VEICULOS WHERE (CD_VEICULO = ?)", "", e)
+        Dim TbRetorno = Valida_Codigo(txt_Veiculo, lbl_Veiculo, "SELECT CD_VEICULO, DS_VEICULO, NR_PLACA, DS_UF_SIGLA_PLACA, NR_ANTT, DS_MOTORISTA FROM DBO.SEL_ENTIDADES_VEICULOS WHERE (CD_VEICULO = ?)", e)
         If TbRetorno Is Nothing Then Exit Sub
         ' The vehicle's plate, state, ANTT and driver fill the ticket where the vehicle has them.
         If Not IsDBNull(TbRetorno.Fields("NR_PLACA").Value) Then txt_Placa.Text = TbRetorno.Fields("NR_PLACA").Value

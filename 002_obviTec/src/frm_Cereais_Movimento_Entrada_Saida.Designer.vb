@@ -304,13 +304,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(12, 63)
+        Me.Label2.Location = New System.Drawing.Point(12, 61)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Filial"
         '
         'txt_Filial
         '
-        Me.txt_Filial.Location = New System.Drawing.Point(100, 60)
+        Me.txt_Filial.Location = New System.Drawing.Point(100, 58)
         Me.txt_Filial.Name = "txt_Filial"
         Me.txt_Filial.Size = New System.Drawing.Size(80, 21)
         Me.txt_Filial.TabIndex = 0
@@ -318,20 +318,20 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Filial
         '
         Me.lbl_Filial.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Filial.Location = New System.Drawing.Point(186, 60)
+        Me.lbl_Filial.Location = New System.Drawing.Point(186, 58)
         Me.lbl_Filial.Name = "lbl_Filial"
         Me.lbl_Filial.Size = New System.Drawing.Size(250, 21)
         '
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(12, 90)
+        Me.Label3.Location = New System.Drawing.Point(12, 86)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Operação"
         '
         'txt_Operacao
         '
-        Me.txt_Operacao.Location = New System.Drawing.Point(100, 87)
+        Me.txt_Operacao.Location = New System.Drawing.Point(100, 83)
         Me.txt_Operacao.Name = "txt_Operacao"
         Me.txt_Operacao.Size = New System.Drawing.Size(80, 21)
         Me.txt_Operacao.TabIndex = 1
@@ -339,13 +339,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Operacao
         '
         Me.lbl_Operacao.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Operacao.Location = New System.Drawing.Point(186, 87)
+        Me.lbl_Operacao.Location = New System.Drawing.Point(186, 83)
         Me.lbl_Operacao.Name = "lbl_Operacao"
         Me.lbl_Operacao.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Operacao
         '
-        Me.btn_Operacao.Location = New System.Drawing.Point(440, 87)
+        Me.btn_Operacao.Location = New System.Drawing.Point(440, 83)
         Me.btn_Operacao.Name = "btn_Operacao"
         Me.btn_Operacao.Size = New System.Drawing.Size(24, 21)
         Me.btn_Operacao.TabStop = False
@@ -355,13 +355,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(12, 117)
+        Me.Label4.Location = New System.Drawing.Point(12, 111)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Produtor"
         '
         'txt_Entidade
         '
-        Me.txt_Entidade.Location = New System.Drawing.Point(100, 114)
+        Me.txt_Entidade.Location = New System.Drawing.Point(100, 108)
         Me.txt_Entidade.Name = "txt_Entidade"
         Me.txt_Entidade.Size = New System.Drawing.Size(80, 21)
         Me.txt_Entidade.TabIndex = 2
@@ -369,13 +369,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Entidade
         '
         Me.lbl_Entidade.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Entidade.Location = New System.Drawing.Point(186, 114)
+        Me.lbl_Entidade.Location = New System.Drawing.Point(186, 108)
         Me.lbl_Entidade.Name = "lbl_Entidade"
         Me.lbl_Entidade.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Entidade
         '
-        Me.btn_Entidade.Location = New System.Drawing.Point(440, 114)
+        Me.btn_Entidade.Location = New System.Drawing.Point(440, 108)
         Me.btn_Entidade.Name = "btn_Entidade"
         Me.btn_Entidade.Size = New System.Drawing.Size(24, 21)
         Me.btn_Entidade.TabStop = False
@@ -385,13 +385,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(12, 144)
+        Me.Label5.Location = New System.Drawing.Point(12, 136)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "Produto"
         '
         'txt_Produto
         '
-        Me.txt_Produto.Location = New System.Drawing.Point(100, 141)
+        Me.txt_Produto.Location = New System.Drawing.Point(100, 133)
         Me.txt_Produto.Name = "txt_Produto"
         Me.txt_Produto.Size = New System.Drawing.Size(80, 21)
         Me.txt_Produto.TabIndex = 3
@@ -399,13 +399,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Produto
         '
         Me.lbl_Produto.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Produto.Location = New System.Drawing.Point(186, 141)
+        Me.lbl_Produto.Location = New System.Drawing.Point(186, 133)
         Me.lbl_Produto.Name = "lbl_Produto"
         Me.lbl_Produto.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Produto
         '
-        Me.btn_Produto.Location = New System.Drawing.Point(440, 141)
+        Me.btn_Produto.Location = New System.Drawing.Point(440, 133)
         Me.btn_Produto.Name = "btn_Produto"
         Me.btn_Produto.Size = New System.Drawing.Size(24, 21)
         Me.btn_Produto.TabStop = False
@@ -415,13 +415,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(12, 171)
+        Me.Label6.Location = New System.Drawing.Point(12, 161)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Safra"
         '
         'txt_Safra
         '
-        Me.txt_Safra.Location = New System.Drawing.Point(100, 168)
+        Me.txt_Safra.Location = New System.Drawing.Point(100, 158)
         Me.txt_Safra.Name = "txt_Safra"
         Me.txt_Safra.Size = New System.Drawing.Size(80, 21)
         Me.txt_Safra.TabIndex = 4
@@ -429,13 +429,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Safra
         '
         Me.lbl_Safra.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Safra.Location = New System.Drawing.Point(186, 168)
+        Me.lbl_Safra.Location = New System.Drawing.Point(186, 158)
         Me.lbl_Safra.Name = "lbl_Safra"
         Me.lbl_Safra.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Safra
         '
-        Me.btn_Safra.Location = New System.Drawing.Point(440, 168)
+        Me.btn_Safra.Location = New System.Drawing.Point(440, 158)
         Me.btn_Safra.Name = "btn_Safra"
         Me.btn_Safra.Size = New System.Drawing.Size(24, 21)
         Me.btn_Safra.TabStop = False
@@ -445,13 +445,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(12, 198)
+        Me.Label7.Location = New System.Drawing.Point(12, 186)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Área"
         '
         'txt_Area
         '
-        Me.txt_Area.Location = New System.Drawing.Point(100, 195)
+        Me.txt_Area.Location = New System.Drawing.Point(100, 183)
         Me.txt_Area.Name = "txt_Area"
         Me.txt_Area.Size = New System.Drawing.Size(80, 21)
         Me.txt_Area.TabIndex = 5
@@ -459,13 +459,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Area
         '
         Me.lbl_Area.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Area.Location = New System.Drawing.Point(186, 195)
+        Me.lbl_Area.Location = New System.Drawing.Point(186, 183)
         Me.lbl_Area.Name = "lbl_Area"
         Me.lbl_Area.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Area
         '
-        Me.btn_Area.Location = New System.Drawing.Point(440, 195)
+        Me.btn_Area.Location = New System.Drawing.Point(440, 183)
         Me.btn_Area.Name = "btn_Area"
         Me.btn_Area.Size = New System.Drawing.Size(24, 21)
         Me.btn_Area.TabStop = False
@@ -475,13 +475,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(12, 225)
+        Me.Label8.Location = New System.Drawing.Point(12, 211)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Lavoura"
         '
         'txt_Lavoura
         '
-        Me.txt_Lavoura.Location = New System.Drawing.Point(100, 222)
+        Me.txt_Lavoura.Location = New System.Drawing.Point(100, 208)
         Me.txt_Lavoura.Name = "txt_Lavoura"
         Me.txt_Lavoura.Size = New System.Drawing.Size(80, 21)
         Me.txt_Lavoura.TabIndex = 6
@@ -489,13 +489,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Lavoura
         '
         Me.lbl_Lavoura.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Lavoura.Location = New System.Drawing.Point(186, 222)
+        Me.lbl_Lavoura.Location = New System.Drawing.Point(186, 208)
         Me.lbl_Lavoura.Name = "lbl_Lavoura"
         Me.lbl_Lavoura.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Lavoura
         '
-        Me.btn_Lavoura.Location = New System.Drawing.Point(440, 222)
+        Me.btn_Lavoura.Location = New System.Drawing.Point(440, 208)
         Me.btn_Lavoura.Name = "btn_Lavoura"
         Me.btn_Lavoura.Size = New System.Drawing.Size(24, 21)
         Me.btn_Lavoura.TabStop = False
@@ -505,13 +505,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label9
         '
         Me.Label9.AutoSize = True
-        Me.Label9.Location = New System.Drawing.Point(12, 252)
+        Me.Label9.Location = New System.Drawing.Point(12, 236)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Variedade"
         '
         'txt_Variedade
         '
-        Me.txt_Variedade.Location = New System.Drawing.Point(100, 249)
+        Me.txt_Variedade.Location = New System.Drawing.Point(100, 233)
         Me.txt_Variedade.Name = "txt_Variedade"
         Me.txt_Variedade.Size = New System.Drawing.Size(80, 21)
         Me.txt_Variedade.TabIndex = 7
@@ -519,13 +519,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Variedade
         '
         Me.lbl_Variedade.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Variedade.Location = New System.Drawing.Point(186, 249)
+        Me.lbl_Variedade.Location = New System.Drawing.Point(186, 233)
         Me.lbl_Variedade.Name = "lbl_Variedade"
         Me.lbl_Variedade.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Variedade
         '
-        Me.btn_Variedade.Location = New System.Drawing.Point(440, 249)
+        Me.btn_Variedade.Location = New System.Drawing.Point(440, 233)
         Me.btn_Variedade.Name = "btn_Variedade"
         Me.btn_Variedade.Size = New System.Drawing.Size(24, 21)
         Me.btn_Variedade.TabStop = False
@@ -535,13 +535,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(12, 279)
+        Me.Label10.Location = New System.Drawing.Point(12, 261)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Classe"
         '
         'txt_Classe
         '
-        Me.txt_Classe.Location = New System.Drawing.Point(100, 276)
+        Me.txt_Classe.Location = New System.Drawing.Point(100, 258)
         Me.txt_Classe.Name = "txt_Classe"
         Me.txt_Classe.Size = New System.Drawing.Size(80, 21)
         Me.txt_Classe.TabIndex = 8
@@ -549,13 +549,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Classe
         '
         Me.lbl_Classe.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Classe.Location = New System.Drawing.Point(186, 276)
+        Me.lbl_Classe.Location = New System.Drawing.Point(186, 258)
         Me.lbl_Classe.Name = "lbl_Classe"
         Me.lbl_Classe.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Classe
         '
-        Me.btn_Classe.Location = New System.Drawing.Point(440, 276)
+        Me.btn_Classe.Location = New System.Drawing.Point(440, 258)
         Me.btn_Classe.Name = "btn_Classe"
         Me.btn_Classe.Size = New System.Drawing.Size(24, 21)
         Me.btn_Classe.TabStop = False
@@ -565,13 +565,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(12, 306)
+        Me.Label11.Location = New System.Drawing.Point(12, 286)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Silo"
         '
         'txt_Silo
         '
-        Me.txt_Silo.Location = New System.Drawing.Point(100, 303)
+        Me.txt_Silo.Location = New System.Drawing.Point(100, 283)
         Me.txt_Silo.Name = "txt_Silo"
         Me.txt_Silo.Size = New System.Drawing.Size(80, 21)
         Me.txt_Silo.TabIndex = 9
@@ -579,13 +579,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Silo
         '
         Me.lbl_Silo.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Silo.Location = New System.Drawing.Point(186, 303)
+        Me.lbl_Silo.Location = New System.Drawing.Point(186, 283)
         Me.lbl_Silo.Name = "lbl_Silo"
         Me.lbl_Silo.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Silo
         '
-        Me.btn_Silo.Location = New System.Drawing.Point(440, 303)
+        Me.btn_Silo.Location = New System.Drawing.Point(440, 283)
         Me.btn_Silo.Name = "btn_Silo"
         Me.btn_Silo.Size = New System.Drawing.Size(24, 21)
         Me.btn_Silo.TabStop = False
@@ -595,13 +595,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label12
         '
         Me.Label12.AutoSize = True
-        Me.Label12.Location = New System.Drawing.Point(12, 333)
+        Me.Label12.Location = New System.Drawing.Point(12, 311)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "Lote"
         '
         'txt_Lote
         '
-        Me.txt_Lote.Location = New System.Drawing.Point(100, 330)
+        Me.txt_Lote.Location = New System.Drawing.Point(100, 308)
         Me.txt_Lote.Name = "txt_Lote"
         Me.txt_Lote.Size = New System.Drawing.Size(80, 21)
         Me.txt_Lote.TabIndex = 10
@@ -609,13 +609,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Lote
         '
         Me.lbl_Lote.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Lote.Location = New System.Drawing.Point(186, 330)
+        Me.lbl_Lote.Location = New System.Drawing.Point(186, 308)
         Me.lbl_Lote.Name = "lbl_Lote"
         Me.lbl_Lote.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Lote
         '
-        Me.btn_Lote.Location = New System.Drawing.Point(440, 330)
+        Me.btn_Lote.Location = New System.Drawing.Point(440, 308)
         Me.btn_Lote.Name = "btn_Lote"
         Me.btn_Lote.Size = New System.Drawing.Size(24, 21)
         Me.btn_Lote.TabStop = False
@@ -625,13 +625,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(12, 360)
+        Me.Label13.Location = New System.Drawing.Point(12, 336)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Contrato"
         '
         'txt_Contrato
         '
-        Me.txt_Contrato.Location = New System.Drawing.Point(100, 357)
+        Me.txt_Contrato.Location = New System.Drawing.Point(100, 333)
         Me.txt_Contrato.Name = "txt_Contrato"
         Me.txt_Contrato.Size = New System.Drawing.Size(80, 21)
         Me.txt_Contrato.TabIndex = 11
@@ -639,13 +639,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Contrato
         '
         Me.lbl_Contrato.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Contrato.Location = New System.Drawing.Point(186, 357)
+        Me.lbl_Contrato.Location = New System.Drawing.Point(186, 333)
         Me.lbl_Contrato.Name = "lbl_Contrato"
         Me.lbl_Contrato.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Contrato
         '
-        Me.btn_Contrato.Location = New System.Drawing.Point(440, 357)
+        Me.btn_Contrato.Location = New System.Drawing.Point(440, 333)
         Me.btn_Contrato.Name = "btn_Contrato"
         Me.btn_Contrato.Size = New System.Drawing.Size(24, 21)
         Me.btn_Contrato.TabStop = False
@@ -655,13 +655,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label14
         '
         Me.Label14.AutoSize = True
-        Me.Label14.Location = New System.Drawing.Point(12, 387)
+        Me.Label14.Location = New System.Drawing.Point(12, 361)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Frete"
         '
         'txt_Frete
         '
-        Me.txt_Frete.Location = New System.Drawing.Point(100, 384)
+        Me.txt_Frete.Location = New System.Drawing.Point(100, 358)
         Me.txt_Frete.Name = "txt_Frete"
         Me.txt_Frete.Size = New System.Drawing.Size(80, 21)
         Me.txt_Frete.TabIndex = 12
@@ -669,13 +669,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Frete
         '
         Me.lbl_Frete.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Frete.Location = New System.Drawing.Point(186, 384)
+        Me.lbl_Frete.Location = New System.Drawing.Point(186, 358)
         Me.lbl_Frete.Name = "lbl_Frete"
         Me.lbl_Frete.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Frete
         '
-        Me.btn_Frete.Location = New System.Drawing.Point(440, 384)
+        Me.btn_Frete.Location = New System.Drawing.Point(440, 358)
         Me.btn_Frete.Name = "btn_Frete"
         Me.btn_Frete.Size = New System.Drawing.Size(24, 21)
         Me.btn_Frete.TabStop = False
@@ -685,13 +685,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label15
         '
         Me.Label15.AutoSize = True
-        Me.Label15.Location = New System.Drawing.Point(12, 414)
+        Me.Label15.Location = New System.Drawing.Point(12, 386)
         Me.Label15.Name = "Label15"
         Me.Label15.Text = "Carteira"
         '
         'txt_Carteira
         '
-        Me.txt_Carteira.Location = New System.Drawing.Point(100, 411)
+        Me.txt_Carteira.Location = New System.Drawing.Point(100, 383)
         Me.txt_Carteira.Name = "txt_Carteira"
         Me.txt_Carteira.Size = New System.Drawing.Size(80, 21)
         Me.txt_Carteira.TabIndex = 13
@@ -699,13 +699,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Carteira
         '
         Me.lbl_Carteira.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Carteira.Location = New System.Drawing.Point(186, 411)
+        Me.lbl_Carteira.Location = New System.Drawing.Point(186, 383)
         Me.lbl_Carteira.Name = "lbl_Carteira"
         Me.lbl_Carteira.Size = New System.Drawing.Size(250, 21)
         '
         'btn_Carteira
         '
-        Me.btn_Carteira.Location = New System.Drawing.Point(440, 411)
+        Me.btn_Carteira.Location = New System.Drawing.Point(440, 383)
         Me.btn_Carteira.Name = "btn_Carteira"
         Me.btn_Carteira.Size = New System.Drawing.Size(24, 21)
         Me.btn_Carteira.TabStop = False
@@ -715,13 +715,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label16
         '
         Me.Label16.AutoSize = True
-        Me.Label16.Location = New System.Drawing.Point(12, 441)
+        Me.Label16.Location = New System.Drawing.Point(12, 411)
         Me.Label16.Name = "Label16"
         Me.Label16.Text = "Forma Pagto."
         '
         'txt_FrPagto
         '
-        Me.txt_FrPagto.Location = New System.Drawing.Point(100, 438)
+        Me.txt_FrPagto.Location = New System.Drawing.Point(100, 408)
         Me.txt_FrPagto.Name = "txt_FrPagto"
         Me.txt_FrPagto.Size = New System.Drawing.Size(80, 21)
         Me.txt_FrPagto.TabIndex = 14
@@ -729,13 +729,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_FrPagto
         '
         Me.lbl_FrPagto.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_FrPagto.Location = New System.Drawing.Point(186, 438)
+        Me.lbl_FrPagto.Location = New System.Drawing.Point(186, 408)
         Me.lbl_FrPagto.Name = "lbl_FrPagto"
         Me.lbl_FrPagto.Size = New System.Drawing.Size(250, 21)
         '
         'btn_FrPagto
         '
-        Me.btn_FrPagto.Location = New System.Drawing.Point(440, 438)
+        Me.btn_FrPagto.Location = New System.Drawing.Point(440, 408)
         Me.btn_FrPagto.Name = "btn_FrPagto"
         Me.btn_FrPagto.Size = New System.Drawing.Size(24, 21)
         Me.btn_FrPagto.TabStop = False
@@ -745,20 +745,20 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Saldo_Contrato
         '
         Me.lbl_Saldo_Contrato.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Saldo_Contrato.Location = New System.Drawing.Point(100, 465)
+        Me.lbl_Saldo_Contrato.Location = New System.Drawing.Point(100, 433)
         Me.lbl_Saldo_Contrato.Name = "lbl_Saldo_Contrato"
         Me.lbl_Saldo_Contrato.Size = New System.Drawing.Size(336, 21)
         '
         'Label17
         '
         Me.Label17.AutoSize = True
-        Me.Label17.Location = New System.Drawing.Point(560, 63)
+        Me.Label17.Location = New System.Drawing.Point(560, 61)
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "Transportador"
         '
         'txt_Transportador
         '
-        Me.txt_Transportador.Location = New System.Drawing.Point(660, 60)
+        Me.txt_Transportador.Location = New System.Drawing.Point(660, 58)
         Me.txt_Transportador.Name = "txt_Transportador"
         Me.txt_Transportador.Size = New System.Drawing.Size(80, 21)
         Me.txt_Transportador.TabIndex = 15
@@ -766,13 +766,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Transportador
         '
         Me.lbl_Transportador.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Transportador.Location = New System.Drawing.Point(746, 60)
+        Me.lbl_Transportador.Location = New System.Drawing.Point(746, 58)
         Me.lbl_Transportador.Name = "lbl_Transportador"
         Me.lbl_Transportador.Size = New System.Drawing.Size(220, 21)
         '
         'btn_Transportador
         '
-        Me.btn_Transportador.Location = New System.Drawing.Point(970, 60)
+        Me.btn_Transportador.Location = New System.Drawing.Point(970, 58)
         Me.btn_Transportador.Name = "btn_Transportador"
         Me.btn_Transportador.Size = New System.Drawing.Size(24, 21)
         Me.btn_Transportador.TabStop = False
@@ -781,7 +781,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         '
         'btn_Cadastro_Transportador
         '
-        Me.btn_Cadastro_Transportador.Location = New System.Drawing.Point(996, 60)
+        Me.btn_Cadastro_Transportador.Location = New System.Drawing.Point(996, 58)
         Me.btn_Cadastro_Transportador.Name = "btn_Cadastro_Transportador"
         Me.btn_Cadastro_Transportador.Size = New System.Drawing.Size(24, 21)
         Me.btn_Cadastro_Transportador.TabStop = False
@@ -791,13 +791,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label18
         '
         Me.Label18.AutoSize = True
-        Me.Label18.Location = New System.Drawing.Point(560, 90)
+        Me.Label18.Location = New System.Drawing.Point(560, 86)
         Me.Label18.Name = "Label18"
         Me.Label18.Text = "Motorista"
         '
         'txt_Motorista
         '
-        Me.txt_Motorista.Location = New System.Drawing.Point(660, 87)
+        Me.txt_Motorista.Location = New System.Drawing.Point(660, 83)
         Me.txt_Motorista.Name = "txt_Motorista"
         Me.txt_Motorista.Size = New System.Drawing.Size(306, 21)
         Me.txt_Motorista.TabIndex = 16
@@ -806,13 +806,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label19
         '
         Me.Label19.AutoSize = True
-        Me.Label19.Location = New System.Drawing.Point(560, 117)
+        Me.Label19.Location = New System.Drawing.Point(560, 111)
         Me.Label19.Name = "Label19"
         Me.Label19.Text = "Veículo"
         '
         'txt_Veiculo
         '
-        Me.txt_Veiculo.Location = New System.Drawing.Point(660, 114)
+        Me.txt_Veiculo.Location = New System.Drawing.Point(660, 108)
         Me.txt_Veiculo.Name = "txt_Veiculo"
         Me.txt_Veiculo.Size = New System.Drawing.Size(80, 21)
         Me.txt_Veiculo.TabIndex = 17
@@ -820,13 +820,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Veiculo
         '
         Me.lbl_Veiculo.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Veiculo.Location = New System.Drawing.Point(746, 114)
+        Me.lbl_Veiculo.Location = New System.Drawing.Point(746, 108)
         Me.lbl_Veiculo.Name = "lbl_Veiculo"
         Me.lbl_Veiculo.Size = New System.Drawing.Size(220, 21)
         '
         'btn_Veiculo
         '
-        Me.btn_Veiculo.Location = New System.Drawing.Point(970, 114)
+        Me.btn_Veiculo.Location = New System.Drawing.Point(970, 108)
         Me.btn_Veiculo.Name = "btn_Veiculo"
         Me.btn_Veiculo.Size = New System.Drawing.Size(24, 21)
         Me.btn_Veiculo.TabStop = False
@@ -835,7 +835,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         '
         'btn_Cadastro_Veiculo
         '
-        Me.btn_Cadastro_Veiculo.Location = New System.Drawing.Point(996, 114)
+        Me.btn_Cadastro_Veiculo.Location = New System.Drawing.Point(996, 108)
         Me.btn_Cadastro_Veiculo.Name = "btn_Cadastro_Veiculo"
         Me.btn_Cadastro_Veiculo.Size = New System.Drawing.Size(24, 21)
         Me.btn_Cadastro_Veiculo.TabStop = False
@@ -845,13 +845,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label20
         '
         Me.Label20.AutoSize = True
-        Me.Label20.Location = New System.Drawing.Point(560, 144)
+        Me.Label20.Location = New System.Drawing.Point(560, 136)
         Me.Label20.Name = "Label20"
         Me.Label20.Text = "Placa"
         '
         'txt_Placa
         '
-        Me.txt_Placa.Location = New System.Drawing.Point(660, 141)
+        Me.txt_Placa.Location = New System.Drawing.Point(660, 133)
         Me.txt_Placa.Name = "txt_Placa"
         Me.txt_Placa.Size = New System.Drawing.Size(80, 21)
         Me.txt_Placa.TabIndex = 18
@@ -860,13 +860,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label21
         '
         Me.Label21.AutoSize = True
-        Me.Label21.Location = New System.Drawing.Point(750, 144)
+        Me.Label21.Location = New System.Drawing.Point(750, 136)
         Me.Label21.Name = "Label21"
         Me.Label21.Text = "UF"
         '
         'txt_UFVeiculo
         '
-        Me.txt_UFVeiculo.Location = New System.Drawing.Point(776, 141)
+        Me.txt_UFVeiculo.Location = New System.Drawing.Point(776, 133)
         Me.txt_UFVeiculo.Name = "txt_UFVeiculo"
         Me.txt_UFVeiculo.Size = New System.Drawing.Size(30, 21)
         Me.txt_UFVeiculo.TabIndex = 19
@@ -875,13 +875,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label22
         '
         Me.Label22.AutoSize = True
-        Me.Label22.Location = New System.Drawing.Point(816, 144)
+        Me.Label22.Location = New System.Drawing.Point(816, 136)
         Me.Label22.Name = "Label22"
         Me.Label22.Text = "ANTT"
         '
         'txt_ANTT
         '
-        Me.txt_ANTT.Location = New System.Drawing.Point(856, 141)
+        Me.txt_ANTT.Location = New System.Drawing.Point(856, 133)
         Me.txt_ANTT.Name = "txt_ANTT"
         Me.txt_ANTT.Size = New System.Drawing.Size(110, 21)
         Me.txt_ANTT.TabIndex = 20
@@ -890,13 +890,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label23
         '
         Me.Label23.AutoSize = True
-        Me.Label23.Location = New System.Drawing.Point(560, 171)
+        Me.Label23.Location = New System.Drawing.Point(560, 161)
         Me.Label23.Name = "Label23"
         Me.Label23.Text = "NF Produtor"
         '
         'txt_NFP
         '
-        Me.txt_NFP.Location = New System.Drawing.Point(660, 168)
+        Me.txt_NFP.Location = New System.Drawing.Point(660, 158)
         Me.txt_NFP.Name = "txt_NFP"
         Me.txt_NFP.Size = New System.Drawing.Size(80, 21)
         Me.txt_NFP.TabIndex = 21
@@ -905,13 +905,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label24
         '
         Me.Label24.AutoSize = True
-        Me.Label24.Location = New System.Drawing.Point(750, 171)
+        Me.Label24.Location = New System.Drawing.Point(750, 161)
         Me.Label24.Name = "Label24"
         Me.Label24.Text = "Peso NFP"
         '
         'txt_Peso_NFP
         '
-        Me.txt_Peso_NFP.Location = New System.Drawing.Point(816, 168)
+        Me.txt_Peso_NFP.Location = New System.Drawing.Point(816, 158)
         Me.txt_Peso_NFP.Name = "txt_Peso_NFP"
         Me.txt_Peso_NFP.Size = New System.Drawing.Size(100, 21)
         Me.txt_Peso_NFP.TabIndex = 22
@@ -919,13 +919,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label25
         '
         Me.Label25.AutoSize = True
-        Me.Label25.Location = New System.Drawing.Point(560, 198)
+        Me.Label25.Location = New System.Drawing.Point(560, 186)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "Peso Entrada"
         '
         'txt_Peso_Entrada
         '
-        Me.txt_Peso_Entrada.Location = New System.Drawing.Point(660, 195)
+        Me.txt_Peso_Entrada.Location = New System.Drawing.Point(660, 183)
         Me.txt_Peso_Entrada.Name = "txt_Peso_Entrada"
         Me.txt_Peso_Entrada.Size = New System.Drawing.Size(80, 21)
         Me.txt_Peso_Entrada.TabIndex = 23
@@ -933,7 +933,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_DtEntrada
         '
         Me.lbl_DtEntrada.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_DtEntrada.Location = New System.Drawing.Point(746, 195)
+        Me.lbl_DtEntrada.Location = New System.Drawing.Point(746, 183)
         Me.lbl_DtEntrada.Name = "lbl_DtEntrada"
         Me.lbl_DtEntrada.Size = New System.Drawing.Size(150, 21)
         Me.lbl_DtEntrada.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -941,13 +941,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label26
         '
         Me.Label26.AutoSize = True
-        Me.Label26.Location = New System.Drawing.Point(560, 225)
+        Me.Label26.Location = New System.Drawing.Point(560, 211)
         Me.Label26.Name = "Label26"
         Me.Label26.Text = "Peso Saída"
         '
         'txt_Peso_Saida
         '
-        Me.txt_Peso_Saida.Location = New System.Drawing.Point(660, 222)
+        Me.txt_Peso_Saida.Location = New System.Drawing.Point(660, 208)
         Me.txt_Peso_Saida.Name = "txt_Peso_Saida"
         Me.txt_Peso_Saida.Size = New System.Drawing.Size(80, 21)
         Me.txt_Peso_Saida.TabIndex = 24
@@ -955,7 +955,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_DtSaida
         '
         Me.lbl_DtSaida.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_DtSaida.Location = New System.Drawing.Point(746, 222)
+        Me.lbl_DtSaida.Location = New System.Drawing.Point(746, 208)
         Me.lbl_DtSaida.Name = "lbl_DtSaida"
         Me.lbl_DtSaida.Size = New System.Drawing.Size(150, 21)
         Me.lbl_DtSaida.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -963,13 +963,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label27
         '
         Me.Label27.AutoSize = True
-        Me.Label27.Location = New System.Drawing.Point(560, 252)
+        Me.Label27.Location = New System.Drawing.Point(560, 236)
         Me.Label27.Name = "Label27"
         Me.Label27.Text = "Umidade (Grau)"
         '
         'txt_Umidade
         '
-        Me.txt_Umidade.Location = New System.Drawing.Point(660, 249)
+        Me.txt_Umidade.Location = New System.Drawing.Point(660, 233)
         Me.txt_Umidade.Name = "txt_Umidade"
         Me.txt_Umidade.Size = New System.Drawing.Size(80, 21)
         Me.txt_Umidade.TabIndex = 25
@@ -977,7 +977,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Pr_Umidade
         '
         Me.lbl_Pr_Umidade.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Pr_Umidade.Location = New System.Drawing.Point(746, 249)
+        Me.lbl_Pr_Umidade.Location = New System.Drawing.Point(746, 233)
         Me.lbl_Pr_Umidade.Name = "lbl_Pr_Umidade"
         Me.lbl_Pr_Umidade.Size = New System.Drawing.Size(70, 21)
         Me.lbl_Pr_Umidade.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -985,7 +985,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Desc_Umidade
         '
         Me.lbl_Desc_Umidade.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Desc_Umidade.Location = New System.Drawing.Point(822, 249)
+        Me.lbl_Desc_Umidade.Location = New System.Drawing.Point(822, 233)
         Me.lbl_Desc_Umidade.Name = "lbl_Desc_Umidade"
         Me.lbl_Desc_Umidade.Size = New System.Drawing.Size(110, 21)
         Me.lbl_Desc_Umidade.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -993,13 +993,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label28
         '
         Me.Label28.AutoSize = True
-        Me.Label28.Location = New System.Drawing.Point(560, 279)
+        Me.Label28.Location = New System.Drawing.Point(560, 261)
         Me.Label28.Name = "Label28"
         Me.Label28.Text = "Impureza (Grau)"
         '
         'txt_Impureza
         '
-        Me.txt_Impureza.Location = New System.Drawing.Point(660, 276)
+        Me.txt_Impureza.Location = New System.Drawing.Point(660, 258)
         Me.txt_Impureza.Name = "txt_Impureza"
         Me.txt_Impureza.Size = New System.Drawing.Size(80, 21)
         Me.txt_Impureza.TabIndex = 26
@@ -1007,7 +1007,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Pr_Impureza
         '
         Me.lbl_Pr_Impureza.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Pr_Impureza.Location = New System.Drawing.Point(746, 276)
+        Me.lbl_Pr_Impureza.Location = New System.Drawing.Point(746, 258)
         Me.lbl_Pr_Impureza.Name = "lbl_Pr_Impureza"
         Me.lbl_Pr_Impureza.Size = New System.Drawing.Size(70, 21)
         Me.lbl_Pr_Impureza.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1015,7 +1015,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Desc_Impureza
         '
         Me.lbl_Desc_Impureza.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Desc_Impureza.Location = New System.Drawing.Point(822, 276)
+        Me.lbl_Desc_Impureza.Location = New System.Drawing.Point(822, 258)
         Me.lbl_Desc_Impureza.Name = "lbl_Desc_Impureza"
         Me.lbl_Desc_Impureza.Size = New System.Drawing.Size(110, 21)
         Me.lbl_Desc_Impureza.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1023,14 +1023,14 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label29
         '
         Me.Label29.AutoSize = True
-        Me.Label29.Location = New System.Drawing.Point(560, 306)
+        Me.Label29.Location = New System.Drawing.Point(560, 286)
         Me.Label29.Name = "Label29"
         Me.Label29.Text = "Secagem"
         '
         'lbl_Pr_Secagem
         '
         Me.lbl_Pr_Secagem.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Pr_Secagem.Location = New System.Drawing.Point(746, 303)
+        Me.lbl_Pr_Secagem.Location = New System.Drawing.Point(746, 283)
         Me.lbl_Pr_Secagem.Name = "lbl_Pr_Secagem"
         Me.lbl_Pr_Secagem.Size = New System.Drawing.Size(70, 21)
         Me.lbl_Pr_Secagem.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1038,7 +1038,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_Desc_Secagem
         '
         Me.lbl_Desc_Secagem.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Desc_Secagem.Location = New System.Drawing.Point(822, 303)
+        Me.lbl_Desc_Secagem.Location = New System.Drawing.Point(822, 283)
         Me.lbl_Desc_Secagem.Name = "lbl_Desc_Secagem"
         Me.lbl_Desc_Secagem.Size = New System.Drawing.Size(110, 21)
         Me.lbl_Desc_Secagem.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1046,14 +1046,14 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label30
         '
         Me.Label30.AutoSize = True
-        Me.Label30.Location = New System.Drawing.Point(560, 333)
+        Me.Label30.Location = New System.Drawing.Point(560, 311)
         Me.Label30.Name = "Label30"
         Me.Label30.Text = "Peso Bruto - Tara"
         '
         'lbl_Peso_Total
         '
         Me.lbl_Peso_Total.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Peso_Total.Location = New System.Drawing.Point(822, 330)
+        Me.lbl_Peso_Total.Location = New System.Drawing.Point(822, 308)
         Me.lbl_Peso_Total.Name = "lbl_Peso_Total"
         Me.lbl_Peso_Total.Size = New System.Drawing.Size(110, 21)
         Me.lbl_Peso_Total.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1061,14 +1061,14 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label31
         '
         Me.Label31.AutoSize = True
-        Me.Label31.Location = New System.Drawing.Point(560, 360)
+        Me.Label31.Location = New System.Drawing.Point(560, 336)
         Me.Label31.Name = "Label31"
         Me.Label31.Text = "Descontos"
         '
         'lbl_Descontos
         '
         Me.lbl_Descontos.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Descontos.Location = New System.Drawing.Point(822, 357)
+        Me.lbl_Descontos.Location = New System.Drawing.Point(822, 333)
         Me.lbl_Descontos.Name = "lbl_Descontos"
         Me.lbl_Descontos.Size = New System.Drawing.Size(110, 21)
         Me.lbl_Descontos.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1076,14 +1076,14 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label32
         '
         Me.Label32.AutoSize = True
-        Me.Label32.Location = New System.Drawing.Point(560, 387)
+        Me.Label32.Location = New System.Drawing.Point(560, 361)
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "Peso Líquido"
         '
         'lbl_Peso_Liquido
         '
         Me.lbl_Peso_Liquido.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_Peso_Liquido.Location = New System.Drawing.Point(822, 384)
+        Me.lbl_Peso_Liquido.Location = New System.Drawing.Point(822, 358)
         Me.lbl_Peso_Liquido.Name = "lbl_Peso_Liquido"
         Me.lbl_Peso_Liquido.Size = New System.Drawing.Size(110, 21)
         Me.lbl_Peso_Liquido.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1091,13 +1091,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label33
         '
         Me.Label33.AutoSize = True
-        Me.Label33.Location = New System.Drawing.Point(560, 414)
+        Me.Label33.Location = New System.Drawing.Point(560, 386)
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "Valor Unitário"
         '
         'txt_VlUnitario
         '
-        Me.txt_VlUnitario.Location = New System.Drawing.Point(660, 411)
+        Me.txt_VlUnitario.Location = New System.Drawing.Point(660, 383)
         Me.txt_VlUnitario.Name = "txt_VlUnitario"
         Me.txt_VlUnitario.Size = New System.Drawing.Size(80, 21)
         Me.txt_VlUnitario.TabIndex = 27
@@ -1105,7 +1105,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'lbl_VlTotal
         '
         Me.lbl_VlTotal.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lbl_VlTotal.Location = New System.Drawing.Point(822, 411)
+        Me.lbl_VlTotal.Location = New System.Drawing.Point(822, 383)
         Me.lbl_VlTotal.Name = "lbl_VlTotal"
         Me.lbl_VlTotal.Size = New System.Drawing.Size(110, 21)
         Me.lbl_VlTotal.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1113,13 +1113,13 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         'Label34
         '
         Me.Label34.AutoSize = True
-        Me.Label34.Location = New System.Drawing.Point(560, 441)
+        Me.Label34.Location = New System.Drawing.Point(560, 411)
         Me.Label34.Name = "Label34"
         Me.Label34.Text = "Observações"
         '
         'txt_Obs
         '
-        Me.txt_Obs.Location = New System.Drawing.Point(660, 438)
+        Me.txt_Obs.Location = New System.Drawing.Point(660, 408)
         Me.txt_Obs.Name = "txt_Obs"
         Me.txt_Obs.Size = New System.Drawing.Size(306, 21)
         Me.txt_Obs.TabIndex = 28
@@ -1132,12 +1132,12 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         Me.dgv_Pesquisa.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dgv_Pesquisa.AutoGenerateColumns = False
         Me.dgv_Pesquisa.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CD_LANCAMENTO, Me.CD_STATUS, Me.DS_STATUS, Me.DT_ENTRADA, Me.DS_ENTIDADE, Me.DS_PRODUTO, Me.NR_PESO_ENTRADA, Me.NR_PESO_SAIDA, Me.NR_PESO_LIQUIDO, Me.NR_PLACA, Me.NR_NFP})
-        Me.dgv_Pesquisa.Location = New System.Drawing.Point(12, 498)
+        Me.dgv_Pesquisa.Location = New System.Drawing.Point(12, 464)
         Me.dgv_Pesquisa.Name = "dgv_Pesquisa"
         Me.dgv_Pesquisa.ReadOnly = True
         Me.dgv_Pesquisa.RowHeadersVisible = False
         Me.dgv_Pesquisa.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.dgv_Pesquisa.Size = New System.Drawing.Size(1016, 160)
+        Me.dgv_Pesquisa.Size = New System.Drawing.Size(1016, 130)
         Me.dgv_Pesquisa.TabStop = False
         '
         'CD_LANCAMENTO
@@ -1171,6 +1171,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         Me.DT_ENTRADA.Name = "DT_ENTRADA"
         Me.DT_ENTRADA.ReadOnly = True
         Me.DT_ENTRADA.Width = 120
+        Me.DT_ENTRADA.DefaultCellStyle = New System.Windows.Forms.DataGridViewCellStyle() With {.Format = "dd/MM/yyyy HH:mm"}
         '
         'DS_ENTIDADE
         '
@@ -1195,6 +1196,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         Me.NR_PESO_ENTRADA.Name = "NR_PESO_ENTRADA"
         Me.NR_PESO_ENTRADA.ReadOnly = True
         Me.NR_PESO_ENTRADA.Width = 90
+        Me.NR_PESO_ENTRADA.DefaultCellStyle = New System.Windows.Forms.DataGridViewCellStyle() With {.Format = "#,##0", .Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight}
         '
         'NR_PESO_SAIDA
         '
@@ -1203,6 +1205,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         Me.NR_PESO_SAIDA.Name = "NR_PESO_SAIDA"
         Me.NR_PESO_SAIDA.ReadOnly = True
         Me.NR_PESO_SAIDA.Width = 90
+        Me.NR_PESO_SAIDA.DefaultCellStyle = New System.Windows.Forms.DataGridViewCellStyle() With {.Format = "#,##0", .Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight}
         '
         'NR_PESO_LIQUIDO
         '
@@ -1211,6 +1214,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         Me.NR_PESO_LIQUIDO.Name = "NR_PESO_LIQUIDO"
         Me.NR_PESO_LIQUIDO.ReadOnly = True
         Me.NR_PESO_LIQUIDO.Width = 90
+        Me.NR_PESO_LIQUIDO.DefaultCellStyle = New System.Windows.Forms.DataGridViewCellStyle() With {.Format = "#,##0", .Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight}
         '
         'NR_PLACA
         '
@@ -1232,7 +1236,7 @@ Partial Class frm_Cereais_Movimento_Entrada_Saida
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1040, 670)
+        Me.ClientSize = New System.Drawing.Size(1040, 606)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.lbl_Cod)
         Me.Controls.Add(Me.Label_Status)

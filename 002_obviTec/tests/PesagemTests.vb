@@ -4,8 +4,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' The weighing ticket (frm_Cereais_Movimento_Entrada_Saida) and the pending list, driven through the screens' own
 ''' handlers: a ticket filled through the field searches and weighed in stays pending, opens from the pending list,
 ''' closes with its second weight, is found, printed and deleted; and the net weight rules (entry/exit, grades in and
-''' out of the discount table's ranges, single grades, no table). The seed's discount tables: SOJA by grade ranges
-''' (moisture 14,01-18 3 %, impurity 1,01-3 1,5 %), MILHO by single grades (15: moisture 1,5 %, drying 0,5 %).
+''' out of the discount table's ranges, single grades, no table).
 ''' </summary>
 Public Class PesagemTests
 
@@ -16,6 +15,21 @@ Public Class PesagemTests
     Private Shared Function Entidade(nome As String) As Long
         Return CLng(Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE DS_ENTIDADE = '" & nome & "'"))
     End Function
+
+    ''' <summary>
+    ''' The discount tables the rules are tried on, in branch 1 (other tests change the seed's): SOJA by grade ranges
+    ''' of the registered discounts (moisture 14,01-18: 3 %, 18,01-25: 8 %; impurity 1,01-3: 1,5 %), MILHO by single
+    ''' grades (14: none; 15: moisture 1,5 %, impurity 1 %, drying 0,5 %), TRIGO without a table.
+    ''' </summary>
+    Private Shared Sub Tabelas_Descontos()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND CD_MATERIAL IN (" &
+                                  Material("SOJA EM GRAOS") & ", " & Material("MILHO EM GRAOS") & ", " & Material("TRIGO EM GRAOS") & ")")
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_TABELAS_DESCONTOS (CD_MATERIAL, CD_FILIAL, X_UTILIZA_TABELA_DESCONTOS, CD_DESCONTO, NR_GRAU, NR_GRAU_FINAL, VL_PERCENTUAL_DESCONTO, NR_TOLERANCIA) " &
+                                  "SELECT " & Material("SOJA EM GRAOS") & ", 1, 1, D.CD_DESCONTO, F.GRAU, F.FINAL, F.PERCENTUAL, 0 FROM DBO.TBL_CEREAIS_DESCONTOS D JOIN " &
+                                  "(VALUES ('UMIDADE', 14.01, 18.00, 3.00), ('UMIDADE', 18.01, 25.00, 8.00), ('IMPUREZA', 1.01, 3.00, 1.50)) AS F(DESCONTO, GRAU, FINAL, PERCENTUAL) ON D.DS_DESCONTO = F.DESCONTO")
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_TABELAS_DESCONTOS (CD_MATERIAL, CD_FILIAL, X_UTILIZA_TABELA_DESCONTOS, NR_GRAU, NR_PR_DESCONTO_UMIDADE, NR_PR_DESCONTO_IMPUREZA, NR_PR_DESCONTO_SECAGEM) " &
+                                  "VALUES (" & Material("MILHO EM GRAOS") & ", 1, 0, 14, 0, 0, 0), (" & Material("MILHO EM GRAOS") & ", 1, 0, 15, 1.5, 1, 0.5)")
+    End Sub
 
     ''' <summary>The field's "..." button, its search answered with the code.</summary>
     Private Shared Sub Pesquisar(f As Form, botao As String, pesquisa As String, codigo As Object)
@@ -72,6 +86,7 @@ Public Class PesagemTests
 
     <Fact>
     Public Sub Pendente_aberto_da_lista_fecha_com_o_segundo_peso_e_os_descontos()
+        Tabelas_Descontos()
         Dim f = Novo_Ticket("SOJA EM GRAOS", 30000)
         Tecla(f, Variaveis.Cd_Salvar)
         Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
@@ -187,6 +202,7 @@ Public Class PesagemTests
 
     <Fact>
     Public Sub Descontos_pelos_graus_da_tabela()
+        Tabelas_Descontos()
         ' Grade ranges (SOJA): in a range, out of every range.
         Dim f = Novo_Ticket("SOJA EM GRAOS", 20000)
         Try
