@@ -248,4 +248,24 @@ Public Class PesagemTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Saldo_do_contrato_pelos_tickets_do_produtor()
+        Tabelas_Descontos()
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_CONTRATOS (CD_EMPRESA, CD_FILIAL, CD_ENTIDADE, CD_MATERIAL, NR_QUANTIDADE) VALUES (1, 1, " &
+                                  Entidade("JOAO DA SILVA") & ", " & Material("TRIGO EM GRAOS") & ", 50000)")
+        Dim contrato = CLng(Valor("SELECT MAX(CD_CONTRATO) FROM DBO.TBL_CEREAIS_CONTRATOS"))
+        Dim f = Novo_Ticket("TRIGO EM GRAOS", 30000)
+        Try
+            Assert.True(Digitar(f, "txt_Contrato", contrato))
+            Assert.Equal("Contratado: 50.000   Movimentado: 0   Saldo: 50.000", Campo(f, "lbl_Saldo_Contrato").Text)
+            Assert.True(Digitar(f, "txt_Peso_Saida", "12000"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("Contratado: 50.000   Movimentado: 18.000   Saldo: 32.000", Campo(f, "lbl_Saldo_Contrato").Text)
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_CONTRATO = " & contrato)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato)
+        End Try
+    End Sub
+
 End Class
