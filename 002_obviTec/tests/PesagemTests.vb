@@ -92,7 +92,6 @@ Public Class PesagemTests
         Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
         Fechar(f)
 
-        Variaveis.frm_Nome = "frm_Principal_Menu_Principal"
         Dim lista = Abrir(Of frm_Busca_Tickets_Pesagem_Pendentes)()
         Dim dgv = CType(Campo(lista, "dgv_Pesquisa"), DataGridView)
         Dim linha = dgv.Rows.Cast(Of DataGridViewRow)().First(Function(l) CLng(l.Cells(0).Value) = codigo)
