@@ -7,6 +7,19 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' out of the discount table's ranges, single grades, no table).
 ''' </summary>
 Public Class PesagemTests
+    Implements IDisposable
+
+    Private ReadOnly Ultimo_Ticket As Long
+
+    Public Sub New()
+        Entrar()
+        Ultimo_Ticket = CLng(Valor("SELECT COALESCE(MAX(CD_LANCAMENTO), 0) FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA"))
+    End Sub
+
+    ''' <summary>The tickets a test weighed are removed after it.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_LANCAMENTO > " & Ultimo_Ticket)
+    End Sub
 
     Private Shared Function Material(nome As String) As Long
         Return CLng(Valor("SELECT CD_MATERIAL FROM DBO.TBL_MATERIAIS WHERE DS_MATERIAL = '" & nome & "'"))
@@ -262,7 +275,6 @@ Public Class PesagemTests
             Assert.Equal("Contratado: 50.000   Movimentado: 18.000   Saldo: 32.000", Campo(f, "lbl_Saldo_Contrato").Text)
         Finally
             Fechar(f)
-            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_CONTRATO = " & contrato)
             ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato)
         End Try
     End Sub
