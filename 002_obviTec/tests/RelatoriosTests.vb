@@ -55,9 +55,9 @@ Public Class RelatoriosTests
         Return relatorio
     End Function
 
-    ''' <summary>Removes the weighing rows these tests put in the grain reports' source.</summary>
+    ''' <summary>Removes the weighing tickets these tests put in the grain reports' source.</summary>
     Private Shared Sub Limpar()
-        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.SRE_CEREAIS_EXTRATO_PRODUTOR WHERE CD_LANCAMENTO BETWEEN 990000 AND 990099")
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_LANCAMENTO BETWEEN 990000 AND 990099")
     End Sub
 
     Private Shared Function Parametro(relatorio As ReportDocument, nome As String) As String
@@ -68,7 +68,7 @@ Public Class RelatoriosTests
     Public Sub Diario_de_pesagem_por_data_copia_so_o_periodo_a_entidade_e_o_produto()
         Dim e = Entidade(), p = CLng(Valor("SELECT MIN(CD_MATERIAL) FROM DBO.SEL_MATERIAIS"))
         Limpar()
-        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.SRE_CEREAIS_EXTRATO_PRODUTOR (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES " &
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES " &
                                   $"(990001, {e}, {p}, 2, CURRENT_DATE), (990002, {e}, {p}, 2, CURRENT_DATE - 40), (990003, {e + 1000000}, {p}, 2, CURRENT_DATE)")
         Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
         Try
@@ -109,7 +109,7 @@ Public Class RelatoriosTests
     Public Sub Saldos_por_entidade_entrega_periodo_usuario_e_filtro_monsanto()
         Dim e = Entidade()
         Limpar()
-        ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.SRE_CEREAIS_EXTRATO_PRODUTOR (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES (990011, {e}, 1, 5, CURRENT_DATE)")
+        ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES (990011, {e}, 1, 5, CURRENT_DATE)")
         ArquivoRelatorio("rel_Cereais_Saldos_Entidade.lay")
         Dim f = Menu("mnu_Pesagem_Relatorios_Saldos_Entidade", "frm_Rel_Agricola_Saldos_Entidade")
         Try
@@ -193,7 +193,7 @@ Public Class RelatoriosTests
         Dim usuario = " WHERE CD_USUARIO = " & Variaveis.Codigo_Usuario
         ConexaoBd.CnBanco.Execute($"DELETE FROM {ticket} WHERE CD_LANCAMENTO = 990031")
         ConexaoBd.CnBanco.Execute($"INSERT INTO {ticket} (CD_LANCAMENTO, CD_EMPRESA, CD_FILIAL, CD_STATUS, CD_OPERACAO, CD_ENTIDADE, CD_PRODUTO, CD_SAFRA, CD_CONTRATO, " &
-                                  $"NR_PESO_ENTRADA, NR_PESO_SAIDA, NR_PESO_TOTAL, NR_PESO_LIQUIDO, DT_ENTRADA) VALUES (990031, 1, 1, 2, 1, {e}, {p}, {safra}, 1, 30000, 12000, 18000, 17500, CURRENT_DATE)")
+                                  $"NR_PESO_ENTRADA, NR_PESO_SAIDA, NR_PESO_TOTAL, NR_PESO_LIQUIDO, DT_ENTRADA) VALUES (990031, 1, 1, 2, 1, {e}, {p}, {safra}, 1, 30000, 12000, 18000, 17500, LOCALTIMESTAMP)")
         Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
         Dim g = Menu("mnu_Pesagem_Relatorios_Saldos_Contratos", "frm_Rel_Agricola_Saldos_Contratos")
         Try
