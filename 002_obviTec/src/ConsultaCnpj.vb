@@ -36,7 +36,8 @@ Public Module ConsultaCnpj
             Throw New Exception("Serviço de consulta de CNPJ indisponível (" & Url & "): " & ex.Message, ex)
         End Try
         If xml.Root.Element("status")?.Value <> "OK" Then Throw New Exception(If(xml.Root.Element("message")?.Value, "CNPJ não encontrado."))
-        Return xml.Root.Elements().ToDictionary(Function(x) x.Name.LocalName, Function(x) x.Value)
+        ' Written in capitals, as the registration screens keep their text (the e-mail as given).
+        Return xml.Root.Elements().ToDictionary(Function(x) x.Name.LocalName, Function(x) If(x.Name.LocalName = "email", x.Value, UCase(x.Value)))
     End Function
 
 End Module

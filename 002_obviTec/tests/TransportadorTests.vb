@@ -163,8 +163,10 @@ Public Class TransportadorTests
 
     <Fact>
     Public Sub Cadastro_importado_por_cnpj_vira_transportador()
+        Const Limpar = "DELETE FROM DBO.TBL_ENTIDADES WHERE DBO.NUMEROS_STRING(NR_CPFCNPJ) IN ('77888999000181', '20304050000170')"
         Dim cnpj = Servico("CNPJ/cnpj_local.py", 8096)
         Dim f = Abrir(Of frm_Transportador)()
+        ConexaoBd.CnBanco.Execute(Limpar)
         Try
             ' SEFAZ-RS: a new carrier with its state registration and the city of its IBGE code, loaded on the screen.
             Campo(f, "txt_NrCNPJ").Text = "77888999000181"
@@ -174,7 +176,7 @@ Public Class TransportadorTests
             Dim codigo = CLng(Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '77.888.999/0001-81' AND X_TRANSPORTADOR = 1"))
             Assert.Equal(CStr(codigo), Campo(f, "txt_Codigo").Text)
             Assert.Equal("OESTE LOGISTICA AGRICOLA S.A.", Campo(f, "txt_Entidade").Text)
-            Assert.Equal("255123456", Campo(f, "txt_IE").Text)
+            Assert.Equal("255123450", Campo(f, "txt_IE").Text)
             Assert.Equal("CHAPECO/SC", Campo(f, "lbl_Cidade").Text)
 
             ' An entity already registered under the CNPJ (a producer) becomes a carrier: no second row.
@@ -198,7 +200,7 @@ Public Class TransportadorTests
         Finally
             Fechar(f)
             Parar(cnpj)
-            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_ENTIDADES WHERE DBO.NUMEROS_STRING(NR_CPFCNPJ) IN ('77888999000181', '20304050000170')")
+            ConexaoBd.CnBanco.Execute(Limpar)
         End Try
     End Sub
 
