@@ -196,6 +196,7 @@ Public Class RelatoriosTests
                                   $"NR_PESO_ENTRADA, NR_PESO_SAIDA, NR_PESO_TOTAL, NR_PESO_LIQUIDO, DT_ENTRADA) VALUES (990031, 1, 1, 2, 1, {e}, {p}, {safra}, 1, 30000, 12000, 18000, 17500, LOCALTIMESTAMP)")
         Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
         Dim g = Menu("mnu_Pesagem_Relatorios_Saldos_Contratos", "frm_Rel_Agricola_Saldos_Contratos")
+        Dim h As Form = Nothing
         Try
             ' The weighing diary (and the statement and balances, which copy the same source) takes the harvest's ticket.
             Datas(f, Date.Today, Date.Today)
@@ -214,9 +215,17 @@ Public Class RelatoriosTests
             relatorio = Executar(g)
             Assert.Equal("{SRE_TMP_CEREAIS_CONTRATOS.CD_USUARIO} = " & Variaveis.Codigo_Usuario, relatorio.RecordSelectionFormula)
             Assert.Equal(1, CInt(Valor("SELECT CD_CONTRATO FROM DBO.SRE_TMP_CEREAIS_CONTRATOS" & usuario & " AND CD_LANCAMENTO = 990031")))
+
+            ' The deposit diary selects the tickets of the direct deposit operation: the entry operation's ticket.
+            Dialogos.Iniciar()
+            h = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Deposito", "frmRelatoriosDiarioPesagem")
+            Datas(h, Date.Today, Date.Today, "txtDataInicial", "txtDataFinal")
+            Assert.StartsWith("{SEL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA.NR_TIPO_OPERACAO} = 1 AND", Executar(h).RecordSelectionFormula)
+            Assert.Equal(1, CInt(Valor("SELECT NR_TIPO_OPERACAO FROM DBO.SEL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE CD_LANCAMENTO = 990031")))
         Finally
             ConexaoBd.CnBanco.Execute($"DELETE FROM {ticket} WHERE CD_LANCAMENTO = 990031")
             f.Close() : g.Close()
+            If h IsNot Nothing Then h.Close()
         End Try
     End Sub
 
