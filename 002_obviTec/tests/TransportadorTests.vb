@@ -18,34 +18,38 @@ Public Class TransportadorTests
         Const Limpar = "DELETE FROM DBO.TBL_ENTIDADES WHERE DBO.NUMEROS_STRING(NR_CPFCNPJ) = '44555666000181'"
         ConexaoBd.CnBanco.Execute(Limpar)
         Dim t = Ticket()
+        Dim falha As Exception = Nothing, aberto As String = Nothing
         Try
+            ' The ticket's "+" opens the carrier screen, where a new carrier is registered.
             t.txt_Transportador.Text = ""
-            Dim f = Abrir(Of frm_Transportador)()
-            Try
-                Assert.True(Digitar(f, "txt_Entidade", "TRANSPORTES TESTE LTDA"))
-                Assert.True(Digitar(f, "txt_Fantasia", "TRANSTESTE"))
-                Assert.True(Digitar(f, "txt_NrCNPJ", "44555666000181"))
-                Assert.True(Digitar(f, "txt_CEP", "98005-000"))
-                Assert.True(Digitar(f, "txt_Cidade", CStr(Valor("SELECT CD_CIDADE FROM DBO.TBL_ENDERECO_CIDADES WHERE DS_CIDADE = 'CRUZ ALTA'"))))
-                Assert.True(Digitar(f, "txt_Endereco", "RUA GENERAL OSORIO"))
-                Assert.True(Digitar(f, "txt_Bairro", "CENTRO"))
-                Tecla(f, Variaveis.Cd_Salvar)
-                Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
-                Assert.Equal(1, CInt(Valor("SELECT X_TRANSPORTADOR FROM DBO.TBL_ENTIDADES WHERE CD_ENTIDADE = " & codigo)))
-                Assert.Equal(CStr(codigo), t.txt_Transportador.Text)
-                Assert.Equal("TRANSPORTES TESTE LTDA", t.lbl_Transportador.Text)
-            Finally
-                Fechar(f)
-            End Try
+            Dialogos.Quando("frm_Transportador", Sub(f)
+                                                     Try
+                                                         Digitar(f, "txt_Entidade", "TRANSPORTES TESTE LTDA")
+                                                         Digitar(f, "txt_Fantasia", "TRANSTESTE")
+                                                         Digitar(f, "txt_NrCNPJ", "44555666000181")
+                                                         Digitar(f, "txt_CEP", "98005-000")
+                                                         Digitar(f, "txt_Cidade", CStr(Valor("SELECT CD_CIDADE FROM DBO.TBL_ENDERECO_CIDADES WHERE DS_CIDADE = 'CRUZ ALTA'")))
+                                                         Digitar(f, "txt_Endereco", "RUA GENERAL OSORIO")
+                                                         Digitar(f, "txt_Bairro", "CENTRO")
+                                                         Tecla(f, Variaveis.Cd_Salvar)
+                                                     Catch ex As Exception
+                                                         falha = ex
+                                                     End Try
+                                                     f.Close()
+                                                 End Sub)
+            Chamar(t, "btn_Cadastro_Transportador_Click", t, EventArgs.Empty)
+            If falha IsNot Nothing Then Throw falha
+            Dim codigo = CLng(Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '44.555.666/0001-81' AND X_TRANSPORTADOR = 1"))
+            Assert.Equal(CStr(codigo), t.txt_Transportador.Text)
+            Assert.Equal("TRANSPORTES TESTE LTDA", t.lbl_Transportador.Text)
 
             ' Opened again from the ticket, the screen shows the ticket's carrier.
-            Dim g = Abrir(Of frm_Transportador)()
-            Try
-                Assert.Equal(t.txt_Transportador.Text, Campo(g, "txt_Codigo").Text)
-                Assert.Equal("TRANSPORTES TESTE LTDA", Campo(g, "txt_Entidade").Text)
-            Finally
-                Fechar(g)
-            End Try
+            Dialogos.Quando("frm_Transportador", Sub(f)
+                                                     aberto = Campo(f, "txt_Codigo").Text & " " & Campo(f, "txt_Entidade").Text
+                                                     f.Close()
+                                                 End Sub)
+            Chamar(t, "btn_Cadastro_Transportador_Click", t, EventArgs.Empty)
+            Assert.Equal(codigo & " TRANSPORTES TESTE LTDA", aberto)
         Finally
             Fechar(t)
             ConexaoBd.CnBanco.Execute(Limpar)
@@ -68,23 +72,28 @@ Public Class TransportadorTests
         Try
             t.txt_Transportador.Text = CStr(transportador)
             t.txt_Veiculo.Text = ""
-            Dim f = Abrir(Of frmTransportadorVeiculos)()
-            Try
-                Assert.False(Digitar(f, "txt_Transportador", "999999"))
-                Assert.Equal("Nenhum Registro com este Código.", Erro(f, "txt_Transportador"))
-                Assert.True(Digitar(f, "txt_Transportador", transportador))
-                Assert.True(Digitar(f, "txt_Veiculo", "CAMINHAO TESTE"))
-                Assert.True(Digitar(f, "txt_Placa", "ABC1D23"))
-                Assert.True(Digitar(f, "txt_UFVeiculo", Valor("SELECT CD_ESTADO FROM DBO.TBL_ENDERECO_ESTADOS WHERE DS_UF = 'RS'")))
-                Campo(f, "txt_ANTT").Text = "12345678"
-                Chamar(f, "frm_Transportador_Veiculos_KeyDown", f, New KeyEventArgs(CType(Variaveis.Cd_Salvar, Keys)))
-                Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
-                Assert.Equal(transportador, CLng(Valor("SELECT CD_TRANSPORTADOR FROM DBO.TBL_ENTIDADES_VEICULOS WHERE CD_VEICULO = " & codigo)))
-                Assert.Equal(CStr(codigo), t.txt_Veiculo.Text)
-                Assert.Equal("CAMINHAO TESTE", t.lbl_Veiculo.Text)
-            Finally
-                Fechar(f)
-            End Try
+            ' The ticket's "+" opens the vehicle screen: a carrier code that is no carrier is refused, the vehicle saved.
+            Dim falha As Exception = Nothing, recusa As String = Nothing
+            Dialogos.Quando("frmTransportadorVeiculos", Sub(f)
+                                                            Try
+                                                                If Not Digitar(f, "txt_Transportador", "999999") Then recusa = Erro(f, "txt_Transportador")
+                                                                Digitar(f, "txt_Transportador", transportador)
+                                                                Digitar(f, "txt_Veiculo", "CAMINHAO TESTE")
+                                                                Digitar(f, "txt_Placa", "ABC1D23")
+                                                                Digitar(f, "txt_UFVeiculo", Valor("SELECT CD_ESTADO FROM DBO.TBL_ENDERECO_ESTADOS WHERE DS_UF = 'RS'"))
+                                                                Campo(f, "txt_ANTT").Text = "12345678"
+                                                                Chamar(f, "frm_Transportador_Veiculos_KeyDown", f, New KeyEventArgs(CType(Variaveis.Cd_Salvar, Keys)))
+                                                            Catch ex As Exception
+                                                                falha = ex
+                                                            End Try
+                                                            f.Close()
+                                                        End Sub)
+            Chamar(t, "btn_Cadastro_Veiculo_Click", t, EventArgs.Empty)
+            If falha IsNot Nothing Then Throw falha
+            Assert.Equal("Nenhum Registro com este Código.", recusa)
+            Dim codigo = CLng(Valor("SELECT CD_VEICULO FROM DBO.TBL_ENTIDADES_VEICULOS WHERE CD_TRANSPORTADOR = " & transportador))
+            Assert.Equal(CStr(codigo), t.txt_Veiculo.Text)
+            Assert.Equal("CAMINHAO TESTE", t.lbl_Veiculo.Text)
             ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_ENTIDADES_VEICULOS (CD_TRANSPORTADOR, DS_VEICULO, NR_PLACA) VALUES (" & outro & ", 'CAMINHAO DE OUTRO', 'OUT0A00')")
 
             ' The ticket's vehicle search lists only its carrier's vehicles and hands back plate, state and ANTT.
@@ -96,8 +105,7 @@ Public Class TransportadorTests
                                                                  listados.AddRange(dgv.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells("DS_VEICULO").Value)))
                                                                  Chamar(p, "Selecionar")
                                                              End Sub)
-            Variaveis.frm_Nome = "frm_Cereais_Movimento_Entrada_Saida"
-            Centra_Pesquisa(New frmPesqTransportadorVeiculos, "frm_Cereais_Movimento_Entrada_Saida")
+            Chamar(t, "btn_Veiculo_Click", t, EventArgs.Empty)
             Assert.Equal({"CAMINHAO TESTE"}, listados)
             Assert.Equal("CAMINHAO TESTE", t.lbl_Veiculo.Text)
             Assert.Equal("ABC1D23", t.txt_Placa.Text)
