@@ -41,3 +41,8 @@ INSERT INTO dbo.tbl_cereais_lavouras (ds_lavoura, cd_cultura, dt_cadastro) VALUE
 
 INSERT INTO dbo.tbl_cereais_areas (ds_area, dt_cadastro) VALUES
     ('AREA NORTE', LOCALTIMESTAMP), ('AREA SUL', LOCALTIMESTAMP);
+
+-- The seed company's chart of accounts down to the clients' group (TBL_EMPRESAS.DS_CLASSIFICACAO_CONTA_CLIENTES),
+-- under which Gera_Conta_CTB_Clientes numbers each client's account (1.1.2.0001, ...).
+INSERT INTO dbo.tbl_contabil_plano_contas (cd_empresa, ds_conta, ds_classificacao, x_atributo) VALUES
+    (1, 'ATIVO', '1', 0), (1, 'ATIVO CIRCULANTE', '1.1', 0), (1, 'CLIENTES', '1.1.2', 0);

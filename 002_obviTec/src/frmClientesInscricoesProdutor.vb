@@ -661,7 +661,7 @@ Public Class frmClientesInscricoesProdutor
 
             If frm_Principal.ErrorProvider.GetError(txtInscricaoProdutor) <> "" Then
                 Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtInscricaoProdutor,
-                   Funcoes.CheckIE(Me.txtInscricaoProdutor.Text, UF.UF & " - " & Me.txtInscricaoProdutor.Text))
+                   Funcoes.CheckIE(Me.txtInscricaoProdutor.Text, UF.UF) & " - " & Me.txtInscricaoProdutor.Text)
             Else
                 Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtInscricaoProdutor, "")
                 ' On success, the inscription is reformatted with that state's mask.

@@ -452,6 +452,7 @@ Partial Public Class frm_Clientes
                     ' The lookup fills the city, its label, the district and the address. The
                     ' label it sets is the one txt_IE_Validating splits to get the state code.
                     Call FuncoesClientesInscricoesProdutor.Get_CEP(Me.txt_CEP, Me.txt_Cidade, Me.lbl_Cidade, Me.txt_Bairro, Me.txt_Endereco, Ds_UF, X_ESTRANGEIRA, True)
+                    Call ValidarBotaoBuscarCep()
                 Else
                     If Trim(Me.txt_CEP.Text) = "" Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, Me.txt_CEP, "Número do CEP é Obrigatório.")

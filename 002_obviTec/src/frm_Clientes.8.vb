@@ -363,12 +363,12 @@ Partial Public Class frm_Clientes
     End Sub
 
     ''' <summary>
-    ''' Phone numbers as the carrier screen takes them: 8 digits become 9999-9999, fewer are
-    ''' refused; the mobile also takes 9 digits (99999-9999).
+    ''' Phone numbers as the carrier screen takes them: 8 digits (the fields' length, the mobile's
+    ''' too) become 9999-9999, fewer are refused.
     ''' </summary>
     Private Sub txt_Telefone_Validating(sender As Object, e As CancelEventArgs) Handles txt_Telefone.Validating
         Try
-            ValidarTelefone(txt_Telefone, False, "Nr. de Telefone Informado é Inválido.", e)
+            ValidarTelefone(txt_Telefone, "Nr. de Telefone Informado é Inválido.", e)
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
         End Try
@@ -376,7 +376,7 @@ Partial Public Class frm_Clientes
 
     Private Sub txt_Fax_Validating(sender As Object, e As CancelEventArgs) Handles txt_Fax.Validating
         Try
-            ValidarTelefone(txt_Fax, False, "Nr. de Telefone Fax Informado é Inválido.", e)
+            ValidarTelefone(txt_Fax, "Nr. de Telefone Fax Informado é Inválido.", e)
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
         End Try
@@ -384,13 +384,13 @@ Partial Public Class frm_Clientes
 
     Private Sub txt_Celular_Validating(sender As Object, e As CancelEventArgs) Handles txt_Celular.Validating
         Try
-            ValidarTelefone(txt_Celular, True, "Nr. de Telefone Celular Informado é Inválido.", e)
+            ValidarTelefone(txt_Celular, "Nr. de Telefone Celular Informado é Inválido.", e)
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
-    Private Sub ValidarTelefone(campo As TextBox, celular As Boolean, mensagem As String, e As CancelEventArgs)
+    Private Sub ValidarTelefone(campo As TextBox, mensagem As String, e As CancelEventArgs)
         If campo.Text = txt_DescCampo Then Exit Sub
         If Len(campo.Text) = 0 Then
             Call Provider_Erro(frm_Principal.ErrorProvider, campo, "")
@@ -402,11 +402,7 @@ Partial Public Class frm_Clientes
             e.Cancel = True
             Exit Sub
         End If
-        If celular AndAlso Len(campo.Text) = 9 Then
-            campo.Text = Mid(campo.Text, 1, 5) & "-" & Mid(campo.Text, 6)
-        Else
-            campo.Text = Mid(campo.Text, 1, 4) & "-" & Mid(campo.Text, 5)
-        End If
+        campo.Text = Mid(campo.Text, 1, 4) & "-" & Mid(campo.Text, 5)
         Call Provider_Erro(frm_Principal.ErrorProvider, campo, "")
     End Sub
 
@@ -455,6 +451,26 @@ Partial Public Class frm_Clientes
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_CEP_Cobranca, "Número do CEP Informado é Inválido.")
                 End If
             End If
+        Catch ex As Exception
+            Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
+        End Try
+    End Sub
+
+    ''' <summary>The billing address takes the client's address (lkb_EnderecoCobranca), while editing.</summary>
+    Private Sub lkb_EnderecoCobranca_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lkb_EnderecoCobranca.LinkClicked
+        Try
+            If Not btn_Salvar.Enabled Then Exit Sub
+            txt_CEP_Cobranca.Text = txt_CEP.Text
+            txt_Cidade_Cobranca.Text = txt_Cidade.Text
+            lbl_Cidade_Cobranca.Text = lbl_Cidade.Text
+            txt_Endereco_Cobranca.Text = txt_Endereco.Text
+            txt_Numero_Cobranca.Text = txt_Numero.Text
+            txt_Letra_Cobranca.Text = txt_Letra.Text
+            txt_CxPostal_Cobranca.Text = txt_CxPostal.Text
+            txt_Complemento_Cobranca.Text = txt_Complemento.Text
+            txt_Bairro_Cobranca.Text = txt_Bairro.Text
+            CEP_Cobranca = CEP
+            Ds_UF_Cobranca = Ds_UF
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
         End Try
