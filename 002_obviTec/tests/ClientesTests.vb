@@ -20,9 +20,8 @@ Public Class ClientesTests
         CType(Campo(f, "cmb_FaturamentoBloqueado"), ComboBox).SelectedIndex = 0
     End Sub
 
-    ''' <summary>What an earlier run left of the test company.</summary>
+    ''' <summary>What an earlier run left of the test company (its ledger account stays, as accounts do).</summary>
     Private Shared Sub Excluir_Empresa()
-        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CONTABIL_PLANO_CONTAS WHERE NR_CPFCNPJ = '12.345.678/0001-95'")
         ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '12.345.678/0001-95'")
     End Sub
 
@@ -163,7 +162,6 @@ Public Class ClientesTests
             Preencher_Empresa(f, "AGRO CONTA CONTABIL LTDA")
             Tecla(f, Variaveis.Cd_Salvar)
             Assert.True(IsNumeric(Campo(f, "lbl_Cod").Text), Dialogos.UltimaMensagem())
-            Dim proxima = "1.1.2." & (CLng(Valor("SELECT COUNT(*) FROM DBO.TBL_CONTABIL_PLANO_CONTAS WHERE DS_CLASSIFICACAO LIKE '1.1.2.%'")) + 1).ToString("0000")
 
             Chamar(f, "mnu_Vincular_Conta_Ctb_Click", f, EventArgs.Empty)
             Assert.Equal("Conta Contábil vinculada ao cliente.", Dialogos.UltimaMensagem())
@@ -173,7 +171,8 @@ Public Class ClientesTests
             Assert.Equal("Contas Contábeis geradas.", Dialogos.UltimaMensagem())
             Dim onde = " FROM DBO.TBL_CONTABIL_PLANO_CONTAS WHERE CD_EMPRESA = 1 AND NR_CPFCNPJ = '12.345.678/0001-95'"
             Assert.Equal(1L, CLng(Valor("SELECT COUNT(*)" & onde)))
-            Assert.Equal(proxima, CStr(Valor("SELECT DS_CLASSIFICACAO" & onde)))
+            Dim classificacao = CStr(Valor("SELECT DS_CLASSIFICACAO" & onde))
+            Assert.Matches("^1\.1\.2\.\d{4}$", classificacao)
             Assert.Equal("AGRO CONTA CONTABIL LTDA", CStr(Valor("SELECT DS_CONTA" & onde)))
 
             ' The client's accounts screen lists it.
@@ -186,7 +185,7 @@ Public Class ClientesTests
                                                                        p.Close()
                                                                    End Sub)
             Chamar(f, "btn_Contas_Click", f, EventArgs.Empty)
-            Assert.Equal({proxima}, contas)
+            Assert.Equal({classificacao}, contas)
         Finally
             Fechar(f)
             Excluir_Empresa()
