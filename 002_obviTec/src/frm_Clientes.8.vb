@@ -498,6 +498,7 @@ Partial Public Class frm_Clientes
             Dim buscarCep As New frmBuscarCep(Trim(cidadeUf(1)), Trim(cidadeUf(0)), Trim(txt_Endereco.Text))
             buscarCep.FormOrigem = Me
             buscarCep.ShowDialog()
+            ValidarBotaoBuscarCep()
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
         End Try

@@ -104,6 +104,7 @@ Public Class ClientesTests
             Assert.Equal("99020-000", Campo(f, "txt_CEP").Text)
             Assert.Equal("Avenida Presidente Vargas", Campo(f, "txt_Endereco").Text)
             Assert.Equal("Vila Rodrigues", Campo(f, "txt_Bairro").Text)
+            Assert.True(Campo(f, "btnBuscarCep").Enabled)
         Finally
             Fechar(f)
         End Try
