@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Customers (frm_Clientes and what its menu opens: the CEP search, the producer registrations, the credit limit, the
 ''' ledger account), driven through the screens' own handlers against the database and the CEP stand-in
