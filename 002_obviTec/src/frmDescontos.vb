@@ -8,6 +8,7 @@ Public Class frmDescontos
     Public Sub New()
         MyBase.New("TBL_CEREAIS_DESCONTOS", "CD_DESCONTO", "DS_DESCONTO", "Cadastro de Descontos", AddressOf Pesquisa_Descontos)
         Me.Name = "frmDescontos"
+        Define_Relatorio("rel_Cereais_Descontos.lay", "RELAÇÃO DE DESCONTOS CADASTRADOS.", "Relatório de Descontos Cadastrados")
     End Sub
 
     Private Shared Function Pesquisa_Descontos() As Form

@@ -35,7 +35,11 @@ Public Class frm_Autoriza_Credito
         CancelButton = btn_Cancelar
     End Sub
 
-    Private Sub frm_Autoriza_Credito_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ''' <summary>
+    ''' Each time the dialog is shown (closing hides it, the same form is shown again): no answer yet, nothing typed.
+    ''' </summary>
+    Private Sub frm_Autoriza_Credito_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Visible Then Exit Sub
         X_Autorizou_Credito = False
         codigoUsuarioAutorizou = 0
         txt_Login.Text = ""

@@ -7,6 +7,7 @@ Public Class frm_Aviacao_Cultura
     Public Sub New()
         MyBase.New("TBL_AVIACAO_CULTURAS", "CD_CULTURA", "DS_CULTURA", "Cadastro de Culturas - Aviação", Function() frm_PesqAviacao_Culturas)
         Me.Name = "frm_Aviacao_Cultura"
+        Define_Relatorio("rel_Aviacao_Culturas.lay", "RELAÇÃO DE CULTURAS CADASTRADAS.", "Relatório de Culturas Cadastradas - Aviação")
     End Sub
 
 End Class

@@ -7,6 +7,7 @@ Public Class frm_Aviacao_Equipes
     Public Sub New()
         MyBase.New("TBL_AVIACAO_EQUIPES", "CD_EQUIPE", "DS_EQUIPE", "Cadastro de Equipes", Function() frm_PesqAviacao_Equipes)
         Me.Name = "frm_Aviacao_Equipes"
+        Define_Relatorio("rel_Aviacao_Equipes.lay", "RELAÇÃO DE EQUIPES CADASTRADAS.", "Relatório de Equipes Cadastradas")
     End Sub
 
 End Class

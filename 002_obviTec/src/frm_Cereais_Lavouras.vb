@@ -10,6 +10,7 @@ Public Class frm_Cereais_Lavouras
     Public Sub New()
         MyBase.New("TBL_CEREAIS_LAVOURAS", "CD_LAVOURA", "DS_LAVOURA", "Cadastro de Lavouras", Function() frm_PesqCereais_Lavouras)
         Me.Name = "frm_Cereais_Lavouras"
+        Define_Relatorio("rel_Cereais_Lavouras.lay", "RELAÇÃO DE LAVOURAS CADASTRADAS.", "Relatório de Lavouras Cadastradas")
         Adiciona_Relacionado("Cultura:", "CD_CULTURA", txt_Cultura, lbl_Cultura, "SELECT DS_CULTURA FROM DBO.TBL_CEREAIS_CULTURAS WHERE CD_CULTURA = ?", "Nenhuma Cultura com este Código.", Function() frm_PesqCereais_Culturas)
     End Sub
 

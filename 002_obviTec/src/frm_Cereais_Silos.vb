@@ -7,6 +7,7 @@ Public Class frm_Cereais_Silos
     Public Sub New()
         MyBase.New("TBL_CEREAIS_SILOS", "CD_SILO", "DS_SILO", "Cadastro de Silos", Function() frm_PesqCereais_Silos)
         Me.Name = "frm_Cereais_Silos"
+        Define_Relatorio("rel_Cereais_Silos.lay", "RELAÇÃO DE SILOS CADASTRADOS.", "Relatório de Silos Cadastrados")
     End Sub
 
 End Class

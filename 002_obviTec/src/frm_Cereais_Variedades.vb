@@ -10,6 +10,7 @@ Public Class frm_Cereais_Variedades
     Public Sub New()
         MyBase.New("TBL_CEREAIS_VARIEDADES", "CD_VARIEDADE", "DS_VARIEDADE", "Cadastro de Variedades", Function() frm_PesqCereais_Variedades)
         Me.Name = "frm_Cereais_Variedades"
+        Define_Relatorio("rel_Cereais_Variedades.lay", "RELAÇÃO DE VARIEDADES CADASTRADAS.", "Relatório de Variedades Cadastradas")
         Adiciona_Relacionado("Produto:", "CD_MATERIAL", txt_Produto, lbl_Produto, "SELECT DS_MATERIAL FROM DBO.TBL_MATERIAIS WHERE CD_MATERIAL = ?", "Nenhum Produto com este Código.", Function() frm_PesqMateriais)
     End Sub
 

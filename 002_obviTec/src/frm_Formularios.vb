@@ -13,7 +13,8 @@ Public Class frm_Formularios
     Public Sub New()
         MyBase.New("TBL_FORMULARIOS", "CD_FORMULARIO", "DS_FORMULARIO", "Cadastro de Programas", Function() frm_PesqFormularios)
         Me.Name = "frm_Formularios"
-        Adiciona_Texto("Formulário:", "DS_NOMEFORM", txt_NomeForm, "Nome do Formulário é Obrigatório.")
+        Define_Relatorio("rel_Formularios.lay", "RELAÇÃO DE PROGRAMAS CADASTRADOS.", "Relatório de Programas Cadastrados")
+        Adiciona_Texto("Formulário:", "DS_NOMEFORM", txt_NomeForm, "Nome do Formulário é Obrigatório.", "Formulário já Cadastrado.")
         Adiciona_Relacionado("Módulo:", "CD_MODULO", txt_Modulo, lbl_Modulo, "SELECT DS_MODULO FROM DBO.TBL_FORMULARIOS_MODULOS WHERE CD_MODULO = ?", "Nenhum Módulo com este Código.", Function() frm_PesqFormularios_Modulos)
     End Sub
 

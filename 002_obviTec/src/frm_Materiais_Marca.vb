@@ -7,6 +7,7 @@ Public Class frm_Materiais_Marca
     Public Sub New()
         MyBase.New("TBL_MATERIAIS_MARCA", "CD_MARCA", "DS_MARCA", "Cadastro de Marcas", Function() frm_PesqMateriais_Marca)
         Me.Name = "frm_Materiais_Marca"
+        Define_Relatorio("rel_Materiais_Marca.lay", "RELAÇÃO DE MARCAS CADASTRADAS.", "Relatório de Marcas Cadastradas")
     End Sub
 
 End Class

@@ -107,9 +107,10 @@ Namespace Global.Mivorio.Empresarial.Repositorio.Cereais
             _repositorio.Executar("DELETE FROM TBL_OUTRAS_NOTAS_ITENS WHERE CD_LANCAMENTO IN (SELECT CD_LANCAMENTO FROM TBL_OUTRAS_NOTAS WHERE CD_TRANSFERENCIA_PRODUTOR = @p0)", codigoTransferencia)
         End Sub
 
-        ''' <summary>Removes the transfer's notes.</summary>
+        ''' <summary>Removes the transfer's notes, then the transfer itself.</summary>
         Public Sub ExcluirOutrasNotasDeTransferencia(codigoTransferencia As Integer)
             _repositorio.Executar("DELETE FROM TBL_OUTRAS_NOTAS WHERE CD_TRANSFERENCIA_PRODUTOR = @p0", codigoTransferencia)
+            _repositorio.Executar("DELETE FROM TBL_CEREAIS_TRANSFERENCIA_PRODUTORES WHERE CD_TRANSFERENCIA = @p0", codigoTransferencia)
         End Sub
 
     End Class
