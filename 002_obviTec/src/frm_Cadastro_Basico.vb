@@ -58,7 +58,7 @@ Public Class frm_Cadastro_Basico
         Me.Campo_Descricao = Campo_Descricao
         Me.Pesquisa = Pesquisa
         Me.Text = Titulo
-        Me.ClientSize = New Size(520, 162)
+        Me.ClientSize = New Size(690, 162)
         Me.KeyPreview = True
         bar_Menu.Items.AddRange(New ToolStripItem() {btn_Novo, btn_Salvar, btn_Excluir, btn_Pesquisar, btn_Imprimir, btn_Historico_Alteracoes, btn_Sair})
         stb_Usuarios.Items.AddRange(New ToolStripItem() {New ToolStripStatusLabel("Cadastrado em: "), lbl_DtCadastro, New ToolStripStatusLabel(" por "), lbl_Usuario,
@@ -90,7 +90,7 @@ Public Class frm_Cadastro_Basico
         Controls.Add(New Label With {.Text = Rotulo, .AutoSize = True, .Location = New Point(12, Topo + 3)})
         Controls.Add(Texto)
         Controls.Add(Descricao)
-        Me.ClientSize = New Size(520, Topo + 44)
+        Me.ClientSize = New Size(690, Topo + 44)
         Dim Item As New Relacionado With {.Campo = Campo, .Texto = Texto, .Descricao = Descricao, .Sql_Descricao = Sql_Descricao, .Mensagem = Mensagem, .Pesquisa = Pesquisa}
         Relacionados.Add(Item)
         AddHandler Texto.KeyPress, Sub(s, e) e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
@@ -104,7 +104,7 @@ Public Class frm_Cadastro_Basico
         Texto.Location = New Point(110, Topo) : Texto.Size = New Size(380, 21)
         Controls.Add(New Label With {.Text = Rotulo, .AutoSize = True, .Location = New Point(12, Topo + 3)})
         Controls.Add(Texto)
-        Me.ClientSize = New Size(520, Topo + 44)
+        Me.ClientSize = New Size(690, Topo + 44)
         Relacionados.Add(New Relacionado With {.Campo = Campo, .Texto = Texto, .Mensagem = Mensagem, .Texto_Livre = True, .Duplicado = Duplicado})
     End Sub
 
