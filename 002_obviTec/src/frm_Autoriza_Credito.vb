@@ -44,6 +44,7 @@ Public Class frm_Autoriza_Credito
         codigoUsuarioAutorizou = 0
         txt_Login.Text = ""
         txt_Senha.Text = ""
+        ActiveControl = txt_Login
     End Sub
 
     Private Sub btn_Confirmar_Click(sender As Object, e As EventArgs) Handles btn_Confirmar.Click
