@@ -81,9 +81,9 @@ Public Class CadastroBasicoTests
             Assert.Equal("LAVOURA TESTE PERMISSAO", Valor("SELECT DS_LAVOURA FROM DBO.TBL_CEREAIS_LAVOURAS WHERE CD_LAVOURA = " & codigo))
             ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_LAVOURAS WHERE CD_LAVOURA = " & codigo)
             Fechar(f)
+            f = Nothing
 
             Dim a = Abrir(Of frm_Cereais_Areas)()
-            f = Nothing
             Assert.EndsWith(" - SOMENTE LEITURA", a.Text)
             Assert.False(a.btn_Salvar.Enabled)
             Assert.False(Campo(a, "txt_Descricao").Enabled)
