@@ -98,7 +98,7 @@ Public Class frm_Cadastro_Basico
         AddHandler Texto.Validating, Sub(s, e) e.Cancel = Not Valida_Relacionado(Item)
     End Sub
 
-    ''' <summary>Adds a required text column (Campo) of the table; with Duplicado, one no two rows may share.</summary>
+    ''' <summary>Adds a required text column (Campo) of the table; with Duplicado (the message), a value no two rows may share.</summary>
     Protected Sub Adiciona_Texto(Rotulo As String, Campo As String, Texto As TextBox, Mensagem As String, Optional Duplicado As String = "")
         Dim Topo As Integer = 118 + 28 * Relacionados.Count
         Texto.Location = New Point(110, Topo) : Texto.Size = New Size(380, 21)
