@@ -35,13 +35,19 @@ Public Class frm_Autoriza_Credito
         CancelButton = btn_Cancelar
     End Sub
 
-    ''' <summary>
-    ''' Each time the dialog is shown (closing hides it, the same form is shown again): no answer yet, nothing typed.
-    ''' </summary>
-    Private Sub frm_Autoriza_Credito_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
-        If Not Visible Then Exit Sub
+    Private Sub frm_Autoriza_Credito_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         X_Autorizou_Credito = False
         codigoUsuarioAutorizou = 0
+        txt_Login.Text = ""
+        txt_Senha.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' Closing hides the dialog and the same one is shown again: the login and password typed go when it closes (the
+    ''' answer stays in X_Autorizou_Credito and codigoUsuarioAutorizou).
+    ''' </summary>
+    Private Sub frm_Autoriza_Credito_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Visible Then Exit Sub
         txt_Login.Text = ""
         txt_Senha.Text = ""
         ActiveControl = txt_Login

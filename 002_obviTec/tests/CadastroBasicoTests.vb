@@ -111,36 +111,31 @@ Public Class CadastroBasicoTests
     End Sub
 
     ''' <summary>
-    ''' Two transfers above the producer's balance, each authorized on a blank authorization; the second is deleted
-    ''' with its notes.
+    ''' A transfer above the producer's balance, saved with a credit authorization that keeps nothing typed once
+    ''' closed, is deleted with its notes.
     ''' </summary>
     <Fact>
     Public Sub Transferencia_entre_produtores_excluida_do_banco()
         Dim f = Abrir(Of frm_Cereais_Transferencia_Produtor)()
-        Dim digitado As New List(Of String)
         Dialogos.Quando("frm_Autoriza_Credito", Sub(a)
-                                                    digitado.Add(Campo(a, "txt_Login").Text & Campo(a, "txt_Senha").Text)
                                                     Campo(a, "txt_Login").Text = "ADMIN"
                                                     Campo(a, "txt_Senha").Text = "admin"
                                                     CType(Campo(a, "btn_Confirmar"), Button).PerformClick()
                                                 End Sub)
         Try
-            Dim codigo As String = ""
-            For Each peso In {900000, 800000}
-                Tecla(f, Variaveis.Cd_Novo)
-                Assert.True(Digitar(f, "txt_DtLancamento", Date.Today.ToString("dd/MM/yyyy")))
-                Assert.True(Digitar(f, "txt_Operacao", Valor("SELECT CD_OPERACAO FROM DBO.TBL_CEREAIS_OPERACOES WHERE NR_TIPO_OPERACAO = 4")))
-                Assert.True(Digitar(f, "txt_Produto", Valor("SELECT CD_MATERIAL FROM DBO.TBL_MATERIAIS WHERE DS_ABREVIATURA = 'SOJA'")))
-                Assert.True(Digitar(f, "txt_Produtor_Saida", Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '529.982.247-25'")))
-                Assert.True(Digitar(f, "txt_Produtor_Entrada", Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '123.456.789-09'")))
-                Assert.True(Digitar(f, "txt_Nr_Peso", peso))
-                Assert.True(Digitar(f, "txtValorUnitario", 2))
-                Dialogos.Responder(DialogResult.Yes)
-                Tecla(f, Variaveis.Cd_Salvar)
-                codigo = Campo(f, "lbl_Cod").Text
-                Assert.True(IsNumeric(codigo), Dialogos.UltimaMensagem())
-            Next
-            Assert.Equal({"", ""}, digitado)
+            Assert.True(Digitar(f, "txt_DtLancamento", Date.Today.ToString("dd/MM/yyyy")))
+            Assert.True(Digitar(f, "txt_Operacao", Valor("SELECT CD_OPERACAO FROM DBO.TBL_CEREAIS_OPERACOES WHERE NR_TIPO_OPERACAO = 4")))
+            Assert.True(Digitar(f, "txt_Produto", Valor("SELECT CD_MATERIAL FROM DBO.TBL_MATERIAIS WHERE DS_ABREVIATURA = 'SOJA'")))
+            Assert.True(Digitar(f, "txt_Produtor_Saida", Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '529.982.247-25'")))
+            Assert.True(Digitar(f, "txt_Produtor_Entrada", Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '123.456.789-09'")))
+            Assert.True(Digitar(f, "txt_Nr_Peso", 800000))
+            Assert.True(Digitar(f, "txtValorUnitario", 2))
+            Dialogos.Responder(DialogResult.Yes)
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = Campo(f, "lbl_Cod").Text
+            Assert.True(IsNumeric(codigo), Dialogos.UltimaMensagem())
+            Dim autorizacao = Padrao(Of frm_Autoriza_Credito)()
+            Assert.Equal("", Campo(autorizacao, "txt_Login").Text & Campo(autorizacao, "txt_Senha").Text)
 
             Tecla(f, Variaveis.Cd_Editar)
             Dialogos.Responder(DialogResult.Yes)

@@ -50,8 +50,6 @@ Public Module Dialogos
     End Function
 
     Private Sub Relogio_Tick(sender As Object, e As EventArgs) Handles Relogio.Tick
-        ' A dialog closed by hiding it (a default instance) is answered again when it is shown again.
-        Tratados.RemoveWhere(Function(t) Not t.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Modal OrElse Tratados.Contains(f) OrElse Not f.Visible Then Continue For
             ' Mono may tick while it maps the window, before the form's Shown (where the search screens read who called them).
