@@ -32,6 +32,7 @@ Public Class DatabaseTests
         Dim arquivo = IO.Path.Combine(PastaPrograma(), "conexao.xml")
         Dim anterior = If(IO.File.Exists(arquivo), IO.File.ReadAllText(arquivo), Nothing)
         Dim nomeAnterior = Variaveis.NomeConexao
+        Dim cadeiaAnterior = ConexaoBd.CnBanco.ConnectionString
         Try
             If IO.File.Exists(arquivo) Then IO.File.Delete(arquivo)
             ConexaoBd.CnBanco.Close()
@@ -65,6 +66,9 @@ Public Class DatabaseTests
         Finally
             Variaveis.NomeConexao = nomeAnterior
             If anterior Is Nothing Then IO.File.Delete(arquivo) Else IO.File.WriteAllText(arquivo, anterior)
+            ' The tests after this one read the database the session logged in to.
+            If ConexaoBd.CnBanco.State = ADODB.ObjectStateEnum.adStateOpen Then ConexaoBd.CnBanco.Close()
+            ConexaoBd.CnBanco.Open(cadeiaAnterior)
         End Try
     End Sub
 
