@@ -42,6 +42,17 @@ Public Class frm_Autoriza_Credito
         txt_Senha.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Closing hides the dialog and the same one is shown again: the login and password typed go when it closes (the
+    ''' answer stays in X_Autorizou_Credito and codigoUsuarioAutorizou).
+    ''' </summary>
+    Private Sub frm_Autoriza_Credito_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Visible Then Exit Sub
+        txt_Login.Text = ""
+        txt_Senha.Text = ""
+        ActiveControl = txt_Login
+    End Sub
+
     Private Sub btn_Confirmar_Click(sender As Object, e As EventArgs) Handles btn_Confirmar.Click
         Try
             Dim repositorio = RepositorioBaseEmpresarial.ObterInstancia
