@@ -143,7 +143,7 @@ Public Class TransportadorTests
     End Function
 
     Private Shared Sub Parar(p As Diagnostics.Process)
-        If p IsNot Nothing AndAlso Not p.HasExited Then p.Kill()
+        If p IsNot Nothing AndAlso Not p.HasExited Then p.Kill() : p.WaitForExit()
     End Sub
 
     <Fact>
