@@ -372,7 +372,7 @@ Partial Module Procedures
                 ElseIf TypeOf Controle Is CheckBox Then
                     CType(Controle, CheckBox).Checked = False
                 ElseIf TypeOf Controle Is Label Then
-                    If Controle.Name.StartsWith("lbl_", StringComparison.OrdinalIgnoreCase) Then Controle.Text = ""
+                    If Controle.Name.StartsWith("lbl", StringComparison.OrdinalIgnoreCase) Then Controle.Text = ""
                 ElseIf TypeOf Controle Is StatusStrip Then
                     For Each Item As ToolStripItem In CType(Controle, StatusStrip).Items
                         If Item.Name.StartsWith("lbl_", StringComparison.OrdinalIgnoreCase) Then Item.Text = ""

@@ -167,8 +167,8 @@ Public Class frm_Aviacao_Aeronave
 
             Centra_Pesquisa_Sem_Maximizar(frm_Configuracoes_Impressao)
 
-            Ds_Formula_Relatorio = "{SEL_CEREAIS_AREAS.CD_AREA} = " & Me.lbl_Cod.Text
-            Centra_Relatorio("rel_Cereais_Area.lay", "RELAÇÃO DE AREAS CADASTRADAS.", "Relatório de Areas Cadastradas", False)
+            Ds_Formula_Relatorio = "{SEL_AVIACAO_AERONAVE.CD_AERONAVE} = " & Me.lbl_Cod.Text
+            Centra_Relatorio("rel_Aviacao_Aeronaves.lay", "RELAÇÃO DE AERONAVES CADASTRADAS.", "Relatório de Aeronaves Cadastradas", False)
 
         Catch Ex As Exception
             Trata_Erros(Ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")

@@ -1,6 +1,6 @@
 ''' <summary>
-''' frm_Cereais_PH is the name the menu Tag (mnu_Cadastros_TabelaDeMelhoriasDePH) and the search screens use for
-''' the pH improvement table screen, whose class is frm_Melhoria_PH: this name gives its default instance.
+''' frm_Cereais_PH is a former name of the pH improvement table screen, frm_Melhoria_PH, that frm_PesqLog_Alteracoes
+''' still names: this name gives the screen's default instance.
 ''' </summary>
 Friend Module frm_Cereais_PH_Nome
 

@@ -397,8 +397,13 @@ Partial Public Class frm_Cereais_Tabela_Descontos
             Application.DoEvents()
             _tabelaDescontoRepositorio.CopiarTabela(CInt(txt_Produto.Text), CInt(Cod_Destino), CInt(txt_Filial.Text), CInt(Codigo_Usuario))
 
-            txt_Produto.Text = Cod_Destino
+            ' The screen moves on to the target product's grades, with no row of the source product left open.
+            Dim Cod_Filial_Copia As String = txt_Filial.Text
+            Call Novo(2)
             txt_DescCampo = ""
+            txt_Filial.Text = Cod_Filial_Copia
+            Call txt_Filial_Validating(Me, New CancelEventArgs)
+            txt_Produto.Text = Cod_Destino
             Call txt_Produto_Validating(Me, New CancelEventArgs)
             MsgBox("Cópia Efetuada com Sucesso!", vbInformation + vbOKOnly, My.Application.Info.Title)
             frm_Principal.st_Status.Text = "Pronto."

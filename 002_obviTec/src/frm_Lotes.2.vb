@@ -173,7 +173,7 @@ Partial Public Class frm_Lotes
             ' {DBO.SEL_LOTES.CD_LOTE} = 15.
             Ds_Formula_Relatorio = "{DBO.SEL_LOTES.CD_LOTE} = " & lbl_Cod.Text
 
-            Call Centra_Relatorio("rel_Materiais_Marca.lay", "RELAÇÃO DE MARCAS CADASTRADAS.", "Relatório de Marcas Cadastradas", False)
+            Call Centra_Relatorio("rel_Lotes.lay", "RELAÇÃO DE LOTES CADASTRADOS.", "Relatório de Lotes Cadastrados", False)
 
         Catch ex As Exception
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
@@ -235,7 +235,7 @@ Partial Public Class frm_Lotes
 
             If IsNumeric(lbl_Cod.Text) = True Then
                 ' DefaultButton2 makes No the default, so pressing Enter does not delete.
-                If MsgBox("Confirma Exclusão da Marca : " & txt_Lote.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, My.Application.Info.Title) = MsgBoxResult.No Then
+                If MsgBox("Confirma Exclusão do Lote : " & txt_Lote.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, My.Application.Info.Title) = MsgBoxResult.No Then
                     Exit Sub
                 End If
                 CnBanco.Execute("DELETE FROM DBO.TBL_LOTES WHERE (CD_LOTE = " & lbl_Cod.Text & ")")

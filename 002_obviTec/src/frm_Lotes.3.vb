@@ -18,7 +18,7 @@ Partial Public Class frm_Lotes
             frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Validando Campos Obrigatórios."
             ' A blank or whitespace-only lot name marks txt_Lote in the shared ErrorProvider
             ' instead of stopping here.
-            If Trim(txt_Lote.Text) = "" Then Procedures.Provider_Erro(frm_Principal.ErrorProvider, txt_Lote, "Nome da Marca é Obrigatório.")
+            If Trim(txt_Lote.Text) = "" Then Procedures.Provider_Erro(frm_Principal.ErrorProvider, txt_Lote, "Nome do Lote é Obrigatório.")
 
             ' Any error still flagged on the form stops the save before TbLotes is opened or
             ' changed.

@@ -123,7 +123,7 @@ Partial Public Class frm_Lotes
     Private Sub txt_Lote_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Lote.GotFocus
 
         Try
-            ComFocus(txt_Lote, "Nome da Marca.", 0)
+            ComFocus(txt_Lote, "Nome do Lote.", 0)
         Catch ex As Exception
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
@@ -152,7 +152,7 @@ Partial Public Class frm_Lotes
             If txt_Lote.Text = txt_DescCampo Then Exit Sub
 
             If Trim(txt_Lote.Text) = "" Then
-                Provider_Erro(frm_Principal.ErrorProvider, txt_Lote, "O Nome da Marca é Obrigatório.")
+                Provider_Erro(frm_Principal.ErrorProvider, txt_Lote, "O Nome do Lote é Obrigatório.")
             Else
                 Provider_Erro(frm_Principal.ErrorProvider, txt_Lote, "")
             End If

@@ -165,8 +165,8 @@ Public Class frm_Melhoria_PH
             Application.DoEvents()
 
             Call Centra_Pesquisa_Sem_Maximizar(frm_Configuracoes_Impressao)
-            Ds_Formula_Relatorio = "{DBO.SEL_CEREAIS_PH.CD_MATERIAL} = " & lbl_Cod.Text
-            Call Centra_Relatorio("rel_FrPagto.lay", "RELAÇÃO DE CARTEIRAS CADASTRADAS.", "Relatório de Formas de Pagamento Cadastradas", False)
+            Ds_Formula_Relatorio = "{DBO.SEL_CEREAIS_PH.CD_PH} = " & lbl_Cod.Text
+            Call Centra_Relatorio("rel_Cereais_PH.lay", "RELAÇÃO DE TABELAS DE MELHORIAS DE PH CADASTRADAS.", "Relatório de Tabelas de Melhorias de PH Cadastradas", False)
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
@@ -211,7 +211,12 @@ Public Class frm_Melhoria_PH
                 If MsgBox("Confirma Exclusão da Tabela de PH : " & txt_NrGrau_Umidade.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, My.Application.Info.Title) = MsgBoxResult.No Then
                     Exit Sub
                 End If
-                Call Deleta_RegTabela("DBO.TBL_CEREAIS_PH_ITENS", "CD_PH", lbl_Cod.Text)
+                ' Every interval of the table goes, in one statement: a recordset of CD_PH alone holds no key of each interval to delete it by.
+                Dim Cmd As New ADODB.Command
+                Cmd.ActiveConnection = CnBanco
+                Cmd.CommandText = "DELETE FROM DBO.TBL_CEREAIS_PH_ITENS WHERE (CD_PH = ?)"
+                Cmd.Parameters.Append(Cmd.CreateParameter("CD_PH", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, , CInt(lbl_Cod.Text)))
+                Cmd.Execute()
                 CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE (CD_PH = " & lbl_Cod.Text & ")")
 
             Else
@@ -249,7 +254,7 @@ Public Class frm_Melhoria_PH
             Dim Id_Localizado As String
 
             If Not IsNumeric(lbl_Cod.Text) Then
-                Id_Localizado = Busca_Campo_Tabela("CD_PH", "TBL_CEREAIS_PH", "CD_MATERIAL= " & txt_Produto.Text & " AND NR_GRAU_UMIDADE = '" & txt_NrGrau_Umidade.Text & "'")
+                Id_Localizado = Busca_Campo_Tabela("CD_PH", "TBL_CEREAIS_PH", "CD_MATERIAL= " & txt_Produto.Text & " AND NR_GRAU_UMIDADE = '" & Replace(txt_NrGrau_Umidade.Text, ",", ".") & "'")
                 If IsNumeric(Id_Localizado) Then
                     MsgBox("Tabela de PH já Cadastrada.", MsgBoxStyle.Information, My.Application.Info.Title)
                     Codigo_Pesquisado = Id_Localizado
@@ -279,6 +284,7 @@ Public Class frm_Melhoria_PH
                 .Update()
             End With
 
+            Bs_Intervalos.EndEdit()
             If Ds_Intervalos.HasChanges = True Then
                 Dim Cmd As New OleDbCommandBuilder(Dt_Adapter)
                 Dim Alteracoes As DataTable = Ds_Intervalos.Tables("TBL_CEREAIS_PH_ITENS").GetChanges
@@ -765,6 +771,7 @@ Prosseguir_Fechamento:
     Private Sub txt_PHInicial_Validating(sender As Object, e As CancelEventArgs) Handles txt_PHInicial.Validating
         Try
             Call Formata_Campos()
+            If dgv_Intervalos.CurrentRow Is Nothing Then Exit Sub
             '''' Aqui que gravo em Memoria
             dgv_Intervalos.CurrentRow.Cells("NR_PH_INICIAL").Value = txt_PHInicial.Text
             dgv_Intervalos.CurrentRow.Cells("NR_CORRECAO").Value = txt_NrCorrecao.Text
@@ -789,6 +796,7 @@ Prosseguir_Fechamento:
     Private Sub txt_PHFinal_Validating(sender As Object, e As CancelEventArgs) Handles txt_PHFinal.Validating
         Try
             Call Formata_Campos()
+            If dgv_Intervalos.CurrentRow Is Nothing Then Exit Sub
             '''' Aqui que gravo em Memoria
             dgv_Intervalos.CurrentRow.Cells("NR_PH_INICIAL").Value = txt_PHInicial.Text
             dgv_Intervalos.CurrentRow.Cells("NR_CORRECAO").Value = txt_NrCorrecao.Text
@@ -822,6 +830,7 @@ Prosseguir_Fechamento:
     Private Sub txt_NrCorrecao_Validating(sender As Object, e As CancelEventArgs) Handles txt_NrCorrecao.Validating
         Try
             Call Formata_Campos()
+            If dgv_Intervalos.CurrentRow Is Nothing Then Exit Sub
             '''' Aqui que gravo em Memoria
             dgv_Intervalos.CurrentRow.Cells("NR_PH_INICIAL").Value = txt_PHInicial.Text
             dgv_Intervalos.CurrentRow.Cells("NR_CORRECAO").Value = txt_NrCorrecao.Text
@@ -882,6 +891,7 @@ Prosseguir_Fechamento:
             txt_PHInicial.Enabled = True : txt_NrCorrecao.Enabled = True : txt_PHFinal.Enabled = True
             Bs_Intervalos.MoveLast()
             Bs_Intervalos.AddNew()
+            dgv_Intervalos.CurrentCell = dgv_Intervalos.Rows(dgv_Intervalos.RowCount - 1).Cells("CD_ITEM")
 
             dgv_Intervalos.CurrentRow.Cells("CD_PH").Value = lbl_Cod.Text
             dgv_Intervalos.CurrentRow.Cells("CD_MATERIAL").Value = txt_Produto.Text

@@ -204,10 +204,10 @@ Public Class frm_PesqMateriais
                     frm_Cereais_Movimento_Entrada_Saida.lbl_Produto.Text = dgv_Pesquisa.CurrentRow.Cells("DS_MATERIAL").Value
                     Provider_Erro(frm_Principal.ErrorProvider, frm_Cereais_Movimento_Entrada_Saida.txt_Produto, "")
                     SendKeys.Send("{TAB}")
-                Case "frm_Cereais_PH"
-                    frm_Cereais_PH.txt_Produto.Text = dgv_Pesquisa.CurrentRow.Cells("CD_MATERIAL").Value
-                    frm_Cereais_PH.lbl_Produto.Text = dgv_Pesquisa.CurrentRow.Cells("DS_MATERIAL").Value
-                    Provider_Erro(frm_Principal.ErrorProvider, frm_Cereais_PH.txt_Produto, "")
+                Case "frm_Melhoria_PH"
+                    frm_Melhoria_PH.txt_Produto.Text = dgv_Pesquisa.CurrentRow.Cells("CD_MATERIAL").Value
+                    frm_Melhoria_PH.lbl_Produto.Text = dgv_Pesquisa.CurrentRow.Cells("DS_MATERIAL").Value
+                    Provider_Erro(frm_Principal.ErrorProvider, frm_Melhoria_PH.txt_Produto, "")
                     SendKeys.Send("{TAB}")
                 Case "frm_Aviacao_Relatorio_Aplicacao"
                     frm_Aviacao_Relatorio_Aplicacao.txt_Produto.Text = dgv_Pesquisa.CurrentRow.Cells("CD_MATERIAL").Value

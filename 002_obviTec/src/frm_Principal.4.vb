@@ -206,7 +206,6 @@ Partial Public Class frm_Principal
         Call CentraMDIFilho(Me, frm_Cereais_Tabela_Descontos, 11)
     End Sub
 
-    ''' <summary>The menu's Tag names frm_Cereais_PH; the screen is frm_Melhoria_PH.</summary>
     Private Sub mnu_Cadastros_TabelaDeMelhoriasDePH_Click(sender As Object, e As EventArgs) Handles mnu_Cadastros_TabelaDeMelhoriasDePH.Click
         Call CentraMDIFilho(Me, frm_Melhoria_PH, 11)
     End Sub

@@ -313,7 +313,7 @@ Partial Class frm_Principal
         '
         Me.mnu_Cadastros_TabelaDeMelhoriasDePH.Name = "mnu_Cadastros_TabelaDeMelhoriasDePH"
         Me.mnu_Cadastros_TabelaDeMelhoriasDePH.Size = New System.Drawing.Size(269, 26)
-        Me.mnu_Cadastros_TabelaDeMelhoriasDePH.Tag = "frm_Cereais_PH"
+        Me.mnu_Cadastros_TabelaDeMelhoriasDePH.Tag = "frm_Melhoria_PH"
         Me.mnu_Cadastros_TabelaDeMelhoriasDePH.Text = "Tabela de Melhorias de PH"
         '
         'mnu_Cadastros_Variedades

@@ -26,6 +26,16 @@ Public Class CereaisTests
         Return Valor("SELECT MIN(CD_MATERIAL) FROM DBO.TBL_MATERIAIS")
     End Function
 
+    ''' <summary>The print key on the screen; what the new report window was handed.</summary>
+    Friend Shared Function Imprimir(f As Form) As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim antes = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().ToList()
+        Tecla(f, Variaveis.Cd_Imprimir)
+        Dim janela = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().First(Function(j) Not antes.Contains(j))
+        Dim relatorio = CType(janela.Viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        janela.Close()
+        Return relatorio
+    End Function
+
     <Fact>
     Public Sub Safra_cadastrada_localizada_editada_e_excluida()
         Dim f = Abrir(Of frm_Cereais_Safras)()
@@ -241,48 +251,71 @@ Public Class CereaisTests
         End Try
     End Sub
 
-    ''' <summary>The pH screen is left without its closing question: under Mono its interval fields fail to validate on the
-    ''' way out (their grid has no current row), which would stack an error window over that question.</summary>
-    Private Shared Sub Descartar(f As Form)
-        f.Dispose()
-        Application.DoEvents()
+    ''' <summary>No pH table of the product with that grade is left, and the discount table has the grade.</summary>
+    Private Shared Sub Preparar_PH(material As Object, grau As Integer)
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH_ITENS WHERE CD_PH IN (SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = " & grau & ")")
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = " & grau)
+        If Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = " & grau) Is Nothing Then
+            ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_TABELAS_DESCONTOS (CD_MATERIAL, CD_FILIAL, NR_GRAU) VALUES (" & material & ", 1, " & grau & ")")
+        End If
+    End Sub
+
+    ''' <summary>One interval typed as a user tabs through it, its insertion confirmed.</summary>
+    Private Shared Sub Intervalo_PH(f As Form, inicial As String, correcao As String)
+        Assert.True(Digitar(f, "txt_PHInicial", inicial))
+        Assert.True(Digitar(f, "txt_NrCorrecao", correcao))
+        Dialogos.Responder(DialogResult.Yes)
+        Assert.True(Digitar(f, "txt_PHFinal", Campo(f, "txt_PHFinal").Text))
     End Sub
 
     <Fact>
-    Public Sub Tabela_de_ph_cadastrada_localizada_editada_e_excluida()
+    Public Sub Tabela_de_ph_com_dois_intervalos_cadastrada_localizada_impressa_e_excluida()
         Dim f = Abrir(Of frm_Melhoria_PH)()
         Dim material = Produto()
-        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE IN (14, 15)")
-        For Each grau In {14, 15}
-            If Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = " & grau) Is Nothing Then
-                ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_TABELAS_DESCONTOS (CD_MATERIAL, CD_FILIAL, NR_GRAU) VALUES (" & material & ", 1, " & grau & ")")
-            End If
-        Next
+        Dim itens = "SELECT COUNT(*) FROM DBO.TBL_CEREAIS_PH_ITENS WHERE CD_PH = "
+        Preparar_PH(material, 14)
         Try
             Tecla(f, Variaveis.Cd_Novo)
             Recusa_Vazio(f, "txt_Produto", "Código do Produto é Obrigatório.", "TBL_CEREAIS_PH")
-            Assert.True(Digitar(f, "txt_Produto", material))
-            Digitar(f, "txt_NrGrau_Umidade", "14")
+            Dialogos.Quando("frm_PesqMateriais", Sub(p) Escolher(p, material))
+            Chamar(f, "btn_Produto_Click", f, EventArgs.Empty)
+            Assert.Equal(CStr(material), Campo(f, "txt_Produto").Text)
+            Assert.Equal(Valor("SELECT DS_MATERIAL FROM DBO.TBL_MATERIAIS WHERE CD_MATERIAL = " & material), Campo(f, "lbl_Produto").Text)
+
+            ' The grade saves the table and opens its first interval.
+            Assert.True(Digitar(f, "txt_NrGrau_Umidade", "14"))
             Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
-            Assert.Equal(14D, CDec(Valor("SELECT NR_GRAU_UMIDADE FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo)))
+            Intervalo_PH(f, "70", "2")
+            Intervalo_PH(f, "72", "1,5")
+            Assert.Equal(2, CInt(Valor(itens & codigo)))
+            Assert.Equal(73.5D, CDec(Valor("SELECT NR_PH_FINAL FROM DBO.TBL_CEREAIS_PH_ITENS WHERE CD_ITEM = 2 AND CD_PH = " & codigo)))
+
+            ' The empty interval the screen opened next and the second one are removed.
+            Dim excluir = CType(Campo(f, "Nav_Bar"), ToolStrip).Items.Cast(Of ToolStripItem)().First(Function(i) i.Name = "btn_Excluir_Intervalo")
+            excluir.PerformClick()
+            excluir.PerformClick()
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(1, CInt(Valor(itens & codigo)))
 
             Dialogos.Responder(DialogResult.No)
             Tecla(f, Variaveis.Cd_Novo)
             Localizar(f, "frm_PesqMelhoria_PH", codigo)
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal(14.0, CDbl(Campo(f, "txt_NrGrau_Umidade").Text))
+            Assert.Equal(1, CType(Campo(f, "dgv_Intervalos"), DataGridView).RowCount)
+            Assert.Equal(72.0, CDbl(Campo(f, "txt_PHFinal").Text))
 
-            Tecla(f, Variaveis.Cd_Editar)
-            Digitar(f, "txt_NrGrau_Umidade", "15")
-            Tecla(f, Variaveis.Cd_Salvar)
-            Assert.Equal(15D, CDec(Valor("SELECT NR_GRAU_UMIDADE FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo)))
+            Dim relatorio = Imprimir(f)
+            Assert.EndsWith("rel_Cereais_PH.lay", relatorio.FilePath)
+            Assert.Equal("{DBO.SEL_CEREAIS_PH.CD_PH} = " & codigo, relatorio.RecordSelectionFormula)
 
             Tecla(f, Variaveis.Cd_Editar)
             Dialogos.Responder(DialogResult.Yes)
             Tecla(f, Variaveis.Cd_Excluir)
             Assert.Null(Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo))
+            Assert.Equal(0, CInt(Valor(itens & codigo)))
         Finally
-            Descartar(f)
+            Fechar(f)
         End Try
     End Sub
 
@@ -299,7 +332,7 @@ Public Class CereaisTests
             Assert.Equal("Nenhuma Tabela de Descontos Cadastrada com os Dados Fornecidos.", Dialogos.UltimaMensagem())
             Assert.False(IsNumeric(Campo(f, "lbl_Cod").Text))
         Finally
-            Descartar(f)
+            Fechar(f)
         End Try
     End Sub
 
@@ -308,7 +341,7 @@ Public Class CereaisTests
         Dim f = Abrir(Of frm_Lotes)()
         Try
             Tecla(f, Variaveis.Cd_Novo)
-            Recusa_Vazio(f, "txt_Lote", "Nome da Marca é Obrigatório.", "TBL_LOTES")
+            Recusa_Vazio(f, "txt_Lote", "Nome do Lote é Obrigatório.", "TBL_LOTES")
             Assert.True(Digitar(f, "txt_Lote", "LOTE TESTE SOJA"))
             Campo(f, "txt_NrLote").Text = "77"
             Assert.True(Digitar(f, "txt_Safra", "1"))
