@@ -37,6 +37,10 @@ Public Class AviacaoTests
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal("PR-AVT", Campo(f, "txt_Prefixo").Text)
 
+            Dim relatorio = CereaisTests.Imprimir(f)
+            Assert.EndsWith("rel_Aviacao_Aeronaves.lay", relatorio.FilePath)
+            Assert.Equal("{SEL_AVIACAO_AERONAVE.CD_AERONAVE} = " & codigo, relatorio.RecordSelectionFormula)
+
             Tecla(f, Variaveis.Cd_Editar)
             Assert.True(Digitar(f, "txt_Modelo", "IPANEMA 203"))
             Tecla(f, Variaveis.Cd_Salvar)
@@ -51,7 +55,7 @@ Public Class AviacaoTests
         End Try
     End Sub
 
-    ''' <summary>A new report with client, culture (picked through its search screen), aircraft, pilot and service.</summary>
+    ''' <summary>A new report with client, culture and service (picked through their search screens), aircraft and pilot.</summary>
     Private Shared Function NovoRelatorio() As frm_Aviacao_Relatorio_Aplicacao
         Dim f = Abrir(Of frm_Aviacao_Relatorio_Aplicacao)()
         Dim entidade = Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.SEL_ENTIDADES WHERE X_CLIENTE = 1")
@@ -67,7 +71,10 @@ Public Class AviacaoTests
         Assert.Equal("SOJA", Campo(f, "lbl_Cultura").Text)
         Assert.True(Digitar(f, "txt_Aeronave", Valor("SELECT MIN(CD_AERONAVE) FROM DBO.TBL_AVIACAO_AERONAVE")))
         Assert.True(Digitar(f, "txt_Piloto", entidade))
-        Assert.True(Digitar(f, "txt_Servico", material))
+        Dialogos.Quando("frm_PesqServico", Sub(p) Escolher(p, Valor("SELECT MIN(CD_MATERIAL) FROM DBO.TBL_MATERIAIS WHERE X_SERVICO = 1")))
+        Chamar(f, "btn_Servico_Click", f, EventArgs.Empty)
+        Assert.Equal("APLICACAO AEREA", Campo(f, "lbl_Servico").Text)
+        Assert.Equal(35.0, CDbl(Campo(f, "txt_Valor_Unitario").Text))
         Assert.True(Digitar(f, "txt_Tipo_Servico", Valor("SELECT MIN(CD_TIPO) FROM DBO.TBL_AVIACAO_TIPO_SERVICO")))
         Assert.True(Digitar(f, "txt_Produto", material))
         Assert.True(Digitar(f, "txt_Safra", Valor("SELECT MIN(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS")))

@@ -149,6 +149,45 @@ Public Class CereaisTests
     End Sub
 
     <Fact>
+    Public Sub Tabela_de_descontos_copiada_para_outro_produto_abre_o_destino()
+        Dim f = Abrir(Of frm_Cereais_Tabela_Descontos)()
+        Dim origem = Produto()
+        Dim destino = Valor("SELECT MAX(CD_MATERIAL) FROM DBO.TBL_MATERIAIS WHERE X_SERVICO = 0")
+        Dim Grau = Function(material As Object) Valor("SELECT NR_PR_DESCONTO_UMIDADE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND NR_GRAU = 32 AND CD_MATERIAL = " & material)
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND (CD_MATERIAL = " & destino & " OR NR_GRAU = 32)")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.True(Digitar(f, "txt_Produto", origem))
+            Assert.True(Digitar(f, "txt_Filial", "1"))
+            Assert.True(Digitar(f, "txt_Grau", "32"))
+            Assert.True(Digitar(f, "txt_Umidade", "3"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = Campo(f, "lbl_Cod").Text
+
+            Dialogos.Quando("frm_PesqMateriais", Sub(p) Escolher(p, destino))
+            Dialogos.Responder(DialogResult.Yes, DialogResult.OK)
+            Chamar(f, "btn_Copiar_Click", f, EventArgs.Empty)
+            Assert.Equal("Cópia Efetuada com Sucesso!", Dialogos.UltimaMensagem())
+            Assert.Equal(CStr(destino), Campo(f, "txt_Produto").Text)
+            Assert.Equal("", Campo(f, "lbl_Cod").Text)
+            Dim copia = CLng(Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND NR_GRAU = 32 AND CD_MATERIAL = " & destino))
+            Assert.Contains(copia, CType(Campo(f, "dgvTabelaDescontos"), DataGridView).Rows.Cast(Of DataGridViewRow)().Select(Function(l) CLng(l.Cells("CD_TABELA").Value)))
+
+            ' The copy is edited from the target's grid; the source row stays the source product's.
+            Abrir_Linha(f, "dgvTabelaDescontos", "CD_TABELA", copia)
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_Umidade", "4"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(4D, CDec(Grau(destino)))
+            Assert.Equal(3D, CDec(Grau(origem)))
+            Assert.Equal(origem, Valor("SELECT CD_MATERIAL FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_TABELA = " & codigo))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND (CD_MATERIAL = " & destino & " OR NR_GRAU = 32)")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Intervalos_de_grau_de_um_desconto_nao_se_sobrepoem()
         Dim f = Abrir(Of frm_Cereais_Tabela_Descontos)()
         Dim material = Produto()
@@ -168,6 +207,9 @@ Public Class CereaisTests
                             End Sub
             Intervalo("10", "14")
             Assert.Equal(1, CInt(Valor(contar)))
+            Assert.Equal("UMIDADE", Campo(f, "lblDesconto").Text)
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.Equal("", Campo(f, "lblDesconto").Text)
 
             Dialogos.Responder(DialogResult.OK)
             Intervalo("13", "16")
@@ -320,6 +362,26 @@ Public Class CereaisTests
     End Sub
 
     <Fact>
+    Public Sub Tabela_de_ph_repetida_abre_a_ja_cadastrada()
+        Dim f = Abrir(Of frm_Melhoria_PH)()
+        Dim material = Produto()
+        Preparar_PH(material, 15)
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_PH (CD_MATERIAL, NR_GRAU_UMIDADE) VALUES (" & material & ", 15)")
+        Dim existente = Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = 15")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.True(Digitar(f, "txt_Produto", material))
+            Dialogos.Responder(DialogResult.OK)
+            Digitar(f, "txt_NrGrau_Umidade", "15")
+            Assert.Contains("Tabela de PH já Cadastrada.", Dialogos.Mensagens)
+            Assert.Equal(CStr(existente), Campo(f, "lbl_Cod").Text)
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = 15")))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Grau_de_umidade_do_ph_so_com_grau_na_tabela_de_descontos()
         Dim f = Abrir(Of frm_Melhoria_PH)()
         Dim material = Produto()
@@ -355,6 +417,10 @@ Public Class CereaisTests
             Assert.Equal("LOTE TESTE SOJA", Campo(f, "txt_Lote").Text)
             Assert.Equal(92.0, CDbl(Campo(f, "txt_PrGerminacao").Text))
 
+            Dim relatorio = Imprimir(f)
+            Assert.EndsWith("rel_Lotes.lay", relatorio.FilePath)
+            Assert.Equal("{DBO.SEL_LOTES.CD_LOTE} = " & codigo, relatorio.RecordSelectionFormula)
+
             Tecla(f, Variaveis.Cd_Editar)
             Assert.True(Digitar(f, "txt_Lote", "LOTE TESTE SOJA 2"))
             Tecla(f, Variaveis.Cd_Salvar)
@@ -363,6 +429,7 @@ Public Class CereaisTests
             Tecla(f, Variaveis.Cd_Editar)
             Dialogos.Responder(DialogResult.Yes)
             Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Equal("Confirma Exclusão do Lote : LOTE TESTE SOJA 2?", Dialogos.UltimaMensagem())
             Assert.Null(Valor("SELECT CD_LOTE FROM DBO.TBL_LOTES WHERE CD_LOTE = " & codigo))
         Finally
             Fechar(f)

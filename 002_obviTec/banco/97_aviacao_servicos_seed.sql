@@ -1,0 +1,4 @@
+-- The aviation service the application report's Serviço search (frm_PesqServico: materials with X_SERVICO = 1) lists.
+-- Loaded after 96_contratos_seed.sql, so the grains seeded there keep the first material codes.
+INSERT INTO dbo.tbl_materiais (ds_material, ds_abreviatura, ds_unidade, vl_venda, x_servico, x_ativo, cd_usuario, cd_usuarioat) VALUES
+    ('APLICACAO AEREA', 'APLIC. AEREA', 'HA', 35, 1, 1, 1, 1);
