@@ -211,7 +211,8 @@ Public Class frm_Melhoria_PH
                 If MsgBox("Confirma Exclusão da Tabela de PH : " & txt_NrGrau_Umidade.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, My.Application.Info.Title) = MsgBoxResult.No Then
                     Exit Sub
                 End If
-                ' Every interval of the table goes, in one statement: a recordset of CD_PH alone holds no key of each interval to delete it by.
+                ' Every interval of the table goes in one statement: a recordset of CD_PH alone holds no key
+                ' of each interval to delete it by.
                 Dim Cmd As New ADODB.Command
                 Cmd.ActiveConnection = CnBanco
                 Cmd.CommandText = "DELETE FROM DBO.TBL_CEREAIS_PH_ITENS WHERE (CD_PH = ?)"

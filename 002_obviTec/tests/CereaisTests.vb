@@ -386,6 +386,7 @@ Public Class CereaisTests
         Dim f = Abrir(Of frm_Melhoria_PH)()
         Dim material = Produto()
         ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = 97")
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = 97")
         Try
             Tecla(f, Variaveis.Cd_Novo)
             Assert.True(Digitar(f, "txt_Produto", material))
@@ -394,8 +395,11 @@ Public Class CereaisTests
             Assert.Equal("Nenhuma Tabela de Descontos Cadastrada com os Dados Fornecidos.", Dialogos.UltimaMensagem())
             Assert.False(IsNumeric(Campo(f, "lbl_Cod").Text))
         Finally
+            ' Leaving the grade field on the way out refuses it once more.
+            Dialogos.Responder(DialogResult.OK)
             Fechar(f)
         End Try
+        Assert.Null(Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE NR_GRAU_UMIDADE = 97 AND CD_MATERIAL = " & material))
     End Sub
 
     <Fact>
