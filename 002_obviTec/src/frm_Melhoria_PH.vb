@@ -771,6 +771,8 @@ Prosseguir_Fechamento:
     End Sub
     Private Sub txt_PHInicial_Validating(sender As Object, e As CancelEventArgs) Handles txt_PHInicial.Validating
         Try
+            ' Emptied by Type_Cast while Localizar reloads the intervals: nothing of the user's to write into a row.
+            If txt_PHInicial.Text = "" Then Exit Sub
             Call Formata_Campos()
             If dgv_Intervalos.CurrentRow Is Nothing Then Exit Sub
             '''' Aqui que gravo em Memoria
@@ -796,6 +798,8 @@ Prosseguir_Fechamento:
     End Sub
     Private Sub txt_PHFinal_Validating(sender As Object, e As CancelEventArgs) Handles txt_PHFinal.Validating
         Try
+            ' Emptied by Type_Cast while Localizar reloads the intervals: nothing of the user's to write into a row.
+            If txt_PHFinal.Text = "" Then Exit Sub
             Call Formata_Campos()
             If dgv_Intervalos.CurrentRow Is Nothing Then Exit Sub
             '''' Aqui que gravo em Memoria
@@ -830,6 +834,8 @@ Prosseguir_Fechamento:
     End Sub
     Private Sub txt_NrCorrecao_Validating(sender As Object, e As CancelEventArgs) Handles txt_NrCorrecao.Validating
         Try
+            ' Emptied by Type_Cast while Localizar reloads the intervals: nothing of the user's to write into a row.
+            If txt_NrCorrecao.Text = "" Then Exit Sub
             Call Formata_Campos()
             If dgv_Intervalos.CurrentRow Is Nothing Then Exit Sub
             '''' Aqui que gravo em Memoria
@@ -860,7 +866,8 @@ Prosseguir_Fechamento:
     End Function
     Private Sub dgv_Intervalos_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles dgv_Intervalos.RowsRemoved
         Try
-            If dgv_Intervalos.RowCount > 0 Then
+            ' Mono takes the rows of a cleared list out one by one: only a row the user removed renumbers the rest.
+            If dgv_Intervalos.RowCount > 0 AndAlso dgv_Intervalos.RowCount = Bs_Intervalos.Count Then
                 Dim Contar As Integer
                 For Contar = 0 To dgv_Intervalos.RowCount - 1
                     dgv_Intervalos.Rows(Contar).Cells("CD_ITEM").Value = Contar + 1
