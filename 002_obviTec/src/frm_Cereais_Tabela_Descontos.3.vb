@@ -703,6 +703,9 @@ Partial Public Class frm_Cereais_Tabela_Descontos
     End Sub
 
     Private Sub dgvTabelaDescontos_DoubleClick(sender As Object, e As EventArgs) Handles dgvTabelaDescontos.DoubleClick
+        ' The grid edits programmatically only; Mono opens the clicked cell all the same, and a grid left editing shows
+        ' no rows once it is filled again.
+        dgvTabelaDescontos.CancelEdit()
         If dgvTabelaDescontos.RowCount > 0 Then
             Codigo_Pesquisado = dgvTabelaDescontos.CurrentRow.Cells("CD_TABELA").Value
             Call Localizar()
