@@ -26,6 +26,16 @@ Public Class CereaisTests
         Return Valor("SELECT MIN(CD_MATERIAL) FROM DBO.TBL_MATERIAIS")
     End Function
 
+    ''' <summary>The print key on the screen; what the new report window was handed.</summary>
+    Friend Shared Function Imprimir(f As Form) As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Dim antes = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().ToList()
+        Tecla(f, Variaveis.Cd_Imprimir)
+        Dim janela = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().First(Function(j) Not antes.Contains(j))
+        Dim relatorio = CType(janela.Viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        janela.Close()
+        Return relatorio
+    End Function
+
     <Fact>
     Public Sub Safra_cadastrada_localizada_editada_e_excluida()
         Dim f = Abrir(Of frm_Cereais_Safras)()
@@ -139,6 +149,45 @@ Public Class CereaisTests
     End Sub
 
     <Fact>
+    Public Sub Tabela_de_descontos_copiada_para_outro_produto_abre_o_destino()
+        Dim f = Abrir(Of frm_Cereais_Tabela_Descontos)()
+        Dim origem = Produto()
+        Dim destino = Valor("SELECT MAX(CD_MATERIAL) FROM DBO.TBL_MATERIAIS WHERE X_SERVICO = 0")
+        Dim Grau = Function(material As Object) Valor("SELECT NR_PR_DESCONTO_UMIDADE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND NR_GRAU = 32 AND CD_MATERIAL = " & material)
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND (CD_MATERIAL = " & destino & " OR NR_GRAU = 32)")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.True(Digitar(f, "txt_Produto", origem))
+            Assert.True(Digitar(f, "txt_Filial", "1"))
+            Assert.True(Digitar(f, "txt_Grau", "32"))
+            Assert.True(Digitar(f, "txt_Umidade", "3"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = Campo(f, "lbl_Cod").Text
+
+            Dialogos.Quando("frm_PesqMateriais", Sub(p) Escolher(p, destino))
+            Dialogos.Responder(DialogResult.Yes, DialogResult.OK)
+            Chamar(f, "btn_Copiar_Click", f, EventArgs.Empty)
+            Assert.Equal("Cópia Efetuada com Sucesso!", Dialogos.UltimaMensagem())
+            Assert.Equal(CStr(destino), Campo(f, "txt_Produto").Text)
+            Assert.Equal("", Campo(f, "lbl_Cod").Text)
+            Dim copia = CLng(Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND NR_GRAU = 32 AND CD_MATERIAL = " & destino))
+            Assert.Contains(copia, CType(Campo(f, "dgvTabelaDescontos"), DataGridView).Rows.Cast(Of DataGridViewRow)().Select(Function(l) CLng(l.Cells("CD_TABELA").Value)))
+
+            ' The copy is edited from the target's grid; the source row stays the source product's.
+            Abrir_Linha(f, "dgvTabelaDescontos", "CD_TABELA", copia)
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_Umidade", "4"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(4D, CDec(Grau(destino)))
+            Assert.Equal(3D, CDec(Grau(origem)))
+            Assert.Equal(origem, Valor("SELECT CD_MATERIAL FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_TABELA = " & codigo))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_FILIAL = 1 AND (CD_MATERIAL = " & destino & " OR NR_GRAU = 32)")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Intervalos_de_grau_de_um_desconto_nao_se_sobrepoem()
         Dim f = Abrir(Of frm_Cereais_Tabela_Descontos)()
         Dim material = Produto()
@@ -158,6 +207,9 @@ Public Class CereaisTests
                             End Sub
             Intervalo("10", "14")
             Assert.Equal(1, CInt(Valor(contar)))
+            Assert.Equal("UMIDADE", Campo(f, "lblDesconto").Text)
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.Equal("", Campo(f, "lblDesconto").Text)
 
             Dialogos.Responder(DialogResult.OK)
             Intervalo("13", "16")
@@ -241,48 +293,91 @@ Public Class CereaisTests
         End Try
     End Sub
 
-    ''' <summary>The pH screen is left without its closing question: under Mono its interval fields fail to validate on the
-    ''' way out (their grid has no current row), which would stack an error window over that question.</summary>
-    Private Shared Sub Descartar(f As Form)
-        f.Dispose()
-        Application.DoEvents()
+    ''' <summary>No pH table of the product with that grade is left, and the discount table has the grade.</summary>
+    Private Shared Sub Preparar_PH(material As Object, grau As Integer)
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH_ITENS WHERE CD_PH IN (SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = " & grau & ")")
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = " & grau)
+        If Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = " & grau) Is Nothing Then
+            ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_TABELAS_DESCONTOS (CD_MATERIAL, CD_FILIAL, NR_GRAU) VALUES (" & material & ", 1, " & grau & ")")
+        End If
+    End Sub
+
+    ''' <summary>One interval typed as a user tabs through it, its insertion confirmed.</summary>
+    Private Shared Sub Intervalo_PH(f As Form, inicial As String, correcao As String)
+        Assert.True(Digitar(f, "txt_PHInicial", inicial))
+        Assert.True(Digitar(f, "txt_NrCorrecao", correcao))
+        Dialogos.Responder(DialogResult.Yes)
+        Assert.True(Digitar(f, "txt_PHFinal", Campo(f, "txt_PHFinal").Text))
     End Sub
 
     <Fact>
-    Public Sub Tabela_de_ph_cadastrada_localizada_editada_e_excluida()
+    Public Sub Tabela_de_ph_com_dois_intervalos_cadastrada_localizada_impressa_e_excluida()
         Dim f = Abrir(Of frm_Melhoria_PH)()
         Dim material = Produto()
-        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE IN (14, 15)")
-        For Each grau In {14, 15}
-            If Valor("SELECT CD_TABELA FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = " & grau) Is Nothing Then
-                ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_TABELAS_DESCONTOS (CD_MATERIAL, CD_FILIAL, NR_GRAU) VALUES (" & material & ", 1, " & grau & ")")
-            End If
-        Next
+        Dim itens = "SELECT COUNT(*) FROM DBO.TBL_CEREAIS_PH_ITENS WHERE CD_PH = "
+        Preparar_PH(material, 14)
         Try
             Tecla(f, Variaveis.Cd_Novo)
             Recusa_Vazio(f, "txt_Produto", "Código do Produto é Obrigatório.", "TBL_CEREAIS_PH")
-            Assert.True(Digitar(f, "txt_Produto", material))
-            Digitar(f, "txt_NrGrau_Umidade", "14")
+            Dialogos.Quando("frm_PesqMateriais", Sub(p) Escolher(p, material))
+            Chamar(f, "btn_Produto_Click", f, EventArgs.Empty)
+            Assert.Equal(CStr(material), Campo(f, "txt_Produto").Text)
+            Assert.Equal(Valor("SELECT DS_MATERIAL FROM DBO.TBL_MATERIAIS WHERE CD_MATERIAL = " & material), Campo(f, "lbl_Produto").Text)
+
+            ' The grade saves the table and opens its first interval.
+            Assert.True(Digitar(f, "txt_NrGrau_Umidade", "14"))
             Dim codigo = CLng(Campo(f, "lbl_Cod").Text)
-            Assert.Equal(14D, CDec(Valor("SELECT NR_GRAU_UMIDADE FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo)))
+            Intervalo_PH(f, "70", "2")
+            Intervalo_PH(f, "72", "1,5")
+            Assert.Equal(2, CInt(Valor(itens & codigo)))
+            Assert.Equal(73.5D, CDec(Valor("SELECT NR_PH_FINAL FROM DBO.TBL_CEREAIS_PH_ITENS WHERE CD_ITEM = 2 AND CD_PH = " & codigo)))
+
+            ' The empty interval the screen opened next and the second one are removed.
+            Dim excluir = CType(Campo(f, "Nav_Bar"), ToolStrip).Items.Cast(Of ToolStripItem)().First(Function(i) i.Name = "btn_Excluir_Intervalo")
+            excluir.PerformClick()
+            excluir.PerformClick()
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal(1, CInt(Valor(itens & codigo)))
 
             Dialogos.Responder(DialogResult.No)
             Tecla(f, Variaveis.Cd_Novo)
             Localizar(f, "frm_PesqMelhoria_PH", codigo)
             Assert.Equal(codigo.ToString(), Campo(f, "lbl_Cod").Text)
             Assert.Equal(14.0, CDbl(Campo(f, "txt_NrGrau_Umidade").Text))
+            Assert.Equal(1, CType(Campo(f, "dgv_Intervalos"), DataGridView).RowCount)
+            Assert.Equal(72.0, CDbl(Campo(f, "txt_PHFinal").Text))
 
-            Tecla(f, Variaveis.Cd_Editar)
-            Digitar(f, "txt_NrGrau_Umidade", "15")
-            Tecla(f, Variaveis.Cd_Salvar)
-            Assert.Equal(15D, CDec(Valor("SELECT NR_GRAU_UMIDADE FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo)))
+            Dim relatorio = Imprimir(f)
+            Assert.EndsWith("rel_Cereais_PH.lay", relatorio.FilePath)
+            Assert.Equal("{DBO.SEL_CEREAIS_PH.CD_PH} = " & codigo, relatorio.RecordSelectionFormula)
 
             Tecla(f, Variaveis.Cd_Editar)
             Dialogos.Responder(DialogResult.Yes)
             Tecla(f, Variaveis.Cd_Excluir)
             Assert.Null(Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_PH = " & codigo))
+            Assert.Equal(0, CInt(Valor(itens & codigo)))
         Finally
-            Descartar(f)
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Tabela_de_ph_repetida_abre_a_ja_cadastrada()
+        Dim f = Abrir(Of frm_Melhoria_PH)()
+        Dim material = Produto()
+        Preparar_PH(material, 15)
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_PH (CD_MATERIAL, NR_GRAU_UMIDADE) VALUES (" & material & ", 15)")
+        Dim existente = Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = 15")
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.True(Digitar(f, "txt_Produto", material))
+            Dialogos.Responder(DialogResult.OK)
+            Digitar(f, "txt_NrGrau_Umidade", "15")
+            Assert.Contains("Tabela de PH já Cadastrada.", Dialogos.Mensagens)
+            Assert.Equal(CStr(existente), Campo(f, "lbl_Cod").Text)
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = 15")))
+        Finally
+            Fechar(f)
         End Try
     End Sub
 
@@ -291,6 +386,7 @@ Public Class CereaisTests
         Dim f = Abrir(Of frm_Melhoria_PH)()
         Dim material = Produto()
         ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE CD_MATERIAL = " & material & " AND NR_GRAU = 97")
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = " & material & " AND NR_GRAU_UMIDADE = 97")
         Try
             Tecla(f, Variaveis.Cd_Novo)
             Assert.True(Digitar(f, "txt_Produto", material))
@@ -299,8 +395,11 @@ Public Class CereaisTests
             Assert.Equal("Nenhuma Tabela de Descontos Cadastrada com os Dados Fornecidos.", Dialogos.UltimaMensagem())
             Assert.False(IsNumeric(Campo(f, "lbl_Cod").Text))
         Finally
-            Descartar(f)
+            ' Leaving the grade field on the way out refuses it once more.
+            Dialogos.Responder(DialogResult.OK)
+            Fechar(f)
         End Try
+        Assert.Null(Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE NR_GRAU_UMIDADE = 97 AND CD_MATERIAL = " & material))
     End Sub
 
     <Fact>
@@ -308,7 +407,7 @@ Public Class CereaisTests
         Dim f = Abrir(Of frm_Lotes)()
         Try
             Tecla(f, Variaveis.Cd_Novo)
-            Recusa_Vazio(f, "txt_Lote", "Nome da Marca é Obrigatório.", "TBL_LOTES")
+            Recusa_Vazio(f, "txt_Lote", "Nome do Lote é Obrigatório.", "TBL_LOTES")
             Assert.True(Digitar(f, "txt_Lote", "LOTE TESTE SOJA"))
             Campo(f, "txt_NrLote").Text = "77"
             Assert.True(Digitar(f, "txt_Safra", "1"))
@@ -322,6 +421,10 @@ Public Class CereaisTests
             Assert.Equal("LOTE TESTE SOJA", Campo(f, "txt_Lote").Text)
             Assert.Equal(92.0, CDbl(Campo(f, "txt_PrGerminacao").Text))
 
+            Dim relatorio = Imprimir(f)
+            Assert.EndsWith("rel_Lotes.lay", relatorio.FilePath)
+            Assert.Equal("{DBO.SEL_LOTES.CD_LOTE} = " & codigo, relatorio.RecordSelectionFormula)
+
             Tecla(f, Variaveis.Cd_Editar)
             Assert.True(Digitar(f, "txt_Lote", "LOTE TESTE SOJA 2"))
             Tecla(f, Variaveis.Cd_Salvar)
@@ -330,6 +433,7 @@ Public Class CereaisTests
             Tecla(f, Variaveis.Cd_Editar)
             Dialogos.Responder(DialogResult.Yes)
             Tecla(f, Variaveis.Cd_Excluir)
+            Assert.Equal("Confirma Exclusão do Lote : LOTE TESTE SOJA 2?", Dialogos.UltimaMensagem())
             Assert.Null(Valor("SELECT CD_LOTE FROM DBO.TBL_LOTES WHERE CD_LOTE = " & codigo))
         Finally
             Fechar(f)
