@@ -40,4 +40,13 @@ Public Module ConsultaCnpj
         Return xml.Root.Elements().ToDictionary(Function(x) x.Name.LocalName, Function(x) If(x.Name.LocalName = "email", x.Value, UCase(x.Value)))
     End Function
 
+    ''' <summary>The registration as the import screens show it before importing (the state registration where asked).</summary>
+    Public Function Descricao(Dados As Dictionary(Of String, String), ComInscricao As Boolean) As String
+        Return "Razão Social: " & Dados("nome") & vbCrLf & "Nome Fantasia: " & Dados("fantasia") & vbCrLf &
+            "CNPJ: " & Dados("cnpj") & If(ComInscricao, "  IE: " & Dados("ie"), "") & vbCrLf &
+            "Endereço: " & Dados("logradouro") & ", " & Dados("numero") & " " & Dados("complemento") & vbCrLf &
+            "Bairro: " & Dados("bairro") & vbCrLf & "Cidade: " & Dados("municipio") & "/" & Dados("uf") & "  CEP: " & Dados("cep") & vbCrLf &
+            "Telefone: " & Dados("telefone") & vbCrLf & "E-mail: " & Dados("email")
+    End Function
+
 End Module

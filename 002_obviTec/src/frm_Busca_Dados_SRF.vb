@@ -57,11 +57,7 @@ Public Class frm_Busca_Dados_SRF
             Exit Sub
         End Try
         Cursor = Cursors.Default
-        txt_Dados.Text = "Razão Social: " & Dados("nome") & vbCrLf & "Nome Fantasia: " & Dados("fantasia") & vbCrLf &
-            "CNPJ: " & Dados("cnpj") & If(TipoImportacao = EReceitaGovImportacaoCnpj.ConsultaSefazRs, "  IE: " & Dados("ie"), "") & vbCrLf &
-            "Endereço: " & Dados("logradouro") & ", " & Dados("numero") & " " & Dados("complemento") & vbCrLf &
-            "Bairro: " & Dados("bairro") & vbCrLf & "Cidade: " & Dados("municipio") & "/" & Dados("uf") & "  CEP: " & Dados("cep") & vbCrLf &
-            "Telefone: " & Dados("telefone") & vbCrLf & "E-mail: " & Dados("email")
+        txt_Dados.Text = ConsultaCnpj.Descricao(Dados, TipoImportacao = EReceitaGovImportacaoCnpj.ConsultaSefazRs)
         btn_Importar.Enabled = True
         btn_Importar.Focus()
     End Sub
