@@ -336,9 +336,9 @@ Partial Public Class frm_Contratos
             Ds_Formula_Relatorio = "{SEL_CEREAIS_CONTRATOS.CD_CONTRATO} = " & _
                 txtCodigo.Text
 
-            Centra_Relatorio("rel_Cereais_Lavouras.lay", _
-                             "RELAÇÃO DE LAVOURAS CADASTRADAS.", _
-                             "Relatório de Lavouras Cadastradas")
+            Centra_Relatorio("rel_Cereais_Contratos.lay", _
+                             "RELAÇÃO DE CONTRATOS CADASTRADOS.", _
+                             "Relatório de Contratos Cadastrados")
 
         Catch ex As Exception
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name)

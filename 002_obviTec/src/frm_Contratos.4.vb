@@ -428,19 +428,19 @@ Partial Public Class frm_Contratos
         End If
     End Sub
 
-    Private Sub txt_Entidade_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txt_Entidade_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_Entidade.GotFocus
         ComFocus(txt_Entidade, "Código da Entidade.", 1)
     End Sub
 
-    Private Sub txt_Entidade_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txt_Entidade_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_Entidade.LostFocus
         SemFocus(txt_Entidade, 1)
     End Sub
 
-    Private Sub txt_Entidade_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txt_Entidade_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_Entidade.KeyPress
         e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub txt_Entidade_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txt_Entidade_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_Entidade.KeyDown
         Try
             If e.KeyCode = Cd_Campo_Pesq Then
                 btn_Entidade_Click(sender, e)
@@ -450,7 +450,7 @@ Partial Public Class frm_Contratos
         End Try
     End Sub
 
-    Private Sub txt_Entidade_Validating(sender As Object, e As CancelEventArgs)
+    Private Sub txt_Entidade_Validating(sender As Object, e As CancelEventArgs) Handles txt_Entidade.Validating
         Try
             If txt_Entidade.Text = "" Then
                 Provider_Erro(frm_Principal.ErrorProvider, txt_Entidade, "Código da Entidade é Obrigatória.")

@@ -5,7 +5,7 @@ Imports Mivorio.Empresarial.DBO
 Partial Public Class frm_Contratos
     Inherits System.Windows.Forms.Form
 
-    Private Sub btn_Entidade_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Entidade_Click(sender As Object, e As EventArgs) Handles btn_Entidade.Click
         Try
             frm_Nome = Name
             Centra_Pesquisa(frm_PesqEntidades, "frm_Clientes")
@@ -42,13 +42,13 @@ Partial Public Class frm_Contratos
 
     End Sub
 
-    Private Sub txtUnidadeProdutiva_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtUnidadeProdutiva_KeyDown(sender As Object, e As KeyEventArgs) Handles txtUnidadeProdutiva.KeyDown
         If e.KeyCode = Keys.F5 Then
             btnUnidadeProdutiva.PerformClick()
         End If
     End Sub
 
-    Private Sub txtUnidadeProdutiva_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtUnidadeProdutiva_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtUnidadeProdutiva.Validating
         Dim codigoEntidade As Long
         ' Producer units are searched within the entity. A missing or non-numeric entity code
         ' clears the unit and sends focus back to the entity field. Exit Sub skips both the saldos
@@ -74,7 +74,7 @@ Partial Public Class frm_Contratos
         Provider_Erro(frm_Principal.ErrorProvider, txt_Entidade, "")
     End Sub
 
-    Private Sub btnUnidadeProdutiva_Click(sender As Object, e As EventArgs)
+    Private Sub btnUnidadeProdutiva_Click(sender As Object, e As EventArgs) Handles btnUnidadeProdutiva.Click
         ' The saldos are refreshed before the search opens, and only when the entity field passes
         ' ValidarCampoEntidade.
         If ValidarCampoEntidade(txt_Entidade.Text) Then
@@ -369,22 +369,22 @@ Partial Public Class frm_Contratos
 #End Region
 
 #Region "Data de Emissao"
-    Private Sub txt_DtEmissao_GotFocus(sender As Object, e As System.EventArgs)
+    Private Sub txt_DtEmissao_GotFocus(sender As Object, e As System.EventArgs) Handles txt_DtEmissao.GotFocus
         ComFocus(txt_DtEmissao, "Data de Emissão.", 0)
 
     End Sub
 
-    Private Sub txt_DtEmissao_LostFocus(sender As Object, e As System.EventArgs)
+    Private Sub txt_DtEmissao_LostFocus(sender As Object, e As System.EventArgs) Handles txt_DtEmissao.LostFocus
         SemFocus(txt_DtEmissao, 1)
 
     End Sub
 
-    Private Sub txt_DtEmissao_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txt_DtEmissao_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txt_DtEmissao.KeyPress
         e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
 
     End Sub
 
-    Private Sub txt_DtEmissao_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub txt_DtEmissao_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txt_DtEmissao.Validating
         Try
             ' An empty date is accepted. Only non-empty text that Format_Data rejects keeps focus
             ' in the field.
@@ -398,15 +398,15 @@ Partial Public Class frm_Contratos
     End Sub
 #End Region
 
-    Private Sub txtAlFunrural_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtAlFunrural_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtAlFunrural.KeyPress
         e.KeyChar = Convert.ToChar(NumerosD(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub txtTotalFunrural_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtTotalFunrural_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtValorFunrural.KeyPress
         e.KeyChar = Convert.ToChar(NumerosD(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub txtAlFunrural_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtAlFunrural_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtAlFunrural.Validating
         Try
 
             Formata_Campos()
@@ -448,7 +448,7 @@ Partial Public Class frm_Contratos
         End If
     End Sub
 
-    Private Sub txtTotalFunrural_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtTotalFunrural_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtValorFunrural.Validating
         Try
 
             Formata_Campos()
@@ -460,7 +460,7 @@ Partial Public Class frm_Contratos
 
 #Region "Desconto Funrural"
 
-    Private Sub chkGerarDesconto_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkGerarDesconto_CheckedChanged(sender As Object, e As EventArgs) Handles chkGerarDescontoFunrural.CheckedChanged
         Try
             ' Nothing is deducted unless the aliquota fields pass ValidarCamposAliquota. In that
             ' case txtTotalRCV and _valorTotalContrato stay as they were.
@@ -479,7 +479,7 @@ Partial Public Class frm_Contratos
 
 #End Region
 #Region "Desconto Senar"
-    Private Sub chkGerarDescontoSenar_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkGerarDescontoSenar_CheckedChanged(sender As Object, e As EventArgs) Handles chkGerarDescontoSenar.CheckedChanged
         Try
             If ValidarCamposAliquota() = False Then Exit Sub
 
@@ -494,11 +494,11 @@ Partial Public Class frm_Contratos
     End Sub
 #End Region
 
-    Private Sub txtAlSenar_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtAlSenar_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtAlSenar.KeyPress
         e.KeyChar = Convert.ToChar(NumerosD(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub cmb_Tipo_Contrato_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmb_Tipo_Contrato_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmb_Tipo_Contrato.SelectedIndexChanged
 
         HabilitarCampos()
         ' The saldos label shows only for the contract type at index 2, while the aliquota lookup
@@ -507,11 +507,11 @@ Partial Public Class frm_Contratos
         VerificarObrigatoriedadeMonsanto()
     End Sub
 
-    Private Sub txtValorSenar_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtValorSenar_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtValorSenar.KeyPress
         e.KeyChar = Convert.ToChar(NumerosD(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub txtValorSenar_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtValorSenar_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtValorSenar.Validating
         Try
             ' The Senar value is always recomputed from txt_VlTotal and txtAlSenar when the field
             ' is left, so any value typed here is replaced.
@@ -522,11 +522,11 @@ Partial Public Class frm_Contratos
         End Try
     End Sub
 
-    Private Sub txtAlRoyalties_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtAlRoyalties_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtAlRoyalties.KeyPress
         e.KeyChar = Convert.ToChar(NumerosD(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub txtAlRoyalties_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtAlRoyalties_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtAlRoyalties.Validating
         Try
             Formata_Campos()
             ' The royalty aliquota is capped at 100. Formata_Campos runs first so that CDbl reads
@@ -552,11 +552,11 @@ Partial Public Class frm_Contratos
         End Try
     End Sub
 
-    Private Sub txtValorRoyalties_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtValorRoyalties_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtValorRoyalties.KeyPress
         e.KeyChar = Convert.ToChar(NumerosD(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub txtValorRoyalties_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtValorRoyalties_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtValorRoyalties.Validating
         Try
             Formata_Campos()
         Catch ex As Exception
@@ -568,7 +568,7 @@ Partial Public Class frm_Contratos
         e.KeyChar = Convert.ToChar(NumerosD(Convert.ToInt32(e.KeyChar)))
     End Sub
 
-    Private Sub txtTotalRCV_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtTotalRCV_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtTotalRCV.Validating
         Try
             Formata_Campos()
         Catch ex As Exception
@@ -576,11 +576,11 @@ Partial Public Class frm_Contratos
         End Try
     End Sub
 
-    Private Sub txtCodigo_GotFocus(sender As Object, e As EventArgs)
+    Private Sub txtCodigo_GotFocus(sender As Object, e As EventArgs) Handles txtCodigo.GotFocus
         ComFocus(txtCodigo, "Informe o código", 1)
     End Sub
 
-    Private Sub txtCodigo_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtCodigo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodigo.KeyPress
         e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
     End Sub
 End Class

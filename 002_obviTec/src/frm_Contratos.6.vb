@@ -331,7 +331,7 @@ Partial Public Class frm_Contratos
     ''' If the rates exceed 100% the Senar rate is cleared and nothing is recalculated. e.Cancel is
     ''' never set, so focus still leaves the field.
     ''' </summary>
-    Private Sub txtAlSenar_Validating(sender As Object, e As ComponentModel.CancelEventArgs)
+    Private Sub txtAlSenar_Validating(sender As Object, e As ComponentModel.CancelEventArgs) Handles txtAlSenar.Validating
         Try
             Formata_Campos()
 
@@ -352,7 +352,7 @@ Partial Public Class frm_Contratos
         End Try
     End Sub
 
-    Private Sub txtUnidadeProdutiva_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtUnidadeProdutiva_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtUnidadeProdutiva.KeyPress
         e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
     End Sub
 
