@@ -53,6 +53,9 @@ SELECT 1, 1, (SELECT max(cd_operacao) FROM dbo.tbl_cereais_operacoes WHERE cd_es
 UPDATE dbo.tbl_financeiro_formas_pagamento SET cd_tipo_pagamento = 0, nr_parcelas = 1, nr_dias_primeira_parcela = 0,  nr_dias_entre_parcelas = 30 WHERE ds_forma_pagamento = 'A VISTA';
 UPDATE dbo.tbl_financeiro_formas_pagamento SET cd_tipo_pagamento = 1, nr_parcelas = 1, nr_dias_primeira_parcela = 30, nr_dias_entre_parcelas = 30 WHERE ds_forma_pagamento = '30 DIAS';
 UPDATE dbo.tbl_financeiro_formas_pagamento SET cd_tipo_pagamento = 1, nr_parcelas = 2, nr_dias_primeira_parcela = 30, nr_dias_entre_parcelas = 30 WHERE ds_forma_pagamento = '30/60 DIAS';
+-- An active payment method in three instalments, whose contracts reach the instalment screen.
+INSERT INTO dbo.tbl_financeiro_formas_pagamento (ds_forma_pagamento, x_ativo, dt_cadastro, cd_tipo_pagamento, nr_parcelas, nr_dias_primeira_parcela, nr_dias_entre_parcelas)
+VALUES ('30/60/90 DIAS', 1, LOCALTIMESTAMP, 1, 3, 30, 30);
 
 -- The first user may authorize credit beyond a producer's balance.
 UPDATE dbo.tbl_usuarios SET x_autoriza_credito = 1 WHERE cd_codusuario = 1;
