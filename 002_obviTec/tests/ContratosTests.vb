@@ -1,19 +1,53 @@
+Imports System.ComponentModel
+Imports System.Reflection
+
 ''' <summary>
-''' Contracts (frm_Contratos, FrmContratoRcvPendente) and clients (frm_Clientes), driven through the screens' own
-''' handlers against the database: a contract saved, found and invoiced, the balance rule of a purchase contract, a transfer between producers,
-''' a client saved with its CPF/IE checks, and the CNPJ/CPF rules.
+''' Contracts (frm_Contratos, FrmContratoRcvParcelas, FrmContratoRcvPendente) and clients (frm_Clientes), driven through
+''' the screens' controls as the program joins them to their handlers, against the database: a contract made through
+''' the searches, saved, found, printed and listed as pending; invoiced with the producer's note, stepped back and
+''' cancelled; its instalments; the Funrural/Senar/Royalties values; the balance rule of a purchase contract; a transfer
+''' between producers; a client saved with its CPF/IE checks, and the CNPJ/CPF rules.
 ''' </summary>
 Public Class ContratosTests
+
+    Private Const Produtor As String = "SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '529.982.247-25'"
+    Private Const Soja As String = "SELECT CD_MATERIAL FROM DBO.TBL_MATERIAIS WHERE DS_ABREVIATURA = 'SOJA'"
+    Private Const Carteira As String = "SELECT CD_CARTEIRA FROM DBO.TBL_FINANCEIRO_CARTEIRA WHERE DS_CARTEIRA = 'CARTEIRA'"
+
+    Private Shared Function Forma(descricao As String) As Object
+        Return Valor($"SELECT CD_FORMA_PAGAMENTO FROM DBO.TBL_FINANCEIRO_FORMAS_PAGAMENTO WHERE DS_FORMA_PAGAMENTO = '{descricao}'")
+    End Function
+
+    ''' <summary>Types into a field and leaves it: its Validating event, as the program joined it; whether focus may go.</summary>
+    Private Shared Function Sair(f As Form, nome As String, texto As Object) As Boolean
+        Variaveis.txt_DescCampo = ""
+        Dim controle = Campo(f, nome)
+        controle.Text = CStr(texto)
+        Dim e As New CancelEventArgs
+        GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {e})
+        Return Not e.Cancel
+    End Function
+
+    ''' <summary>An item of the screen's toolbar (or of its drop-down) clicked.</summary>
+    Private Shared Sub Clicar(f As Form, nome As String)
+        CType(f.GetType().GetProperty(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), ToolStripItem).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Marcar(f As Form, nome As String)
+        Dim caixa = CType(Campo(f, nome), CheckBox)
+        caixa.Checked = Not caixa.Checked
+    End Sub
 
     ''' <summary>A new contract of the seed producer for 100 (or the quantity given) of soy at 10,00, wallet CARTEIRA, cash payment.</summary>
     Private Shared Sub Preencher_Contrato(f As frm_Contratos, tipo As Integer, Optional quantidade As Integer = 100)
         CType(Campo(f, "cmb_Tipo_Contrato"), ComboBox).SelectedIndex = tipo
-        Assert.True(Digitar(f, "txt_Entidade", Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '529.982.247-25'")))
-        Assert.True(Digitar(f, "txt_Produto", Valor("SELECT CD_MATERIAL FROM DBO.TBL_MATERIAIS WHERE DS_ABREVIATURA = 'SOJA'")))
-        Assert.True(Digitar(f, "txt_Carteira", Valor("SELECT CD_CARTEIRA FROM DBO.TBL_FINANCEIRO_CARTEIRA WHERE DS_CARTEIRA = 'CARTEIRA'")))
-        Assert.True(Digitar(f, "txt_FrPagto", Valor("SELECT CD_FORMA_PAGAMENTO FROM DBO.TBL_FINANCEIRO_FORMAS_PAGAMENTO WHERE DS_FORMA_PAGAMENTO = 'A VISTA'")))
-        Assert.True(Digitar(f, "txt_NrQuantidade", quantidade))
-        Assert.True(Digitar(f, "txt_VlUnitario", 10))
+        Assert.True(Sair(f, "txt_Entidade", Valor(Produtor)))
+        Assert.True(Sair(f, "txt_Produto", Valor(Soja)))
+        Assert.True(Sair(f, "txt_Carteira", Valor(Carteira)))
+        Assert.True(Sair(f, "txt_FrPagto", Forma("A VISTA")))
+        Assert.True(Sair(f, "txt_NrQuantidade", quantidade))
+        Assert.True(Sair(f, "txt_VlUnitario", 10))
     End Sub
 
     ''' <summary>The credit authorization asked for answered by the seed user.</summary>
@@ -26,38 +60,217 @@ Public Class ContratosTests
     End Sub
 
     <Fact>
-    Public Sub Contrato_gravado_localizado_e_faturado_gera_contas_a_pagar()
+    Public Sub Contrato_feito_pelas_pesquisas_gravado_localizado_impresso_e_listado_como_pendente()
+        Dim f = Abrir(Of frm_Contratos)()
+        Try
+            CType(Campo(f, "cmb_Tipo_Contrato"), ComboBox).SelectedIndex = 0
+            Dim pesquisar = Sub(botao As String, tela As String, escolhido As Object)
+                                Dialogos.Quando(tela, Sub(p) Escolher(p, escolhido))
+                                CType(Campo(f, botao), Button).PerformClick()
+                            End Sub
+            pesquisar("btn_Entidade", "frm_PesqEntidades", Valor(Produtor))
+            pesquisar("btn_Produto", "frm_PesqMateriais", Valor(Soja))
+            pesquisar("btn_Carteira", "frm_PesqCarteira", Valor(Carteira))
+            pesquisar("btn_FrPagto", "frm_PesqForma_Pagamento", Forma("30 DIAS"))
+            Assert.Equal("JOAO DA SILVA", Campo(f, "lbl_Entidade").Text)
+            Assert.Equal("SOJA EM GRAOS", Campo(f, "lbl_Produto").Text)
+            Assert.True(Sair(f, "txtUnidadeProdutiva", Valor("SELECT CD_ID FROM DBO.TBL_CLIENTES_INSCRICOES_PRODUTOR WHERE DS_DESCRICAO = 'FAZENDA SAO JOAO'")))
+            Assert.Equal("FAZENDA SAO JOAO", Campo(f, "lblUnidadeProdutiva").Text)
+            Assert.True(Sair(f, "txt_NrQuantidade", 300))
+            Assert.True(Sair(f, "txt_VlUnitario", "120,5"))
+            Campo(f, "txt_OBS").Text = "CONTRATO PELAS PESQUISAS"
+            Tecla(f, Variaveis.Cd_Salvar)
+
+            Dim contrato = Campo(f, "txtCodigo").Text
+            Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
+            Assert.Equal(36150D, CDec(Valor("SELECT VL_TOTAL FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato)))
+
+            ' Found again through the search key from a new record.
+            Tecla(f, Variaveis.Cd_Novo)
+            Assert.Equal("", Campo(f, "txtCodigo").Text)
+            Localizar(f, "frm_PesqContratos", contrato)
+            Assert.Equal(contrato, Campo(f, "txtCodigo").Text)
+            Assert.Equal("SOJA EM GRAOS", Campo(f, "lbl_Produto").Text)
+            Assert.Equal("30 DIAS", Campo(f, "lbl_FrPagto").Text)
+            Assert.Equal("CONTRATO PELAS PESQUISAS", Campo(f, "txt_OBS").Text)
+            Assert.Equal("PENDENTE", Campo(f, "lblStatus").Text)
+
+            ' Printed: the contract's own report, narrowed to it.
+            Dim antes = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().ToList()
+            Tecla(f, Variaveis.Cd_Imprimir)
+            Dim janela = Padrao(Of frm_Principal)().MdiChildren.OfType(Of frm_Relatorio_Padrao)().First(Function(j) Not antes.Contains(j))
+            Assert.Equal("rel_Cereais_Contratos.lay", janela.Tag)
+            Assert.Equal("Relatório de Contratos Cadastrados", janela.Text)
+            Assert.Equal("{SEL_CEREAIS_CONTRATOS.CD_CONTRATO} = " & contrato,
+                         CType(janela.Viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).RecordSelectionFormula)
+            janela.Close()
+
+            ' Listed by Cadastros > Consulta Contrato RCV among today's pending storage contracts.
+            Item("ContratoRCVPendenteToolStripMenuItem").PerformClick()
+            Application.DoEvents()
+            Dim pendentes = Application.OpenForms.OfType(Of FrmContratoRcvPendente)().Last()
+            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
+            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
+            Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
+            Assert.Contains(grade.Rows.Cast(Of DataGridViewRow)(), Function(l) CStr(l.Cells("Codigo").Value) = contrato)
+            pendentes.Close()
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Compra_faturada_com_a_nota_do_produtor_volta_de_etapa_e_e_cancelada()
+        Dim f = Abrir(Of frm_Contratos)()
+        Try
+            Preencher_Contrato(f, 2)
+            Dialogos.Responder(DialogResult.Yes)
+            Autorizar()
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim contrato = Campo(f, "txtCodigo").Text
+            Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
+            Dim status = Function() Campo(f, "ed_Status").Text
+
+            Clicar(f, "btnAtualizarStatus")
+            Assert.Equal("2", status())
+            Clicar(f, "btnVoltarStatus")
+            Assert.Equal("1", status())
+            Clicar(f, "btnAtualizarStatus")
+
+            ' Without the producer's note the purchase is not invoiced.
+            Dialogos.Quando("FrmInformacaoNotaFiscalProdutor", Sub(n) CType(Campo(n, "btnCancelar"), Button).PerformClick())
+            Clicar(f, "btnAtualizarStatus")
+            Assert.Equal("2", status())
+
+            ' With it, the royalty (2% of 1.000,00) comes off the RCV total and the payable title carries the cash instalment.
+            Dialogos.Quando("FrmInformacaoNotaFiscalProdutor", Sub(n)
+                                                                  Campo(n, "txtNumero").Text = "4321"
+                                                                  Campo(n, "txtSerie").Text = "1"
+                                                                  Campo(n, "txtDataEmissao").Text = Date.Today.ToString("dd/MM/yyyy")
+                                                                  Campo(n, "txtValor").Text = "1000"
+                                                                  CType(Campo(n, "btnConfirmar"), Button).PerformClick()
+                                                              End Sub)
+            Clicar(f, "btnAtualizarStatus")
+            Assert.Equal("3", status())
+            Assert.Equal("FATURADO", Campo(f, "lblStatus").Text)
+            Assert.Equal($"NF Produtor: 4321/1 - {Date.Today:dd/MM/yyyy}", Campo(f, "lblNotaProdutor").Text)
+            Assert.Equal(980D, CDec(Valor("SELECT VL_TITULO FROM DBO.TBL_FINANCEIRO_TITULOS_APAGAR WHERE CD_RCV = " & contrato)))
+            Assert.Equal(980D, CDec(Valor("SELECT SUM(P.VL_PARCELA) FROM DBO.TBL_FINANCEIRO_TITULOS_APAGAR_PARCELAS P " &
+                                          "JOIN DBO.TBL_FINANCEIRO_TITULOS_APAGAR T ON T.CD_LANCAMENTO = P.CD_LANCAMENTO WHERE T.CD_RCV = " & contrato)))
+
+            ' An invoiced contract doesn't step back.
+            Clicar(f, "btnVoltarStatus")
+            Assert.Equal("Contrato já Finalizado! Impossível Atualizar Situação.", Dialogos.UltimaMensagem())
+            Assert.Equal("3", status())
+
+            ' Cancelling the invoicing takes the reason and removes the payable title.
+            Dialogos.Quando("frmMotivoCancelamento", Sub(m)
+                                                         Campo(m, "txtMotivoCancelamento").Text = "DESISTENCIA DO PRODUTOR"
+                                                         CType(Campo(m, "cmdConfirmar"), Button).PerformClick()
+                                                     End Sub)
+            Clicar(f, "btnCancelarFaturamento")
+            Assert.Equal("4", status())
+            Assert.Equal("DESISTENCIA DO PRODUTOR", Campo(f, "txt_OBS").Text)
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM DBO.TBL_FINANCEIRO_TITULOS_APAGAR WHERE CD_RCV = " & contrato)))
+            Clicar(f, "btnAtualizarStatus")
+            Assert.Equal("Contrato atual esta cancelado!", Dialogos.UltimaMensagem())
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Parcelas_de_uma_forma_a_prazo_geradas_pelo_detalhamento()
         Dim f = Abrir(Of frm_Contratos)()
         Try
             Preencher_Contrato(f, 0)
+            Dim detalhamento = CType(f.GetType().GetProperty("btnDetalhamento", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), ToolStripItem)
+            Assert.False(detalhamento.Enabled)
+            Assert.True(Sair(f, "txt_FrPagto", Forma("30/60/90 DIAS")))
+            Assert.True(detalhamento.Enabled)
             Tecla(f, Variaveis.Cd_Salvar)
+            Dim contrato = Campo(f, "txtCodigo").Text
+            Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
 
-            Dim codigo = Campo(f, "txtCodigo").Text
-            Assert.True(IsNumeric(codigo), Dialogos.UltimaMensagem())
+            Dim linhas = 0
+            Dialogos.Quando("FrmContratoRcvParcelas", Sub(p)
+                                                          CType(Campo(p, "btnGerarParcelas"), Button).PerformClick()
+                                                          linhas = CType(Campo(p, "dgvParcelas"), DataGridView).Rows.Count
+                                                          p.Close()
+                                                      End Sub)
+            Clicar(f, "btnDetalhamentoDeParcelas")
+            Assert.Equal(3, linhas)
+            ' 1.000,00 in three, the last taking the rounding, due 30, 60 and 90 days after the issue.
+            Dim parcela = Function(n As Integer, coluna As String) Valor($"SELECT {coluna} FROM DBO.TBL_CEREAIS_CONTRATOS_PARCELAS WHERE CD_CONTRATO = {contrato} AND NR_PARCELA = {n}")
+            Assert.Equal({333.33D, 333.33D, 333.34D}, {CDec(parcela(1, "VL_PARCELA")), CDec(parcela(2, "VL_PARCELA")), CDec(parcela(3, "VL_PARCELA"))})
+            Assert.Equal(Date.Today.AddDays(90), CDate(parcela(3, "DT_VENCIMENTO")))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Funrural_Senar_e_Royalties_calculados_e_descontados_do_total_do_RCV()
+        Dim f = Abrir(Of frm_Contratos)()
+        Try
+            ' The producer's rates (1,20% and 0,20%) and the company's royalty (2%) on 100 x 10,00.
+            Preencher_Contrato(f, 3)
+            Dim texto = Function(nome As String) Campo(f, nome).Text
+            Assert.Equal({"1,20", "12,00", "0,20", "2,00", "20,00", "1.000,00"},
+                         {texto("txtAlFunrural"), texto("txtValorFunrural"), texto("txtAlSenar"), texto("txtValorSenar"), texto("txtValorRoyalties"), texto("txtTotalRCV")})
+
+            Marcar(f, "chkGerarDescontoFunrural")
+            Assert.Equal("988,00", texto("txtTotalRCV"))
+            Marcar(f, "chkGerarDescontoSenar")
+            Assert.Equal("986,00", texto("txtTotalRCV"))
+            Marcar(f, "chkGerarDescontoFunrural")
+            Assert.Equal("998,00", texto("txtTotalRCV"))
+
+            ' A new Funrural rate recomputes its value; the Senar discount stays taken off.
+            Assert.True(Sair(f, "txtAlFunrural", "2"))
+            Assert.Equal("20,00", texto("txtValorFunrural"))
+            Assert.Equal("998,00", texto("txtTotalRCV"))
+
+            ' The royalty comes off once: a second rate replaces the first one's discount.
+            Assert.True(Sair(f, "txtAlRoyalties", "3"))
+            Assert.Equal("968,00", texto("txtTotalRCV"))
+            Assert.True(Sair(f, "txtAlRoyalties", "1"))
+            Assert.Equal("10,00", texto("txtValorRoyalties"))
+            Assert.Equal("988,00", texto("txtTotalRCV"))
+
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim contrato = Campo(f, "txtCodigo").Text
+            Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
+            Assert.Equal("20.00|1|2.00|10.00|988.00", CStr(Valor("SELECT VL_FUNRURAL || '|' || X_DESCONTO_SENAR || '|' || VL_SENAR || '|' || VL_ROYALTIES || '|' || VL_TOTAL_RCV " &
+                                                               "FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato)))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Entidade_desconhecida_ou_ausente_e_aliquotas_acima_de_100_sao_recusadas()
+        Dim f = Abrir(Of frm_Contratos)()
+        Try
+            Assert.False(Sair(f, "txt_Entidade", 999999))
+            Assert.Equal("Nenhuma Entidade com este Código.", Erro(f, "txt_Entidade"))
+            Assert.Equal("0,00", Campo(f, "txtAlFunrural").Text)
+
+            ' A productive unit belongs to an entity: without one it is refused and the entity is asked for.
+            Sair(f, "txt_Entidade", "")
+            Assert.True(Sair(f, "txtUnidadeProdutiva", 1))
+            Assert.Equal("", Campo(f, "txtUnidadeProdutiva").Text)
+            Assert.Equal("Código da Entidade é Obrigatória.", Erro(f, "txt_Entidade"))
+
+            Assert.True(Sair(f, "txt_Entidade", Valor(Produtor)))
+            Assert.Equal("", Erro(f, "txt_Entidade"))
             Assert.Equal("JOAO DA SILVA", Campo(f, "lbl_Entidade").Text)
-            Assert.Equal(1000D, CDec(Valor("SELECT VL_TOTAL FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & codigo)))
-            Assert.Equal("1", Campo(f, "ed_Status").Text)
-
-            ' Pendente -> aguardando faturamento -> faturado: the royalty (2% of 1.000,00) comes off the RCV total and
-            ' the payable title carries the contract's single cash instalment.
-            Chamar(f, "btnAtualizarStatus_Click", f, EventArgs.Empty)
-            Assert.Equal("2", Campo(f, "ed_Status").Text)
-            Dialogos.Responder(DialogResult.OK)
-            Chamar(f, "btnAtualizarStatus_Click", f, EventArgs.Empty)
-            Assert.Equal("3", Campo(f, "ed_Status").Text)
-            Assert.StartsWith("Lançamento de Contas a Pagar Número:", Dialogos.UltimaMensagem())
-            Assert.Equal(980D, CDec(Valor("SELECT VL_TITULO FROM DBO.TBL_FINANCEIRO_TITULOS_APAGAR WHERE CD_RCV = " & codigo)))
-            Assert.Equal(980D, CDec(Valor("SELECT SUM(P.VL_PARCELA) FROM DBO.TBL_FINANCEIRO_TITULOS_APAGAR_PARCELAS P " &
-                                          "JOIN DBO.TBL_FINANCEIRO_TITULOS_APAGAR T ON T.CD_LANCAMENTO = P.CD_LANCAMENTO WHERE T.CD_RCV = " & codigo)))
-
-            ' The invoiced contract is no longer pending: it is listed under status 3.
-            Dim pendentes As New FrmContratoRcvPendente()
-            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
-            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 2
-            Chamar(pendentes, "btnPesquisar_Click", pendentes, EventArgs.Empty)
-            Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
-            Assert.Contains(grade.Rows.Cast(Of DataGridViewRow)(), Function(l) CStr(l.Cells("Codigo").Value) = codigo)
-            pendentes.Dispose()
+            Sair(f, "txtAlFunrural", "99,9")
+            Assert.Equal("A soma das aliquotas não pode ultrapassar 100%.", Dialogos.UltimaMensagem())
+            Assert.Equal("0,00", Campo(f, "txtAlFunrural").Text)
+            Sair(f, "txtAlRoyalties", "101")
+            Assert.Equal("A Porcentagem da aliquota não pode ultrapassar 100%.", Dialogos.UltimaMensagem())
+            Assert.Equal("0,00", Campo(f, "txtAlRoyalties").Text)
         Finally
             Fechar(f)
         End Try
