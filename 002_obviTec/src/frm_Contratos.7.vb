@@ -24,10 +24,10 @@ Partial Public Class frm_Contratos
         txtOperacaoCompra.Text = configuracao?.CodigoOperacaoContraNota
 
         ' Operations with stock code 1 or 3 are accepted for purchase.
-        BuscaNomePesquisaSecundaria(txtOperacaoCompra.Text, "TBL_CEREAIS_OPERACOES", lblOperacaoCompra, txtOperacaoCompra, "DS_OPERACAO", "CD_OPERACAO", $"CD_ESTOQUE = 1 OR CD_ESTOQUE = 3")
+        BuscaNomePesquisaSecundaria(txtOperacaoCompra.Text, "TBL_CEREAIS_OPERACOES", lblOperacaoCompra, txtOperacaoCompra, "DS_OPERACAO", "CD_OPERACAO", $"(CD_ESTOQUE = 1 OR CD_ESTOQUE = 3)")
 
         ' Operations with stock code 2 or 3 are accepted for return, so code 3 fits both fields.
-        BuscaNomePesquisaSecundaria(txtOperacaoDevolucao.Text, "TBL_CEREAIS_OPERACOES", lblOperacaoDevolucao, txtOperacaoDevolucao, "DS_OPERACAO", "CD_OPERACAO", $"CD_ESTOQUE = 2 OR CD_ESTOQUE = 3")
+        BuscaNomePesquisaSecundaria(txtOperacaoDevolucao.Text, "TBL_CEREAIS_OPERACOES", lblOperacaoDevolucao, txtOperacaoDevolucao, "DS_OPERACAO", "CD_OPERACAO", $"(CD_ESTOQUE = 2 OR CD_ESTOQUE = 3)")
     End Sub
 
 #Region "[SAFRA][PESQUISA][BUSCA]"

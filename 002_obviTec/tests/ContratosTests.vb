@@ -63,6 +63,9 @@ Public Class ContratosTests
     Public Sub Contrato_feito_pelas_pesquisas_gravado_localizado_impresso_e_listado_como_pendente()
         Dim f = Abrir(Of frm_Contratos)()
         Try
+            ' A new contract proposes the branch's purchase and return operations, each under its own name.
+            Assert.Equal(Valor("SELECT DS_OPERACAO FROM DBO.TBL_CEREAIS_OPERACOES WHERE CD_OPERACAO = " & Campo(f, "txtOperacaoCompra").Text), Campo(f, "lblOperacaoCompra").Text)
+            Assert.Equal(Valor("SELECT DS_OPERACAO FROM DBO.TBL_CEREAIS_OPERACOES WHERE CD_OPERACAO = " & Campo(f, "txtOperacaoDevolucao").Text), Campo(f, "lblOperacaoDevolucao").Text)
             CType(Campo(f, "cmb_Tipo_Contrato"), ComboBox).SelectedIndex = 0
             Dim pesquisar = Sub(botao As String, tela As String, escolhido As Object)
                                 Dialogos.Quando(tela, Sub(p) Escolher(p, escolhido))
