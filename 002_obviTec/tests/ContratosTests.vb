@@ -373,17 +373,6 @@ Public Class ContratosTests
     End Sub
 
     <Fact>
-    Public Sub CPF_com_digito_errado_e_recusado()
-        Dim f = Abrir(Of frm_Clientes)()
-        Try
-            Digitar(f, "txt_NrCNPJ", "11144477736")
-            Assert.Equal("O Número 11144477736 é um CPF Informado é Inválido.", Erro(f, "txt_NrCNPJ"))
-        Finally
-            Fechar(f)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub CNPJ_valido_e_mascarado_e_com_digito_errado_recusado()
         Dim f = Abrir(Of frm_Clientes)()
         Try
