@@ -273,6 +273,13 @@ Partial Module Procedures
         RemoveHandler Formulario.EnabledChanged, AddressOf Devolve_Foco
         AddHandler Formulario.EnabledChanged, AddressOf Devolve_Foco
 
+        ' Windows gives a screen's first field the focus as it first shows it, before its Shown event; Mono may
+        ' leave a dialog with none, and the screens read ActiveControl as they load the record they open with.
+        If Formulario.IsHandleCreated Then Formulario.BeginInvoke(New MethodInvoker(
+            Sub()
+                If Not Formulario.IsDisposed AndAlso Formulario.ActiveControl Is Nothing Then Formulario.SelectNextControl(Nothing, True, True, True, False)
+            End Sub))
+
     End Sub
 
     Private Iterator Function Grades(ByVal Container As Control) As IEnumerable(Of DataGridView)
