@@ -117,7 +117,8 @@ Partial Module Procedures
 
     ''' <summary>
     ''' Opens a search screen (frm_Pesq*) over the calling screen and waits for it to close; the
-    ''' search hands its choice back through Codigo_Pesquisado or the caller's fields.
+    ''' search hands its choice back through Codigo_Pesquisado or the caller's fields. It is then
+    ''' disposed, so the next opening is a fresh one, without the rows listed before.
     ''' Ds_Formulario names the registration screen of what is searched: its TBL_FORMULARIOS
     ''' X_CAMPO_PESQUISA chooses the field the search starts on (Codigo_Campo: 0 the code, 1 the
     ''' name). Without it the search starts on the code.
@@ -138,6 +139,7 @@ Partial Module Procedures
         End Try
 
         Call Centra_Pesquisa_Sem_Maximizar(Form_Pesquisa)
+        If Not Form_Pesquisa.IsDisposed Then Form_Pesquisa.Dispose()
 
     End Sub
 

@@ -57,6 +57,28 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub Pesquisa_aberta_de_novo_nao_oferece_a_safra_excluida()
+        Entrar()
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_CEREAIS_SAFRAS (DS_SAFRA) VALUES ('PESQ SORGO 2034')")
+        Dim relatorio = Padrao(Of frm_Rel_Agricola)()
+        Dialogos.Quando("frm_PesqCereais_Safras", Sub(p) Escolher_Linha(p, Pesquisar(p, 1, 0, "PESQ SORGO").Single()))
+        Chamar(relatorio, "btn_Safra_Click", relatorio, EventArgs.Empty)
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_SAFRAS WHERE DS_SAFRA LIKE 'PESQ %'")
+        Campo(relatorio, "txt_Safra").Text = ""
+        Dialogos.Iniciar()
+        Dim vistas = -1
+        ' opened again, Enter at once on its grid
+        Dialogos.Quando("frm_PesqCereais_Safras", Sub(p)
+            vistas = Linhas(p).Count
+            Chamar(p, "dgv_Pesquisa_KeyDown", p, New KeyEventArgs(Keys.Enter))
+            If p.Visible Then p.Close()
+        End Sub)
+        Chamar(relatorio, "btn_Safra_Click", relatorio, EventArgs.Empty)
+        Assert.Equal(0, vistas)
+        Assert.Equal("", Campo(relatorio, "txt_Safra").Text)
+    End Sub
+
+    <Fact>
     Public Sub Nada_encontrado_avisa_e_a_pesquisa_fica_aberta()
         Entrar()
         Dim avisos = 0, linhas = -1
