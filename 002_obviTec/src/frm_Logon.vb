@@ -60,6 +60,7 @@ Public Class frm_Logon
     Private Sub btn_Configuracao_Click(sender As Object, e As EventArgs) Handles btn_Configuracao.Click
         NomeConexao = If(cmb_Conexao.SelectedItem Is Nothing, "", cmb_Conexao.SelectedItem.ToString())
         frm_Login_Configuracao.ShowDialog()
+        frm_Login_Configuracao.Dispose()
         ' frm_Login_Configuracao disposes itself instead of closing; on Mono this dialog is then left disabled.
         Me.Enabled = True
         _viewModel.CarregarConexoes()
