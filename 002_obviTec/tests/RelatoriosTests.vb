@@ -29,13 +29,6 @@ Public Class RelatoriosTests
         Return CLng(Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.TBL_ENTIDADES"))
     End Function
 
-    ''' <summary>The report files are not in the commit; the screens that look for one on disk find an empty one.</summary>
-    Private Shared Sub ArquivoRelatorio(nome As String)
-        Dim pasta = IO.Path.Combine(My.Application.Info.DirectoryPath, "rpt", "grafico")
-        IO.Directory.CreateDirectory(pasta)
-        IO.File.WriteAllText(IO.Path.Combine(pasta, nome), "")
-    End Sub
-
     ''' <summary>Clicks an entry of the main screen's menu and returns the screen it opened (by its name).</summary>
     Private Shared Function Menu(entrada As String, tela As String) As Form
         Item(entrada).PerformClick()
@@ -110,7 +103,6 @@ Public Class RelatoriosTests
         Dim e = Entidade()
         Limpar()
         ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES (990011, {e}, 1, 5, CURRENT_DATE)")
-        ArquivoRelatorio("rel_Cereais_Saldos_Entidade.lay")
         Dim f = Menu("mnu_Pesagem_Relatorios_Saldos_Entidade", "frm_Rel_Agricola_Saldos_Entidade")
         Try
             Datas(f, Date.Today, Date.Today)
@@ -172,7 +164,6 @@ Public Class RelatoriosTests
     <Fact>
     Public Sub Relatorio_de_contratos_entrega_o_filtro_do_produtor()
         Dim e = Entidade()
-        ArquivoRelatorio("rel_contratos_rcv.lay")
         Dim f = Menu("tsmContratos", "frmRelatorioContrato")
         Try
             Assert.True(Digitar(f, "txtProdutor", e))
