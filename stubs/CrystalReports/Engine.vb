@@ -1,5 +1,5 @@
 ' Stand-in for SAP Crystal Reports' report engine (CrystalDecisions.CrystalReports.Engine).
-' Crystal Reports can't be had here and no report file (.lay/.rpt) is in the commit: a ReportDocument
+' Crystal Reports can't be had here and the commit's report files (.lay) are blank placeholders: a ReportDocument
 ' only keeps what the program hands it (report path, selection formula, formula fields, parameters,
 ' logon), the CrystalReportViewer stand-in shows that, and ExportToDisk writes it out as plain text.
 ' No data is read and nothing is laid out: a report job's result is the formula its code computed.
