@@ -427,10 +427,25 @@ Public Module Funcoes
 
 #Region "Validações"
 
+    ''' <summary>True while Verifica_ErrorProvider runs the Validating of the field being edited.</summary>
+    Friend Validando_Campo_Ativo As Boolean
+
     ''' <summary>
-    ''' True while any control of the form, at any depth, still has an error set in Provider.
+    ''' True while any control of the form, at any depth, still has an error set in Provider. A save leaves no
+    ''' field, so a marked field being edited is validated first, as leaving it would (Mono doesn't implement
+    ''' ContainerControl.Validate). While it still holds what it was marked with, it keeps that mark, as the save's own
+    ''' checks, run before, would set it again.
     ''' </summary>
     Public Function Verifica_ErrorProvider(ByVal Formulario As Control, ByVal Provider As ErrorProvider) As Boolean
+
+        Dim Ativo As Control = Controle_Ativo(Formulario), Texto As String = Nothing
+        Dim Mensagem As String = If(Ativo Is Nothing, "", Provider.GetError(Ativo))
+        If Mensagem <> "" Then
+            Validando_Campo_Ativo = True
+            GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ativo, {New ComponentModel.CancelEventArgs})
+            Validando_Campo_Ativo = False
+            If Texto_Marcado.TryGetValue(Ativo, Texto) AndAlso Ativo.Text = Texto Then Provider.SetError(Ativo, Mensagem)
+        End If
 
         For Each Controle As Control In Formulario.Controls.Cast(Of Control)().ToList()
             ' Mono's ErrorProvider puts its own icon windows among the form's controls; asking them adds more.

@@ -118,6 +118,9 @@ Partial Module Procedures
         End If
 
     End Sub
+    ''' <summary>What each field held when it was last marked (read by Verifica_ErrorProvider).</summary>
+    Friend ReadOnly Texto_Marcado As New Runtime.CompilerServices.ConditionalWeakTable(Of Control, String)
+
     Public Sub Provider_Erro(ByVal Provider As ErrorProvider, ByVal Campo As Control, ByVal Mensagem As String)
 
         Try
@@ -127,6 +130,7 @@ Partial Module Procedures
             ' An empty message clears the icon, and the field's own text is stored instead.
             If Not Mensagem = "" Then
                 txt_DescCampo = Mensagem
+                Texto_Marcado.Remove(Campo) : Texto_Marcado.Add(Campo, Campo.Text)
             Else
                 txt_DescCampo = Campo.Text
             End If

@@ -357,10 +357,8 @@ Public Class frmClientesInscricoesProdutor
         frm_Principal.st_Status.Text = "Aguarde... Validando Dados Informados."
         Call Application.DoEvents()
 
-        If txtDescricao.Text.Trim = "" Then
-            Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtDescricao,
-                    "É necessário informar a descrição.")
-        End If
+        Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtDescricao,
+                If(txtDescricao.Text.Trim = "", "É necessário informar a descrição.", ""))
 
         If txtInscricaoProdutor.Visible And String.IsNullOrEmpty(txtInscricaoProdutor.Text) Then
             Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtInscricaoProdutor,
@@ -373,19 +371,13 @@ Public Class frmClientesInscricoesProdutor
                     "É necessário informar a cidade.")
         End If
 
-        If txtEndereco.Text.Trim = "" Then
-            Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtEndereco,
-                    "É necessário informar a endereço.")
-        End If
-        If txtBairro.Text.Trim = "" Then
-            Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtBairro,
-                    "É necessário informar a txtBairro.")
-        End If
+        Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtEndereco,
+                If(txtEndereco.Text.Trim = "", "É necessário informar a endereço.", ""))
+        Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtBairro,
+                If(txtBairro.Text.Trim = "", "É necessário informar a txtBairro.", ""))
 
-        If txtNumero.Visible And Not IsNumeric(txtNumero.Text) Then
-            Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtNumero,
-                    "É necessário informar o número.")
-        End If
+        Procedures.Provider_Erro(frm_Principal.ErrorProvider, txtNumero,
+                If(txtNumero.Visible And Not IsNumeric(txtNumero.Text), "É necessário informar o número.", ""))
 
         frm_Principal.st_Status.Text = "Pronto."
 

@@ -139,11 +139,9 @@ Public Class frm_Cereais_Manutencao_Movimento_Entrada_Saida
             Dim Bruto As Double = If(Cd_Estoque = Estoque_Saida, Saida, Entrada), Tara As Double = If(Cd_Estoque = Estoque_Saida, Entrada, Saida)
 
             If Not IsNumeric(txt_Entidade.Text) Then Call Provider_Erro(frm_Principal.ErrorProvider, txt_Entidade, "Código do Produtor é Obrigatório.")
-            If Entrada <= 0 Then Call Provider_Erro(frm_Principal.ErrorProvider, txt_Peso_Entrada, "Peso de Entrada é Obrigatório.")
-            If Saida > 0 AndAlso Bruto < Tara Then
-                Call Provider_Erro(frm_Principal.ErrorProvider, txt_Peso_Saida,
-                                   If(Cd_Estoque = Estoque_Saida, "Peso de Saída Menor que o Peso de Entrada (Tara).", "Peso de Saída Maior que o Peso de Entrada."))
-            End If
+            Call Provider_Erro(frm_Principal.ErrorProvider, txt_Peso_Entrada, If(Entrada <= 0, "Peso de Entrada é Obrigatório.", ""))
+            Call Provider_Erro(frm_Principal.ErrorProvider, txt_Peso_Saida, If(Saida <= 0 OrElse Bruto >= Tara, "",
+                               If(Cd_Estoque = Estoque_Saida, "Peso de Saída Menor que o Peso de Entrada (Tara).", "Peso de Saída Maior que o Peso de Entrada.")))
 
             If Verifica_ErrorProvider(Me, frm_Principal.ErrorProvider) Then
                 MsgBox("Existem Campos que ainda não Foram Válidados. Favor Corrigir!", vbCritical, My.Application.Info.Title)

@@ -1205,7 +1205,8 @@ Public Class frm_Cereais_Variacao_Precos
                     Else
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_DtInicial, "")
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_DtFinal, "")
-                        If MsgBox("Confirma Gravar a Variação de Preço?", vbQuestion + vbDefaultButton2 + vbYesNo, My.Application.Info.Title) = vbYes Then
+                        ' Not offered when the save itself validates the field (Verifica_ErrorProvider): it saves next.
+                        If Not Validando_Campo_Ativo AndAlso MsgBox("Confirma Gravar a Variação de Preço?", vbQuestion + vbDefaultButton2 + vbYesNo, My.Application.Info.Title) = vbYes Then
                             Call Gravar(0)
                             Call Novo(0)
                             txt_Produto.Focus()

@@ -66,6 +66,23 @@ Public Class CereaisTests
     End Sub
 
     <Fact>
+    Public Sub Nome_da_safra_digitado_depois_da_recusa_grava_sem_sair_do_campo()
+        Dim f = Abrir(Of frm_Cereais_Safras)()
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Dialogos.Responder(DialogResult.OK)
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("Nome da Safra é Obrigatório.", Erro(f, "txt_Safra"))
+            Campo(f, "txt_Safra").Text = "SAFRA TESTE 2032/2033"
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("SAFRA TESTE 2032/2033", Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & Val(Campo(f, "lbl_Cod").Text)))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_SAFRAS WHERE DS_SAFRA = 'SAFRA TESTE 2032/2033'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Operacao_cadastrada_localizada_editada_e_excluida()
         Dim f = Abrir(Of frm_Cereais_Operacoes)()
         Try
