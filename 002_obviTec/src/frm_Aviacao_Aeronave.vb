@@ -207,7 +207,7 @@ Public Class frm_Aviacao_Aeronave
             System.Windows.Forms.Application.DoEvents()
 
             If IsNumeric(Me.lbl_Cod.Text) = True Then
-                If MsgBox("Confirma Exclusão da Area : " & Me.txt_Prefixo.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, My.Application.Info.Title) = MsgBoxResult.No Then Exit Sub
+                If MsgBox("Confirma Exclusão da Aeronave : " & Me.txt_Prefixo.Text & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, My.Application.Info.Title) = MsgBoxResult.No Then Exit Sub
 
                 ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_AVIACAO_AERONAVE WHERE (CD_AERONAVE = " & Me.lbl_Cod.Text & ")")
             Else

@@ -66,6 +66,8 @@ Partial Public Class frm_Contratos
         _repositorioPadroes = New PadroesRepositorio(RepositorioBaseEmpresarial.ObterInstancia)
         _usuarioPremissao = _repositorioPadroes.ObterDadosUsuariosPermissao(Codigo_Usuario, Name)
 
+        _lancamentoCerealRepositorio = New LancamentoCerealRepositorio(RepositorioBaseEmpresarial.ObterInstancia)
+        _repositorioFinanceiro = New FinanceiroRepositorio(RepositorioBaseEmpresarial.ObterInstancia)
         _contratoRcv = New ContratoRcv
         VerificarPermissoesFormulario()
         InstanciarRepositorios()

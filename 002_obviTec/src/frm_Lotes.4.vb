@@ -67,7 +67,7 @@ Partial Public Class frm_Lotes
                 If Not IsDBNull(.Fields("DS_VARIEDADE").Value) Then lbl_Variedade.Text = .Fields("DS_VARIEDADE").Value
                 If Not IsDBNull(.Fields("DS_CLASSE").Value) Then lbl_Classe.Text = .Fields("DS_CLASSE").Value
                 If Not IsDBNull(.Fields("DS_MARCA").Value) Then lbl_Marca.Text = .Fields("DS_MARCA").Value
-                If IsNumeric(.Fields("DS_SAFRA").Value) Then lbl_Safra.Text = .Fields("DS_SAFRA").Value
+                If Not IsDBNull(.Fields("DS_SAFRA").Value) Then lbl_Safra.Text = .Fields("DS_SAFRA").Value
             End With
             Controla_Botoes(4)
             frm_Principal.sta_Menu.Items(0).Text = "Pronto."

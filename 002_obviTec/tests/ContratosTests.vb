@@ -123,6 +123,60 @@ Public Class ContratosTests
     End Sub
 
     <Fact>
+    Public Sub Contrato_aberto_da_Consulta_Contrato_RCV_editado_com_safra_gravado_e_fechado()
+        Dim f = Abrir(Of frm_Contratos)()
+        Dim contrato = ""
+        Try
+            Preencher_Contrato(f, 0)
+            Assert.True(Sair(f, "txtFrete", Valor("SELECT CD_FRETE FROM DBO.TBL_FRETES WHERE DS_FRETE = 'CIF'")))
+            Tecla(f, Variaveis.Cd_Salvar)
+            contrato = Campo(f, "txtCodigo").Text
+        Finally
+            Fechar(f)
+        End Try
+        Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
+
+        ' Double-clicked on the pending list, the contract opens as a dialog: Editar, a Safra typed and left, Salvar, Sair.
+        Dim safra = Valor("SELECT MAX(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS")
+        Dim nome = "", fechou = False, erros As New List(Of String)
+        Dialogos.Quando("frm_Erros", Sub(e)
+                                         erros.Add(Campo(e, "txt_Erro").Text)
+                                         e.Close()
+                                     End Sub)
+        Dialogos.Quando("frm_Contratos", Sub(c)
+                                             ' Whether the screen let Sair close it is kept; it closes anyway, so the list's handler returns.
+                                             AddHandler c.FormClosing, Sub(s, a)
+                                                                           fechou = Not a.Cancel
+                                                                           a.Cancel = False
+                                                                       End Sub
+                                             Try
+                                                 Tecla(c, Variaveis.Cd_Editar)
+                                                 Sair(c, "txtSafra", safra)
+                                                 nome = Campo(c, "lblSafra").Text
+                                                 Tecla(c, Variaveis.Cd_Salvar)
+                                             Finally
+                                                 Tecla(c, Variaveis.Cd_Sair)
+                                             End Try
+                                         End Sub)
+        Item("ContratoRCVPendenteToolStripMenuItem").PerformClick()
+        Application.DoEvents()
+        Dim pendentes = Application.OpenForms.OfType(Of FrmContratoRcvPendente)().Last()
+        Try
+            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
+            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
+            Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
+            grade.CurrentCell = grade.Rows.Cast(Of DataGridViewRow)().First(Function(l) CStr(l.Cells("Codigo").Value) = contrato).Cells("Codigo")
+            Chamar(pendentes, "dgvContratos_CellDoubleClick", grade, New DataGridViewCellEventArgs(grade.CurrentCell.ColumnIndex, grade.CurrentCell.RowIndex))
+        Finally
+            pendentes.Close()
+        End Try
+        Assert.Empty(erros)
+        Assert.Equal(Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & safra), nome)
+        Assert.Equal(safra, Valor("SELECT CD_SAFRA FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato))
+        Assert.True(fechou)
+    End Sub
+
+    <Fact>
     Public Sub Compra_faturada_com_a_nota_do_produtor_volta_de_etapa_e_e_cancelada()
         Dim f = Abrir(Of frm_Contratos)()
         Try
