@@ -263,11 +263,13 @@ Partial Module Procedures
     ''' rows of 16 pixels (RowTemplate.Height) are too short for the font that stands in for
     ''' Tahoma here, so they showed no text. And when a dialog or message box it opened closes,
     ''' Mono enables the screen again but gives the keyboard to none: the field that had the focus
-    ''' takes it back.
+    ''' takes it back. And its closing validates as on Windows (Fechamento).
     ''' </summary>
     Private Sub Prepara_Tela(ByVal Formulario As Form)
 
-        For Each Grade As DataGridView In Grades(Formulario)
+        If Not TypeOf Formulario.WindowTarget Is Fechamento Then Formulario.WindowTarget = New Fechamento(Formulario)
+
+        For Each Grade As DataGridView In Controles(Formulario).OfType(Of DataGridView)()
             Dim Fonte As Font = If(Grade.RowsDefaultCellStyle.Font, If(Grade.DefaultCellStyle.Font, Grade.Font))
             Grade.RowTemplate.Height = Math.Max(Grade.RowTemplate.Height, Fonte.Height + 5)
         Next
@@ -284,14 +286,67 @@ Partial Module Procedures
 
     End Sub
 
-    Private Iterator Function Grades(ByVal Container As Control) As IEnumerable(Of DataGridView)
+    Private Iterator Function Controles(ByVal Container As Control) As IEnumerable(Of Control)
         For Each Controle As Control In Container.Controls
-            If TypeOf Controle Is DataGridView Then Yield CType(Controle, DataGridView)
-            For Each Grade As DataGridView In Grades(Controle)
-                Yield Grade
+            Yield Controle
+            For Each Filho As Control In Controles(Controle)
+                Yield Filho
             Next
         Next
     End Function
+
+    ''' <summary>
+    ''' Mono validates every field of a screen, disabled ones too, as the screen gets WM_CLOSE and
+    ''' before its closing events; Windows validates none when a dialog closes and, for any other
+    ''' screen, only the field being edited. The screens' Validating handlers mark fields that their
+    ''' FormClosing then refuses, so a dialog showing a record without an optional value could never
+    ''' be closed. The screen's messages reach it through here (a NativeWindow on its handle gets
+    ''' them only after the form), and during WM_CLOSE the other fields cause no validation.
+    ''' </summary>
+    Private Class Fechamento
+        Implements IWindowTarget
+
+        Private ReadOnly Formulario As Form, Alvo As IWindowTarget
+
+        Public Sub New(ByVal Formulario As Form)
+            Me.Formulario = Formulario
+            Alvo = Formulario.WindowTarget
+        End Sub
+
+        Public Sub OnHandleChange(ByVal newHandle As IntPtr) Implements IWindowTarget.OnHandleChange
+            Alvo.OnHandleChange(newHandle)
+        End Sub
+
+        Public Sub OnMessage(ByRef m As Message) Implements IWindowTarget.OnMessage
+
+            If m.Msg <> &H10 Then
+                Alvo.OnMessage(m)
+                Exit Sub
+            End If
+
+            ' The field being edited and the panels holding it, unless the screen is a dialog.
+            Dim Validados As New List(Of Control)
+            Dim Ativo As Control = If(Formulario.Modal, Nothing, Controle_Ativo(Formulario))
+            While Ativo IsNot Nothing AndAlso Ativo IsNot Formulario
+                Validados.Add(Ativo)
+                Ativo = Ativo.Parent
+            End While
+
+            Dim Desligados As List(Of Control) = Controles(Formulario).Where(Function(Controle) Controle.CausesValidation AndAlso Not Validados.Contains(Controle)).ToList()
+            Try
+                For Each Controle As Control In Desligados
+                    Controle.CausesValidation = False
+                Next
+                Alvo.OnMessage(m)
+            Finally
+                For Each Controle As Control In Desligados
+                    Controle.CausesValidation = True
+                Next
+            End Try
+
+        End Sub
+
+    End Class
 
     ''' <summary>
     ''' The screen is enabled again after a dialog: once the dialog is gone, its field takes the
