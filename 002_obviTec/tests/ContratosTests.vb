@@ -128,7 +128,6 @@ Public Class ContratosTests
         Dim contrato = ""
         Try
             Preencher_Contrato(f, 0)
-            Assert.True(Sair(f, "txtFrete", Valor("SELECT CD_FRETE FROM DBO.TBL_FRETES WHERE DS_FRETE = 'CIF'")))
             Tecla(f, Variaveis.Cd_Salvar)
             contrato = Campo(f, "txtCodigo").Text
         Finally
@@ -136,7 +135,8 @@ Public Class ContratosTests
         End Try
         Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
 
-        ' Double-clicked on the pending list, the contract opens as a dialog: Editar, a Safra typed and left, Salvar, Sair.
+        ' Double-clicked on the pending list, the contract opens as a dialog: Editar, a Safra typed and left, Salvar, Sair
+        ' (a dialog's close validates no field, so its freight, never filled, doesn't keep it open).
         Dim safra = Valor("SELECT MAX(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS")
         Dim nome = "", fechou = False, erros As New List(Of String)
         Dialogos.Quando("frm_Erros", Sub(e)

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The rules every screen passes through (Procedures, Funcoes) as a user meets them on Mono, driven through the screens'
 ''' own handlers.
@@ -65,43 +63,6 @@ Public Class MonoTests
             Fechar(f)
         End Try
         Assert.True(f.IsDisposed)
-    End Sub
-
-    <Fact>
-    Public Sub Contrato_sem_frete_aberto_da_Consulta_Contrato_RCV_fecha_com_Sair()
-        Dim f = Abrir(Of frm_Contratos)()
-        Dim contrato = ""
-        Try
-            GetType(ContratosTests).GetMethod("Preencher_Contrato", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {f, 0, 100})
-            Tecla(f, Variaveis.Cd_Salvar)
-            contrato = Campo(f, "txtCodigo").Text
-        Finally
-            Fechar(f)
-        End Try
-        Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
-
-        ' A dialog's close validates no field on Windows: Sair closes it though its freight, never filled, is refused.
-        Dim fechou = False
-        Dialogos.Quando("frm_Contratos", Sub(c)
-                                             AddHandler c.FormClosing, Sub(s, a)
-                                                                           fechou = Not a.Cancel
-                                                                           a.Cancel = False
-                                                                       End Sub
-                                             Tecla(c, Variaveis.Cd_Sair)
-                                         End Sub)
-        Item("ContratoRCVPendenteToolStripMenuItem").PerformClick()
-        Application.DoEvents()
-        Dim pendentes = Application.OpenForms.OfType(Of FrmContratoRcvPendente)().Last()
-        Try
-            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
-            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
-            Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
-            grade.CurrentCell = grade.Rows.Cast(Of DataGridViewRow)().First(Function(l) CStr(l.Cells("Codigo").Value) = contrato).Cells("Codigo")
-            Chamar(pendentes, "dgvContratos_CellDoubleClick", grade, New DataGridViewCellEventArgs(grade.CurrentCell.ColumnIndex, grade.CurrentCell.RowIndex))
-        Finally
-            pendentes.Close()
-        End Try
-        Assert.True(fechou)
     End Sub
 
 End Class
