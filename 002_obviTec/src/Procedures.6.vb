@@ -65,6 +65,9 @@ Partial Module Procedures
             Form_Filho.AutoScroll = True
             Form_Filho.KeyPreview = True
             Call Prepara_Tela(Form_Filho)
+            ' Mono validates the field a child has the focus in whenever frm_Principal activates the child (as Show
+            ' opens it, or as it is picked again), marking a required field still empty; Windows validates nothing then.
+            Call Liga_Saida(Form_Filho)
             Form_Filho.Show()
 
             If Form_Filho.WindowState = FormWindowState.Minimized Then
@@ -77,6 +80,26 @@ Partial Module Procedures
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
 
+    End Sub
+
+    Private Sub Liga_Saida(ByVal Container As Control)
+        For Each Controle As Control In Container.Controls
+            RemoveHandler Controle.Leave, AddressOf Sai_Do_Campo
+            AddHandler Controle.Leave, AddressOf Sai_Do_Campo
+            Call Liga_Saida(Controle)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A field left while it is still its screen's active control (the focus went to another screen, or
+    ''' Mono activates the screen again) is not validated: Windows validates a field only when the
+    ''' focus goes to another control of its own screen.
+    ''' </summary>
+    Private Sub Sai_Do_Campo(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Campo As Control = CType(sender, Control)
+        If Not Campo.CausesValidation OrElse Controle_Ativo(Campo.FindForm()) IsNot Campo Then Exit Sub
+        Campo.CausesValidation = False
+        Campo.BeginInvoke(New MethodInvoker(Sub() Campo.CausesValidation = True))
     End Sub
 
     ''' <summary>

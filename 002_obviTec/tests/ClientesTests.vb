@@ -227,4 +227,26 @@ Public Class ClientesTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Aberto_pelo_menu_sem_marca_de_erro_pesquisa_pelo_F6()
+        Entrar()
+        Padrao(Of frm_Clientes)().Dispose()
+        Item("mnu_Cadastros_Cliente").PerformClick()
+        Application.DoEvents()
+        Dim f = Application.OpenForms.OfType(Of frm_Clientes)().Last()
+        Try
+            Assert.Equal("", Erro(f, "txt_Entidade"))
+            Dim pesquisou = False
+            Dialogos.Quando("frm_PesqEntidades", Sub(p)
+                                                     pesquisou = True
+                                                     p.Close()
+                                                 End Sub)
+            Tecla(f, Variaveis.Cd_Pesquisar)
+            Dialogos.Iniciar()
+            Assert.True(pesquisou)
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
 End Class
