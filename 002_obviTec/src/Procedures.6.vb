@@ -82,11 +82,10 @@ Partial Module Procedures
 
     End Sub
 
-    Private Sub Liga_Saida(ByVal Container As Control)
-        For Each Controle As Control In Container.Controls
+    Private Sub Liga_Saida(ByVal Formulario As Form)
+        For Each Controle As Control In Controles(Formulario)
             RemoveHandler Controle.Leave, AddressOf Sai_Do_Campo
             AddHandler Controle.Leave, AddressOf Sai_Do_Campo
-            Call Liga_Saida(Controle)
         Next
     End Sub
 
