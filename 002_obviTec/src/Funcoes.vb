@@ -447,11 +447,17 @@ Public Module Funcoes
             If Texto_Marcado.TryGetValue(Ativo, Texto) AndAlso Ativo.Text = Texto Then Provider.SetError(Ativo, Mensagem)
         End If
 
+        Return Tem_Erro(Formulario, Provider)
+
+    End Function
+
+    Private Function Tem_Erro(ByVal Formulario As Control, ByVal Provider As ErrorProvider) As Boolean
+
         For Each Controle As Control In Formulario.Controls.Cast(Of Control)().ToList()
             ' Mono's ErrorProvider puts its own icon windows among the form's controls; asking them adds more.
             If Controle.GetType().DeclaringType Is GetType(ErrorProvider) Then Continue For
             If Provider.GetError(Controle) <> "" Then Return True
-            If Controle.HasChildren AndAlso Verifica_ErrorProvider(Controle, Provider) Then Return True
+            If Controle.HasChildren AndAlso Tem_Erro(Controle, Provider) Then Return True
         Next
 
         Return False
