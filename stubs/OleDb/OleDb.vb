@@ -85,7 +85,7 @@ Namespace Global.System.Data.OleDb
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
             Using cn As NpgsqlConnection = ADODB.PostgreSql.Conectar(SelectCommand.Connection.ConnectionString)
                 Using cmd As NpgsqlCommand = ADODB.PostgreSql.Comando(cn, Nothing, SelectCommand.CommandText, SelectCommand.Valores(), SelectCommand.CommandTimeout)
-                    Using leitor As NpgsqlDataReader = cmd.ExecuteReader()
+                    Using leitor As NpgsqlDataReader = ADODB.PostgreSql.Ler(cmd)
                         Return Juntar(dataSet, ADODB.PostgreSql.Carregar(leitor, srcTable), srcTable)
                     End Using
                 End Using
@@ -99,7 +99,7 @@ Namespace Global.System.Data.OleDb
         Public Function Fill(ByVal dataTable As DataTable) As Integer
             Using cn As NpgsqlConnection = ADODB.PostgreSql.Conectar(SelectCommand.Connection.ConnectionString)
                 Using cmd As NpgsqlCommand = ADODB.PostgreSql.Comando(cn, Nothing, SelectCommand.CommandText, SelectCommand.Valores(), SelectCommand.CommandTimeout)
-                    Using leitor As NpgsqlDataReader = cmd.ExecuteReader()
+                    Using leitor As NpgsqlDataReader = ADODB.PostgreSql.Ler(cmd)
                         Return Copiar(ADODB.PostgreSql.Carregar(leitor), dataTable)
                     End Using
                 End Using
