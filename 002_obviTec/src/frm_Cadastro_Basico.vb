@@ -344,4 +344,13 @@ Public Class frm_Cadastro_Basico
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' A code refused in the field being edited cancels the close (its Validating); as the other registration screens
+    ''' once the user declines to save, its marks go and the screen closes.
+    ''' </summary>
+    Private Sub frm_Cadastro_Basico_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        frm_Principal.ErrorProvider.Clear()
+        e.Cancel = Verifica_ErrorProvider(Me, frm_Principal.ErrorProvider)
+    End Sub
+
 End Class

@@ -391,9 +391,11 @@ Public Class frm_Cereais_Manutencao_Movimento_Entrada_Saida
                         Exit Sub
                     Case vbYes
                         Call Gravar()
+                        If Verifica_ErrorProvider(Me, frm_Principal.ErrorProvider) Then e.Cancel = True : Exit Sub
                 End Select
             End If
             frm_Principal.ErrorProvider.Clear()
+            e.Cancel = Verifica_ErrorProvider(Me, frm_Principal.ErrorProvider)
 
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, Me.Name)

@@ -110,6 +110,24 @@ Public Class CadastroBasicoTests
         End Try
     End Sub
 
+    ''' <summary>A culture code that doesn't exist, left in the field being edited, doesn't keep Lavouras open (F12).</summary>
+    <Fact>
+    Public Sub Lavoura_fecha_com_cultura_recusada_no_campo()
+        Entrar()
+        Padrao(Of frm_Cereais_Lavouras)().Dispose()
+        Item("mnu_Cadastros_Lavouras").PerformClick()
+        Application.DoEvents()
+        Dim f = Application.OpenForms.OfType(Of frm_Cereais_Lavouras)().Last()
+        Try
+            f.ActiveControl = Campo(f, "txt_Cultura")
+            Campo(f, "txt_Cultura").Text = CStr(Valor("SELECT MAX(CD_CULTURA) + 1 FROM DBO.TBL_CEREAIS_CULTURAS"))
+            Tecla_Base(f, Variaveis.Cd_Sair)
+            Assert.True(f.IsDisposed)
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' A transfer above the producer's balance, saved with a credit authorization that keeps nothing typed once
     ''' closed, is deleted with its notes.

@@ -260,6 +260,23 @@ Public Class PesagemTests
         End Try
     End Sub
 
+    ''' <summary>A ticket code the company has none under, left in the field being edited, doesn't keep the maintenance open (F12).</summary>
+    <Fact>
+    Public Sub Manutencao_fecha_com_ticket_recusado_no_campo()
+        Padrao(Of frm_Cereais_Manutencao_Movimento_Entrada_Saida)().Dispose()
+        Item("mnu_Pesagem_Ticket_Manutencao").PerformClick()
+        Application.DoEvents()
+        Dim f = Application.OpenForms.OfType(Of frm_Cereais_Manutencao_Movimento_Entrada_Saida)().Last()
+        Try
+            f.ActiveControl = Campo(f, "txt_Ticket")
+            Campo(f, "txt_Ticket").Text = CStr(Ultimo_Ticket + 1)
+            Tecla(f, Variaveis.Cd_Sair)
+            Assert.True(f.IsDisposed)
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Saldo_do_contrato_pelos_tickets_do_produtor()
         Tabelas_Descontos()
