@@ -346,11 +346,11 @@ Public Class frm_Cadastro_Basico
 
     ''' <summary>
     ''' A code refused in the field being edited cancels the close (its Validating); as the other registration screens
-    ''' once the user declines to save, its marks go and the screen closes.
+    ''' once the user declines to save, its marks go and the screen closes (this screen asks nothing on close).
     ''' </summary>
     Private Sub frm_Cadastro_Basico_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         frm_Principal.ErrorProvider.Clear()
-        e.Cancel = Verifica_ErrorProvider(Me, frm_Principal.ErrorProvider)
+        e.Cancel = False
     End Sub
 
 End Class
