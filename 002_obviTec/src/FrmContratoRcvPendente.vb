@@ -204,8 +204,12 @@ Public Class FrmContratoRcvPendente
 
     Private Sub AbrirTelaContrato()
         ' Opens the contract of the current row, reading the column by its Name "Codigo".
-        Dim frm = New frm_Contratos(CInt(dgvContratos.CurrentRow.Cells("Codigo").Value)) With {.WindowState = FormWindowState.Maximized}
-        frm.ShowDialog()
+        ' It is the default frm_Contratos, which frmMotivoCancelamento and the searches write into: its New (on first use)
+        ' clears Codigo_Pesquisado, so the code is set after it; its Shown finds the contract. Disposed once closed.
+        frm_Contratos.WindowState = FormWindowState.Maximized
+        Codigo_Pesquisado = CInt(dgvContratos.CurrentRow.Cells("Codigo").Value)
+        frm_Contratos.ShowDialog()
+        frm_Contratos.Dispose()
     End Sub
 
     Private Sub ChamarRelatorio()

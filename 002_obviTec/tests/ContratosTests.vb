@@ -122,17 +122,37 @@ Public Class ContratosTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub Contrato_aberto_da_Consulta_Contrato_RCV_editado_com_safra_gravado_e_fechado()
+    ''' <summary>A pending storage contract saved on the contract screen, which is then closed.</summary>
+    Private Shared Function Contrato_Pendente() As String
         Dim f = Abrir(Of frm_Contratos)()
-        Dim contrato = ""
         Try
             Preencher_Contrato(f, 0)
             Tecla(f, Variaveis.Cd_Salvar)
-            contrato = Campo(f, "txtCodigo").Text
+            Return Campo(f, "txtCodigo").Text
         Finally
             Fechar(f)
         End Try
+    End Function
+
+    ''' <summary>The contract double-clicked on Cadastros > Consulta Contrato RCV (today's pending storage contracts).</summary>
+    Private Shared Sub Abrir_Da_Consulta(contrato As String)
+        Item("ContratoRCVPendenteToolStripMenuItem").PerformClick()
+        Application.DoEvents()
+        Dim pendentes = Application.OpenForms.OfType(Of FrmContratoRcvPendente)().Last()
+        Try
+            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
+            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
+            Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
+            grade.CurrentCell = grade.Rows.Cast(Of DataGridViewRow)().First(Function(l) CStr(l.Cells("Codigo").Value) = contrato).Cells("Codigo")
+            Chamar(pendentes, "dgvContratos_CellDoubleClick", grade, New DataGridViewCellEventArgs(grade.CurrentCell.ColumnIndex, grade.CurrentCell.RowIndex))
+        Finally
+            pendentes.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Contrato_aberto_da_Consulta_Contrato_RCV_editado_com_safra_gravado_e_fechado()
+        Dim contrato = Contrato_Pendente()
         Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
 
         ' Double-clicked on the pending list, the contract opens as a dialog: Editar, a Safra typed and left, Salvar, Sair
@@ -158,22 +178,57 @@ Public Class ContratosTests
                                                  Tecla(c, Variaveis.Cd_Sair)
                                              End Try
                                          End Sub)
-        Item("ContratoRCVPendenteToolStripMenuItem").PerformClick()
-        Application.DoEvents()
-        Dim pendentes = Application.OpenForms.OfType(Of FrmContratoRcvPendente)().Last()
-        Try
-            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
-            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
-            Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
-            grade.CurrentCell = grade.Rows.Cast(Of DataGridViewRow)().First(Function(l) CStr(l.Cells("Codigo").Value) = contrato).Cells("Codigo")
-            Chamar(pendentes, "dgvContratos_CellDoubleClick", grade, New DataGridViewCellEventArgs(grade.CurrentCell.ColumnIndex, grade.CurrentCell.RowIndex))
-        Finally
-            pendentes.Close()
-        End Try
+        Abrir_Da_Consulta(contrato)
         Assert.Empty(erros)
         Assert.Equal(Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & safra), nome)
         Assert.Equal(safra, Valor("SELECT CD_SAFRA FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato))
         Assert.True(fechou)
+    End Sub
+
+    <Fact>
+    Public Sub Contrato_aberto_da_Consulta_Contrato_RCV_recebe_as_pesquisas_e_e_cancelado_com_motivo()
+        Dim contrato = Contrato_Pendente()
+        Assert.True(IsNumeric(contrato), Dialogos.UltimaMensagem())
+
+        ' On the contract the list opens: Editar, another producer and product picked through the searches, Salvar;
+        ' Cancelar Faturamento with a reason; Sair. The toolbar's Contrato - RCV opens empty afterwards.
+        Dim maria = Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '123.456.789-09'")
+        Dim milho = Valor("SELECT CD_MATERIAL FROM DBO.TBL_MATERIAIS WHERE DS_ABREVIATURA = 'MILHO'")
+        Dim erros As New List(Of String)
+        Dialogos.Quando("frm_Erros", Sub(e)
+                                         erros.Add(Campo(e, "txt_Erro").Text)
+                                         e.Close()
+                                     End Sub)
+        Dialogos.Quando("frm_PesqEntidades", Sub(p) Escolher(p, maria))
+        Dialogos.Quando("frm_PesqMateriais", Sub(p) Escolher(p, milho))
+        Dialogos.Quando("frmMotivoCancelamento", Sub(m)
+                                                     Campo(m, "txtMotivoCancelamento").Text = "PRODUTOR DESISTIU"
+                                                     CType(Campo(m, "cmdConfirmar"), Button).PerformClick()
+                                                     If m.Visible Then m.Close()
+                                                 End Sub)
+        Dialogos.Quando("frm_Contratos", Sub(c)
+                                             Try
+                                                 Tecla(c, Variaveis.Cd_Editar)
+                                                 CType(Campo(c, "btn_Entidade"), Button).PerformClick()
+                                                 CType(Campo(c, "btn_Produto"), Button).PerformClick()
+                                                 Tecla(c, Variaveis.Cd_Salvar)
+                                                 Clicar(c, "btnCancelarFaturamento")
+                                             Finally
+                                                 Tecla(c, Variaveis.Cd_Sair)
+                                             End Try
+                                         End Sub)
+        Abrir_Da_Consulta(contrato)
+        Assert.Empty(erros)
+        Assert.Equal($"{maria}|{milho}|4|PRODUTOR DESISTIU", CStr(Valor("SELECT CD_ENTIDADE || '|' || CD_MATERIAL || '|' || CD_STATUS || '|' || DS_OBS " &
+                                                                       "FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato)))
+        Item("btnContrato").PerformClick()
+        Application.DoEvents()
+        Dim novo = Padrao(Of frm_Contratos)()
+        Try
+            Assert.Equal("", Campo(novo, "txtCodigo").Text)
+        Finally
+            Fechar(novo)
+        End Try
     End Sub
 
     <Fact>
