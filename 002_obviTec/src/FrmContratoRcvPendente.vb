@@ -117,6 +117,7 @@ Public Class FrmContratoRcvPendente
 
         Dim pesquisaEntidade = New frmPesquisaPadraoPraticagem(config)
         pesquisaEntidade.ShowDialog()
+        pesquisaEntidade.Dispose()
 
         Return pesquisaEntidade.codigoSelecionados
     End Function
@@ -153,6 +154,7 @@ Public Class FrmContratoRcvPendente
 
         Dim pesquisaEntidade = New frmPesquisaPadraoPraticagem(config)
         pesquisaEntidade.ShowDialog()
+        pesquisaEntidade.Dispose()
     End Sub
 
     Private Sub Pesquisar()

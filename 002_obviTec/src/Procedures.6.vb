@@ -186,7 +186,9 @@ Partial Module Procedures
     ''' <summary>
     ''' Shows Formulario modal. On Mono the windows a modal dialog disables come back only when it
     ''' closes; one that ends itself with Me.Dispose() (frm_Erros, frm_Email) left every window of
-    ''' the program disabled, so they are enabled again here.
+    ''' the program disabled, so they are enabled again here. One that closes is then disposed: a
+    ''' message box shown over a dialog is owned by it, and finalized at exit it lays out a dialog
+    ''' left undisposed, whose fonts may already be gone (mono ended with a FATAL ArgumentException).
     ''' </summary>
     Private Sub Mostrar_Dialogo(ByVal Formulario As Form)
 
@@ -198,6 +200,8 @@ Partial Module Procedures
             For Each Janela As Form In Janelas
                 If Not Janela.IsDisposed Then Janela.Enabled = True
             Next
+        Else
+            Formulario.Dispose()
         End If
 
     End Sub

@@ -558,6 +558,7 @@ Public Class frmClientesInscricoesProdutor
 
         Dim frm = New frmPesquisaPadraoPraticagem(parametros)
         frm.ShowDialog()
+        frm.Dispose()
 
         If Variaveis.Codigo_Pesquisado > 0 Then
             FuncoesClientesInscricoesProdutor.BuscaNomePesquisaSecundaria(Variaveis.Codigo_Pesquisado, "TBL_ENDERECO_CIDADES", lblCidade, txtCidade, "DS_CIDADE", "CD_CIDADE", "", True)

@@ -351,6 +351,7 @@ Public Class frmRelatorioContrato
 
         Dim formPesquisa As New frmPesquisaPadraoPraticagem(parametrosPesquisa)
         formPesquisa.ShowDialog()
+        formPesquisa.Dispose()
     End Sub
 
     ''' <summary>

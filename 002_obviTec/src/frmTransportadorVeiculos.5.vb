@@ -97,6 +97,7 @@ Partial Public Class frmTransportadorVeiculos
 
             Dim F As New frmPesquisaPadraoPraticagem(Pesquisa)
             F.ShowDialog()
+            F.Dispose()
 
             ' The dialog is modal, so the code is read only after it closes. A value still at 0
             ' means nothing was picked, and the box and label stay untouched.
@@ -162,6 +163,7 @@ Partial Public Class frmTransportadorVeiculos
 
             Dim F As New frmPesquisaPadraoPraticagem(Pesquisa)
             F.ShowDialog()
+            F.Dispose()
 
             If Variaveis.Codigo_Pesquisado > 0 Then
                 ' The chosen city fills txt_Cidade and lbl_Cidade, the vehicle's city, not the
@@ -276,6 +278,7 @@ Partial Public Class frmTransportadorVeiculos
 
             Dim F As New frmPesquisaPadraoPraticagem(Pesquisa)
             F.ShowDialog()
+            F.Dispose()
 
             If Variaveis.Codigo_Pesquisado > 0 Then
                 ' This is the same city search as btn_Cidade_Click, but the result goes to the
@@ -448,6 +451,7 @@ Partial Public Class frmTransportadorVeiculos
 
             Dim F As New frmPesquisaPadraoPraticagem(Pesquisa)
             F.ShowDialog()
+            F.Dispose()
 
             If Variaveis.Codigo_Pesquisado > 0 Then
                 ' The picked state goes to the trailer box and label, not the vehicle ones.
@@ -561,6 +565,7 @@ Partial Public Class frmTransportadorVeiculos
 
             Dim F As New frmPesquisaPadraoPraticagem(Pesquisa)
             F.ShowDialog()
+            F.Dispose()
 
             If Variaveis.Codigo_Pesquisado > 0 Then
                 ' The picked state fills only the second-trailer box and label.

@@ -161,6 +161,7 @@ Partial Public Class frmTransportadorVeiculos
             Dim frm_Pesq As New frmPesquisaPadraoPraticagem(Parametro)
 
             frm_Pesq.ShowDialog()
+            frm_Pesq.Dispose()
 
             ' Only a positive code counts as a selection. Zero means nothing was picked.
             If Codigo_Pesquisado > 0 Then
@@ -302,6 +303,7 @@ Partial Public Class frmTransportadorVeiculos
             Dim frm_Pesq As New frmPesquisaPadraoPraticagem(Parametro)
 
             frm_Pesq.ShowDialog()
+            frm_Pesq.Dispose()
 
             If Codigo_Pesquisado > 0 Then
 
@@ -644,6 +646,7 @@ Partial Public Class frmTransportadorVeiculos
             frm_Pesq = New frmPesquisaPadraoPraticagem(Parametro)
 
             frm_Pesq.ShowDialog()
+            frm_Pesq.Dispose()
 
             ' A positive code means an account was chosen. The description is then filled through
             ' BuscaNomePesquisaSecundaria.

@@ -98,6 +98,7 @@ Partial Public Class frmTransportadorVeiculos
 
             frm = New frmPesquisaPadraoPraticagem(obj)
             frm.ShowDialog()
+            frm.Dispose()
 
             If Codigo_Pesquisado > 0 Then
                 Call BuscaNomePesquisaSecundaria(Codigo_Pesquisado, "SEL_CUSTOS_CENTRO_CUSTOS", lbl_Centro_Custo, txt_Centro_Custo, "DS_CENTRO_CUSTO", "CD_CENTRO_CUSTO", "", True)

@@ -458,6 +458,7 @@ Partial Public Class frmTransportadorVeiculos
 
          Dim frmPesquisa = New frmPesquisaPadraoPraticagem(parametrosPesquisa)
          frmPesquisa.ShowDialog()
+         frmPesquisa.Dispose()
 
          If Codigo_Pesquisado > 0 Then BuscaNomePesquisaSecundaria(Codigo_Pesquisado, "TBL_ENTIDADES", lbl_Transportador, txt_Transportador, "DS_ENTIDADE", "CD_ENTIDADE", "", True)
       Catch ex As Exception

@@ -361,7 +361,6 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
             If IsNumeric(lbl_Cod.Text) = False Then Exit Sub
             frm_Nome = Me.Name
             Call Centra_Detalhamento(frm_Aviacao_Relatorio_Aplicacao_Hora_Voo)
-            frm_Aviacao_Relatorio_Aplicacao_Hora_Voo.Dispose()
         Catch Ex As Exception
             Call Trata_Erros(Ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try

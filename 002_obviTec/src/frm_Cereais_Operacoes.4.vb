@@ -358,6 +358,7 @@ Partial Public Class frm_Cereais_Operacoes
 
         Dim frm As New frmPesquisaPadraoPraticagem(param)
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 

@@ -41,6 +41,7 @@ Partial Public Class frm_Cereais_Operacoes
         Dim form As New frmPesquisaPadraoPraticagem(parametros)
 
         form.ShowDialog()
+        form.Dispose()
 
     End Sub
 
@@ -59,6 +60,7 @@ Partial Public Class frm_Cereais_Operacoes
         Dim form As New frmPesquisaPadraoPraticagem(parametros)
 
         form.ShowDialog()
+        form.Dispose()
 
     End Sub
 
@@ -77,6 +79,7 @@ Partial Public Class frm_Cereais_Operacoes
         Dim form As New frmPesquisaPadraoPraticagem(parametros)
 
         form.ShowDialog()
+        form.Dispose()
 
     End Sub
 
@@ -129,6 +132,7 @@ Partial Public Class frm_Cereais_Operacoes
         Dim form = New frmPesquisaPadraoPraticagem(parametros)
 
         form.ShowDialog()
+        form.Dispose()
 
     End Sub
 

@@ -424,6 +424,7 @@ Partial Public Class frm_Cereais_Tabela_Descontos
         Parametros.sqlPesquisa = "SELECT " & Codigo & ", " & Descricao & " FROM " & Tabela
         Dim Frm As New frmPesquisaPadraoPraticagem(Parametros)
         Frm.ShowDialog()
+        Frm.Dispose()
         Return SelecionouRegistroPesquisa
     End Function
 

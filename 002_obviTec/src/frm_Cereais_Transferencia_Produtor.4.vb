@@ -571,6 +571,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
         parametrosPesquisa.filtroSqlPesquisa = "CD_ESTOQUE = 4"
         Dim formulario = New frmPesquisaPadraoPraticagem(parametrosPesquisa)
         formulario.ShowDialog()
+        formulario.Dispose()
     End Sub
 
     Private Sub txt_Produto_GotFocus(sender As Object, e As EventArgs) _

@@ -280,6 +280,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
         Dim formularioPesquisa As New frmPesquisaPadraoPraticagem(parametros)
 
         formularioPesquisa.ShowDialog()
+        formularioPesquisa.Dispose()
 
     End Sub
 

@@ -274,6 +274,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
 
             Dim frmPesquisaPadrao As New frmPesquisaPadraoPraticagem(param)
             frmPesquisaPadrao.ShowDialog()
+            frmPesquisaPadrao.Dispose()
 
         Catch ex As Exception
             Trata_Erros(ex.Message & ControlChars.NewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod.Name, "")
@@ -301,6 +302,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
 
         Dim frmPesquisaPadrao As New frmPesquisaPadraoPraticagem(param)
         frmPesquisaPadrao.ShowDialog()
+        frmPesquisaPadrao.Dispose()
     End Sub
 
     Private Function ObterFiltroPesquisaUnidadeProdutiva(tipoUnidadeProdutiva As Enumeradores.TipoUnidadeProdutiva) As String

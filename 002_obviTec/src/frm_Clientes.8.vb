@@ -126,6 +126,7 @@ Partial Public Class frm_Clientes
 
             Dim pesquisa As New frmPesquisaPadraoPraticagem(parametros)
             pesquisa.ShowDialog()
+            pesquisa.Dispose()
 
             If Codigo_Pesquisado > 0 Then
                 BuscaNomePesquisaSecundaria(Codigo_Pesquisado, "TBL_ATIVIDADE_FEDERAL", lbl_Atividade, txt_Atividade, "DS_ATIVIDADE_FEDERAL", "CD_ATIVIDADE_FEDERAL", "", True)
@@ -151,6 +152,7 @@ Partial Public Class frm_Clientes
 
             Dim pesquisa As New frmPesquisaPadraoPraticagem(parametros)
             pesquisa.ShowDialog()
+            pesquisa.Dispose()
 
             If Codigo_Pesquisado > 0 Then
                 txt_Cidade_Cobranca.Text = Codigo_Pesquisado
@@ -498,6 +500,7 @@ Partial Public Class frm_Clientes
             Dim buscarCep As New frmBuscarCep(Trim(cidadeUf(1)), Trim(cidadeUf(0)), Trim(txt_Endereco.Text))
             buscarCep.FormOrigem = Me
             buscarCep.ShowDialog()
+            buscarCep.Dispose()
             ValidarBotaoBuscarCep()
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
@@ -513,6 +516,7 @@ Partial Public Class frm_Clientes
             If IsNumeric(lbl_Cod.Text) Then
                 Dim inscricoes As New frmClientesInscricoesProdutor(lbl_Cod.Text)
                 inscricoes.ShowDialog()
+                inscricoes.Dispose()
             End If
         Catch ex As Exception
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")

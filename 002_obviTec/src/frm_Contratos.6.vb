@@ -321,6 +321,7 @@ Partial Public Class frm_Contratos
             Dim parcelas As New FrmContratoRcvParcelas(_contratoRcv, repositorioFatura.ObterFormaPagamento(CInt(Me.txt_FrPagto.Text)))
             parcelas.ShowDialog()
             parcelas.WindowState = FormWindowState.Maximized
+            parcelas.Dispose()
         Catch ex As Exception
             Trata_Erros(ex.Message & vbNewLine & _
                         "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod.Name, Me.Name)
@@ -397,6 +398,7 @@ Partial Public Class frm_Contratos
     Private Function ObterInformacoesNotaFiscalProdutor() As Mivorio.Empresarial.Entities.Faturamento.INotaFiscalReferenciada
         Dim frm As New FrmInformacaoNotaFiscalProdutor()
         frm.ShowDialog()
+        frm.Dispose()
         Return frm.ObterNotaFiscalReferenciada
     End Function
 
@@ -415,6 +417,7 @@ Partial Public Class frm_Contratos
         Variaveis.Codigo_Pesquisado = 0
         Dim frm As New frmPesquisaPadraoPraticagem(parametros)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub PesquisarOperacaoDevolucao()

@@ -44,6 +44,7 @@ Partial Public Class frm_Contratos
         Codigo_Pesquisado = 0
         Dim telaPesquisa As New frmPesquisaPadraoPraticagem(parametrosPesquisa)
         telaPesquisa.ShowDialog()
+        telaPesquisa.Dispose()
     End Sub
 
     Private Sub PesquisarOperacaoSafra()
@@ -135,6 +136,7 @@ Partial Public Class frm_Contratos
         Codigo_Pesquisado = 0
         Dim telaPesquisa As New frmPesquisaPadraoPraticagem(parametrosPesquisa)
         telaPesquisa.ShowDialog()
+        telaPesquisa.Dispose()
     End Sub
 
     Private Sub PesquisarFrete()

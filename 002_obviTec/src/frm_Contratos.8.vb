@@ -76,6 +76,7 @@ Partial Public Class frm_Contratos
         Codigo_Pesquisado = 0
         Dim pesquisa = New frmPesquisaPadraoPraticagem(config)
         pesquisa.ShowDialog()
+        pesquisa.Dispose()
     End Sub
 
     ''' <summary>
@@ -146,7 +147,7 @@ Partial Public Class frm_Contratos
             If Not IsNumeric(txtCodigo.Text) OrElse Not ValidarStatusCancelamento() Then Exit Sub
 
             informouMotivoCancelamento = False
-            frmMotivoCancelamento.ShowDialog()
+            frmMotivoCancelamento.ShowDialog() : frmMotivoCancelamento.Dispose()
             If Not informouMotivoCancelamento Then Exit Sub
 
             _contratoRepositorio.ExcluirContasAPagar(CInt(txtCodigo.Text))

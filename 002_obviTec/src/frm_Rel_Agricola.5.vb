@@ -419,6 +419,7 @@ Partial Public Class frm_Rel_Agricola
 
             Dim FormPesquisa As New frmPesquisaPadraoPraticagem(ParamPesquisa)
             FormPesquisa.ShowDialog()
+            FormPesquisa.Dispose()
 
             ' In VB a String compared with Nothing is also equal when it is empty, so this exits
             ' both when the search returned Nothing and when it returned "". The previous unit
@@ -454,6 +455,7 @@ Partial Public Class frm_Rel_Agricola
 
             Dim FormPesquisa As New frmPesquisaPadraoPraticagem(ParamPesquisa)
             FormPesquisa.ShowDialog()
+            FormPesquisa.Dispose()
 
             ' Assigned before the length test, so whatever the search leaves in
             ' Codigos_Pesquisados, even an empty string, replaces the earlier vehicle code; the

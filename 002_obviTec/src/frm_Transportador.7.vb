@@ -466,6 +466,7 @@ Partial Public Class frm_Transportador
 
             Dim pesquisa = New frmPesquisaPadraoPraticagem(parametros)
             pesquisa.ShowDialog()
+            pesquisa.Dispose()
 
             If Codigo_Pesquisado > 0 Then
 
@@ -500,6 +501,7 @@ Partial Public Class frm_Transportador
 
             Dim pesquisa = New frmPesquisaPadraoPraticagem(parametros)
             pesquisa.ShowDialog()
+            pesquisa.Dispose()
             If Codigo_Pesquisado > 0 Then
 
                 Call BuscaNomePesquisaSecundaria(Codigo_Pesquisado, "TBL_ENTIDADES_ORIGENS", lbl_Origem, txt_Origem, "DS_ORIGEM", "CD_ORIGEM", "", True)
@@ -533,6 +535,7 @@ Partial Public Class frm_Transportador
 
             Dim pesquisa As New frmPesquisaPadraoPraticagem(parametros)
             pesquisa.ShowDialog()
+            pesquisa.Dispose()
 
             If Codigo_Pesquisado > 0 Then
                 BuscaNomePesquisaSecundaria(Codigo_Pesquisado, "TBL_ATIVIDADE_FEDERAL", lbl_Atividade, txt_Atividade, "DS_ATIVIDADE_FEDERAL", "CD_ATIVIDADE_FEDERAL", "", True)

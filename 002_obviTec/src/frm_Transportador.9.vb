@@ -150,6 +150,7 @@ Partial Public Class frm_Transportador
 
             Dim pesquisaPadraoPraticagem = New frmPesquisaPadraoPraticagem(parametrosForm)
             pesquisaPadraoPraticagem.ShowDialog()
+            pesquisaPadraoPraticagem.Dispose()
 
             ' A code above zero means an operator was chosen, and its description fills the label.
             If Codigo_Pesquisado > 0 Then
