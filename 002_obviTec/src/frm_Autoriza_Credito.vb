@@ -43,7 +43,7 @@ Public Class frm_Autoriza_Credito
     End Sub
 
     ''' <summary>
-    ''' Closing hides the dialog and the same one is shown again: the login and password typed go when it closes (the
+    ''' Closing hides the dialog (Centra_Pesquisa_Sem_Maximizar then disposes it): the login and password typed go (the
     ''' answer stays in X_Autorizou_Credito and codigoUsuarioAutorizou).
     ''' </summary>
     Private Sub frm_Autoriza_Credito_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged

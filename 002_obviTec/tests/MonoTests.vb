@@ -65,4 +65,27 @@ Public Class MonoTests
         Assert.True(f.IsDisposed)
     End Sub
 
+    <Fact>
+    Public Sub Dialogo_fechado_nao_guarda_a_mensagem_mostrada_sobre_ele()
+        Dim f = Abrir(Of frm_Contratos)()
+        Dim autorizacao As Form = Nothing
+        Try
+            ' A message box over a dialog is one of the dialog's owned forms. Left in a dialog never disposed, the box laid
+            ' the dialog out when finalized at exit, after its fonts were gone: mono ended with a FATAL, exit code 255.
+            Campo(f, "txt_NrQuantidade").Text = "100"
+            Dialogos.Responder(DialogResult.Yes)
+            Dialogos.Quando("frm_Autoriza_Credito", Sub(a)
+                                                        autorizacao = a
+                                                        Campo(a, "txt_Login").Text = "ADMIN"
+                                                        CType(Campo(a, "btn_Confirmar"), Button).PerformClick()
+                                                        CType(Campo(a, "btn_Cancelar"), Button).PerformClick()
+                                                    End Sub)
+            Assert.False(CBool(Chamar(f, "ValidarSaldo")))
+            Assert.Equal("Usuário ou Senha inválidos.", Dialogos.UltimaMensagem())
+            Assert.Empty(autorizacao.OwnedForms)
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
 End Class
