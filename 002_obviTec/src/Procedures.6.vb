@@ -187,8 +187,8 @@ Partial Module Procedures
     ''' Shows Formulario modal. On Mono the windows a modal dialog disables come back only when it
     ''' closes; one that ends itself with Me.Dispose() (frm_Erros, frm_Email) left every window of
     ''' the program disabled, so they are enabled again here. One that closes is then disposed: a
-    ''' message box shown over a dialog is owned by it, and finalized at exit it lays out a dialog
-    ''' left undisposed, whose fonts may already be gone (mono ended with a FATAL ArgumentException).
+    ''' message box shown over a dialog is owned by it, and a dialog left undisposed, finalized at
+    ''' exit, let go of its boxes by laying itself out with fonts already gone (mono's FATAL).
     ''' </summary>
     Private Sub Mostrar_Dialogo(ByVal Formulario As Form)
 

@@ -70,8 +70,8 @@ Public Class MonoTests
         Dim f = Abrir(Of frm_Contratos)()
         Dim autorizacao As Form = Nothing
         Try
-            ' A message box over a dialog is one of the dialog's owned forms. Left in a dialog never disposed, the box laid
-            ' the dialog out when finalized at exit, after its fonts were gone: mono ended with a FATAL, exit code 255.
+            ' A message box over a dialog is one of the dialog's owned forms. A dialog never disposed, finalized at exit, let
+            ' go of it by laying itself out after its fonts were gone: mono ended with a FATAL, exit code 255.
             Campo(f, "txt_NrQuantidade").Text = "100"
             Dialogos.Responder(DialogResult.Yes)
             Dialogos.Quando("frm_Autoriza_Credito", Sub(a)
