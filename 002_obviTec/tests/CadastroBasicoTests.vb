@@ -114,10 +114,7 @@ Public Class CadastroBasicoTests
     <Fact>
     Public Sub Lavoura_fecha_com_cultura_recusada_no_campo()
         Entrar()
-        Padrao(Of frm_Cereais_Lavouras)().Dispose()
-        Item("mnu_Cadastros_Lavouras").PerformClick()
-        Application.DoEvents()
-        Dim f = Application.OpenForms.OfType(Of frm_Cereais_Lavouras)().Last()
+        Dim f = Pelo_Menu(Of frm_Cereais_Lavouras)("mnu_Cadastros_Lavouras")
         Try
             f.ActiveControl = Campo(f, "txt_Cultura")
             Campo(f, "txt_Cultura").Text = CStr(Valor("SELECT MAX(CD_CULTURA) + 1 FROM DBO.TBL_CEREAIS_CULTURAS"))

@@ -230,10 +230,7 @@ Public Class ClientesTests
     <Fact>
     Public Sub Aberto_pelo_menu_sem_marca_de_erro_pesquisa_pelo_F6()
         Entrar()
-        Padrao(Of frm_Clientes)().Dispose()
-        Item("mnu_Cadastros_Cliente").PerformClick()
-        Application.DoEvents()
-        Dim f = Application.OpenForms.OfType(Of frm_Clientes)().Last()
+        Dim f = Pelo_Menu(Of frm_Clientes)("mnu_Cadastros_Cliente")
         Try
             Assert.Equal("", Erro(f, "txt_Entidade"))
             Dim pesquisou = False

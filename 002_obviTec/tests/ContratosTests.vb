@@ -109,11 +109,7 @@ Public Class ContratosTests
             janela.Close()
 
             ' Listed by Cadastros > Consulta Contrato RCV among today's pending storage contracts.
-            Item("ContratoRCVPendenteToolStripMenuItem").PerformClick()
-            Application.DoEvents()
-            Dim pendentes = Application.OpenForms.OfType(Of FrmContratoRcvPendente)().Last()
-            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
-            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
+            Dim pendentes = Consulta_Pendentes()
             Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
             Assert.Contains(grade.Rows.Cast(Of DataGridViewRow)(), Function(l) CStr(l.Cells("Codigo").Value) = contrato)
             pendentes.Close()
@@ -134,14 +130,18 @@ Public Class ContratosTests
         End Try
     End Function
 
-    ''' <summary>The contract double-clicked on Cadastros > Consulta Contrato RCV (today's pending storage contracts).</summary>
+    ''' <summary>Cadastros > Consulta Contrato RCV listing today's pending storage contracts.</summary>
+    Private Shared Function Consulta_Pendentes() As FrmContratoRcvPendente
+        Dim pendentes = Pelo_Menu(Of FrmContratoRcvPendente)("ContratoRCVPendenteToolStripMenuItem")
+        CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
+        CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
+        Return pendentes
+    End Function
+
+    ''' <summary>The contract double-clicked on the consultation.</summary>
     Private Shared Sub Abrir_Da_Consulta(contrato As String)
-        Item("ContratoRCVPendenteToolStripMenuItem").PerformClick()
-        Application.DoEvents()
-        Dim pendentes = Application.OpenForms.OfType(Of FrmContratoRcvPendente)().Last()
+        Dim pendentes = Consulta_Pendentes()
         Try
-            CType(Campo(pendentes, "cmbTipoContrato"), ComboBox).SelectedIndex = 0
-            CType(Campo(pendentes, "cmbStatus"), ComboBox).SelectedIndex = 0
             Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
             grade.CurrentCell = grade.Rows.Cast(Of DataGridViewRow)().First(Function(l) CStr(l.Cells("Codigo").Value) = contrato).Cells("Codigo")
             Chamar(pendentes, "dgvContratos_CellDoubleClick", grade, New DataGridViewCellEventArgs(grade.CurrentCell.ColumnIndex, grade.CurrentCell.RowIndex))

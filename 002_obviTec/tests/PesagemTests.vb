@@ -263,10 +263,7 @@ Public Class PesagemTests
     ''' <summary>A ticket code the company has none under, left in the field being edited, doesn't keep the maintenance open (F12).</summary>
     <Fact>
     Public Sub Manutencao_fecha_com_ticket_recusado_no_campo()
-        Padrao(Of frm_Cereais_Manutencao_Movimento_Entrada_Saida)().Dispose()
-        Item("mnu_Pesagem_Ticket_Manutencao").PerformClick()
-        Application.DoEvents()
-        Dim f = Application.OpenForms.OfType(Of frm_Cereais_Manutencao_Movimento_Entrada_Saida)().Last()
+        Dim f = Pelo_Menu(Of frm_Cereais_Manutencao_Movimento_Entrada_Saida)("mnu_Pesagem_Ticket_Manutencao")
         Try
             f.ActiveControl = Campo(f, "txt_Ticket")
             Campo(f, "txt_Ticket").Text = CStr(Ultimo_Ticket + 1)

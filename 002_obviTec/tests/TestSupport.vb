@@ -164,6 +164,14 @@ Public Module Telas
         Return f
     End Function
 
+    ''' <summary>Opens the screen through the main window's menu or toolbar item, as a new default instance.</summary>
+    Public Function Pelo_Menu(Of T As Form)(nome As String) As T
+        Padrao(Of T)().Dispose()
+        Item(nome).PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
     ''' <summary>Closes a screen, answering No to its "not saved" question; the next test gets a new one.</summary>
     Public Sub Fechar(f As Form)
         Dialogos.Responder(DialogResult.No)
