@@ -29,8 +29,6 @@ Partial Module Procedures
             Frm_Erro.txt_Erro.Text = Mensagem & If(Trim(Formulario) <> "", vbNewLine & "Formulário: " & Formulario, "")
             Call Mostrar_Dialogo(Frm_Erro)
 
-            If Not Frm_Erro.IsDisposed Then Frm_Erro.Dispose()
-
         Catch ex As Exception
             ' frm_Erros itself failed: the message still reaches the user.
             MsgBox(Mensagem & vbNewLine & ex.Message, MsgBoxStyle.Critical, My.Application.Info.Title)
