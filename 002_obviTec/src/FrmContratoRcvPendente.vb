@@ -208,8 +208,10 @@ Public Class FrmContratoRcvPendente
         ' Opens the contract of the current row, reading the column by its Name "Codigo".
         ' It is the default frm_Contratos, which frmMotivoCancelamento and the searches write into: its New (on first use)
         ' clears Codigo_Pesquisado, so the code is set after it; its Shown finds the contract. Disposed once closed.
-        ' Open from the toolbar, it is closed first (asking to save an edit), so that the contract opens afresh.
+        ' Open from the toolbar, it is closed first (asking to save an edit), so that the contract opens afresh;
+        ' if it stays open (Cancel), it is left as it was and nothing opens.
         If frm_Contratos.Visible Then frm_Contratos.Close()
+        If frm_Contratos.Visible Then Exit Sub
         frm_Contratos.WindowState = FormWindowState.Maximized
         Codigo_Pesquisado = CInt(dgvContratos.CurrentRow.Cells("Codigo").Value)
         frm_Contratos.ShowDialog()
