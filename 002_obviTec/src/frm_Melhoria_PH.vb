@@ -641,6 +641,7 @@ Prosseguir_Fechamento:
                     Exit Sub
                 End If
             End If
+            Call Provider_Erro(frm_Principal.ErrorProvider, txt_NrGrau_Umidade, "")
 
             If Not IsNumeric(lbl_Cod.Text) Then
                 Call Gravar(0)

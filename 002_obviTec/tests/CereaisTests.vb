@@ -419,6 +419,25 @@ Public Class CereaisTests
         Assert.Null(Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE NR_GRAU_UMIDADE = 97 AND CD_MATERIAL = " & material))
     End Sub
 
+    ''' <summary>A grade typed after the empty screen's save was refused saves the table (seed: product 2 has grade 15).</summary>
+    <Fact>
+    Public Sub Tabela_de_ph_grava_com_grau_digitado_depois_da_recusa()
+        Entrar()
+        Preparar_PH(2, 15)
+        Dim f = Pelo_Menu(Of frm_Melhoria_PH)("mnu_Cadastros_TabelaDeMelhoriasDePH")
+        Try
+            Dialogos.Responder(DialogResult.OK)
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("Grau de Umidade é Obrigatório.", Erro(f, "txt_NrGrau_Umidade"))
+            Assert.True(Digitar(f, "txt_Produto", "2"))
+            Digitar(f, "txt_NrGrau_Umidade", "15")
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.NotNull(Valor("SELECT CD_PH FROM DBO.TBL_CEREAIS_PH WHERE CD_MATERIAL = 2 AND NR_GRAU_UMIDADE = 15"))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Lote_cadastrado_localizado_editado_e_excluido()
         Dim f = Abrir(Of frm_Lotes)()
