@@ -11,9 +11,6 @@ Public Class AviacaoTests
     Public Sub Aeronave_cadastrada_localizada_editada_e_excluida()
         Dim f = Abrir(Of frm_Aviacao_Aeronave)()
         Try
-            If Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.SEL_ENTIDADES WHERE X_FORNECEDOR = 1") Is Nothing Then
-                ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_ENTIDADES (CD_FILIAL, DS_ENTIDADE, X_FORNECEDOR) VALUES (1, 'EMBRAER S.A.', 1)")
-            End If
             Dim fornecedor = Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.SEL_ENTIDADES WHERE X_FORNECEDOR = 1")
             Tecla(f, Variaveis.Cd_Novo)
             Assert.True(Digitar(f, "txt_Fabricante", fornecedor))
