@@ -158,6 +158,9 @@ Partial Module Procedures
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
 
+        ' A report's searches write into its default instance (My.Forms): the report on screen becomes it.
+        If TypeOf frm_Principal.ActiveMdiChild Is frm_Rel_Agricola Then My.Forms.m_frm_Rel_Agricola = frm_Principal.ActiveMdiChild
+        If TypeOf frm_Principal.ActiveMdiChild Is frm_Rel_Aplicacao_Aerea Then My.Forms.m_frm_Rel_Aplicacao_Aerea = frm_Principal.ActiveMdiChild
         Call Centra_Pesquisa_Sem_Maximizar(Form_Pesquisa)
         If Not Form_Pesquisa.IsDisposed Then Form_Pesquisa.Dispose()
 

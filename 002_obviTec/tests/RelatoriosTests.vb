@@ -176,6 +176,31 @@ Public Class RelatoriosTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A harvest and a producer picked through the searches of two grain reports opened from the menu land each in
+    ''' the report window whose button asked (the user switches to it first), as a code typed and left there does.
+    ''' </summary>
+    <Fact>
+    Public Sub Safra_e_produtor_escolhidos_na_pesquisa_chegam_a_janela_do_relatorio_que_pediu()
+        Dim e = Entidade(), safra = CLng(Valor("SELECT MIN(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS"))
+        Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
+        Dim g = Menu("mnu_Pesagem_Relatorios_Extrato_Produtor_Layout1", "frm_Rel_Agricola_Extrato_Produtor_Layout_1")
+        Try
+            Dialogos.Quando("frm_PesqCereais_Safras", Sub(p) Escolher(p, safra))
+            Dialogos.Quando("frm_PesqEntidades", Sub(p) Escolher(p, e))
+            f.Activate()
+            Chamar(f, "btn_Safra_Click", f, EventArgs.Empty)
+            g.Activate()
+            Chamar(g, "btn_Entidade_Click", g, EventArgs.Empty)
+
+            Assert.Equal(CStr(safra), Campo(f, "txt_Safra").Text)
+            Assert.Equal(CStr(e), Campo(g, "txt_Entidade").Text)
+            Assert.Equal("", Campo(g, "txt_Safra").Text & Campo(f, "txt_Entidade").Text)
+        Finally
+            f.Close() : g.Close()
+        End Try
+    End Sub
+
     ''' <summary>One message received as an SMTP server on this machine would take it (the user's server for the test).</summary>
     Private Shared Function Receber(servidor As Net.Sockets.TcpListener) As String
         Using cliente = servidor.AcceptTcpClient(), fluxo = cliente.GetStream(), leitor As New IO.StreamReader(fluxo), escritor As New IO.StreamWriter(fluxo) With {.AutoFlush = True, .NewLine = vbCrLf}
