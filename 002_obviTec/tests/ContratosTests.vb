@@ -138,8 +138,13 @@ Public Class ContratosTests
         Return pendentes
     End Function
 
-    ''' <summary>The contract double-clicked on the consultation.</summary>
-    Private Shared Sub Abrir_Da_Consulta(contrato As String)
+    ''' <summary>The contract double-clicked on the consultation; what frm_Erros showed meanwhile.</summary>
+    Private Shared Function Abrir_Da_Consulta(contrato As String) As List(Of String)
+        Dim erros As New List(Of String)
+        Dialogos.Quando("frm_Erros", Sub(e)
+                                         erros.Add(Campo(e, "txt_Erro").Text)
+                                         e.Close()
+                                     End Sub)
         Dim pendentes = Consulta_Pendentes()
         Try
             Dim grade = CType(Campo(pendentes, "dgvContratos"), DataGridView)
@@ -148,7 +153,8 @@ Public Class ContratosTests
         Finally
             pendentes.Close()
         End Try
-    End Sub
+        Return erros
+    End Function
 
     <Fact>
     Public Sub Contrato_aberto_da_Consulta_Contrato_RCV_editado_com_safra_gravado_e_fechado()
@@ -158,11 +164,7 @@ Public Class ContratosTests
         ' Double-clicked on the pending list, the contract opens as a dialog: Editar, a Safra typed and left, Salvar, Sair
         ' (a dialog's close validates no field, so its freight, never filled, doesn't keep it open).
         Dim safra = Valor("SELECT MAX(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS")
-        Dim nome = "", fechou = False, erros As New List(Of String)
-        Dialogos.Quando("frm_Erros", Sub(e)
-                                         erros.Add(Campo(e, "txt_Erro").Text)
-                                         e.Close()
-                                     End Sub)
+        Dim nome = "", fechou = False
         Dialogos.Quando("frm_Contratos", Sub(c)
                                              ' Whether the screen let Sair close it is kept; it closes anyway, so the list's handler returns.
                                              AddHandler c.FormClosing, Sub(s, a)
@@ -178,8 +180,7 @@ Public Class ContratosTests
                                                  Tecla(c, Variaveis.Cd_Sair)
                                              End Try
                                          End Sub)
-        Abrir_Da_Consulta(contrato)
-        Assert.Empty(erros)
+        Assert.Empty(Abrir_Da_Consulta(contrato))
         Assert.Equal(Valor("SELECT DS_SAFRA FROM DBO.TBL_CEREAIS_SAFRAS WHERE CD_SAFRA = " & safra), nome)
         Assert.Equal(safra, Valor("SELECT CD_SAFRA FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato))
         Assert.True(fechou)
@@ -194,11 +195,6 @@ Public Class ContratosTests
         ' Cancelar Faturamento with a reason; Sair. The toolbar's Contrato - RCV opens empty afterwards.
         Dim maria = Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '123.456.789-09'")
         Dim milho = Valor("SELECT CD_MATERIAL FROM DBO.TBL_MATERIAIS WHERE DS_ABREVIATURA = 'MILHO'")
-        Dim erros As New List(Of String)
-        Dialogos.Quando("frm_Erros", Sub(e)
-                                         erros.Add(Campo(e, "txt_Erro").Text)
-                                         e.Close()
-                                     End Sub)
         Dialogos.Quando("frm_PesqEntidades", Sub(p) Escolher(p, maria))
         Dialogos.Quando("frm_PesqMateriais", Sub(p) Escolher(p, milho))
         Dialogos.Quando("frmMotivoCancelamento", Sub(m)
@@ -217,8 +213,7 @@ Public Class ContratosTests
                                                  Tecla(c, Variaveis.Cd_Sair)
                                              End Try
                                          End Sub)
-        Abrir_Da_Consulta(contrato)
-        Assert.Empty(erros)
+        Assert.Empty(Abrir_Da_Consulta(contrato))
         Assert.Equal($"{maria}|{milho}|4|PRODUTOR DESISTIU", CStr(Valor("SELECT CD_ENTIDADE || '|' || CD_MATERIAL || '|' || CD_STATUS || '|' || DS_OBS " &
                                                                        "FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & contrato)))
         Item("btnContrato").PerformClick()
