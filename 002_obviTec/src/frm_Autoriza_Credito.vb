@@ -44,10 +44,12 @@ Public Class frm_Autoriza_Credito
 
     ''' <summary>
     ''' Closing hides the dialog (Centra_Pesquisa_Sem_Maximizar then disposes it): the login and password typed go (the
-    ''' answer stays in X_Autorizou_Credito and codigoUsuarioAutorizou).
+    ''' answer stays in X_Autorizou_Credito and codigoUsuarioAutorizou), and so does the caller's frm_Chamou, as a
+    ''' search lets it go when it closes.
     ''' </summary>
     Private Sub frm_Autoriza_Credito_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
         If Visible Then Exit Sub
+        frm_Chamou = String.Empty
         txt_Login.Text = ""
         txt_Senha.Text = ""
         ActiveControl = txt_Login

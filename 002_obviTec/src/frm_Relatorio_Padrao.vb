@@ -186,6 +186,7 @@ Public Class frm_Relatorio_Padrao
                 Case "frm_Notas_Faturamento_Pre_Danfe", "frm_Outras_Notas_Pre_Danfe"
                     mnu_Relatorios_Email.Enabled = False
             End Select
+            Variaveis.frm_Chamou = String.Empty
 
             ' Cloning happens before the page count so the counts describe the copy actually
             ' shown.
@@ -417,6 +418,7 @@ Public Class frm_Relatorio_Padrao
             ' Set before frm_Email is shown.
             Variaveis.frm_Chamou = "enviar_Email"
             Call Centra_Pesquisa_Sem_Maximizar(frm_Email)
+            Variaveis.frm_Chamou = String.Empty
         Catch ex As Exception
             Call Trata_Erros($"{ex.Message}{vbNewLine}Natureza do Evento: {System.Reflection.MethodBase.GetCurrentMethod().Name}", Me.Name)
         End Try
