@@ -201,6 +201,27 @@ Public Class RelatoriosTests
         End Try
     End Sub
 
+    ''' <summary>The first harvest picked through the search right after a report ran (its window still open) lands in the report screen.</summary>
+    <Fact>
+    Public Sub Safra_escolhida_logo_apos_o_relatorio_chega_na_primeira_vez()
+        Dim safra = CLng(Valor("SELECT MIN(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS"))
+        Limpar()
+        ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA (CD_LANCAMENTO, CD_ENTIDADE, CD_PRODUTO, CD_STATUS, DT_ENTRADA) VALUES (990071, {Entidade()}, 1, 2, CURRENT_DATE)")
+        Dim f = Menu("mnu_Pesagem_Relatorios_Diario_Pesagem_Data", "frm_Rel_Agricola_Diario_Pesagem_Data")
+        Try
+            Datas(f, Date.Today, Date.Today)
+            Assert.NotNull(Executar(f))
+            Dialogos.Quando("frm_PesqCereais_Safras", Sub(p) Escolher(p, safra))
+            f.Activate()
+            Chamar(f, "btn_Safra_Click", f, EventArgs.Empty)
+
+            Assert.Equal(CStr(safra), Campo(f, "txt_Safra").Text)
+        Finally
+            Limpar()
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>One message received as an SMTP server on this machine would take it (the user's server for the test).</summary>
     Private Shared Function Receber(servidor As Net.Sockets.TcpListener) As String
         Using cliente = servidor.AcceptTcpClient(), fluxo = cliente.GetStream(), leitor As New IO.StreamReader(fluxo), escritor As New IO.StreamWriter(fluxo) With {.AutoFlush = True, .NewLine = vbCrLf}
