@@ -357,11 +357,6 @@ Public Class frm_Email
             X_Email_Enviado_Sucesso = True
 
             MsgBox("E-mail Enviado com Sucesso!", vbInformation, My.Application.Info.Title)
-
-            ' Closing depends on the user's X_FECHAR_EMAIL setting.
-            If X_Fechar_Email Then
-                Close()
-            End If
         Else
             X_Email_Enviado_Sucesso = False
 
@@ -381,6 +376,10 @@ Public Class frm_Email
         Cursor = Cursors.Default
 
         st_Status.Text = "Pronto."
+
+        ' Closing depends on the user's X_FECHAR_EMAIL setting. It comes after the history: on Mono a DoEvents there
+        ' would take the quit that ends the closed dialog, whose caller would then wait on it unseen.
+        If X_Email_Enviado_Sucesso AndAlso X_Fechar_Email Then Close()
     End Sub
 
     'Grava o histórico do e-mail enviado.
