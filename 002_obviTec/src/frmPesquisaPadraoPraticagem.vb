@@ -144,7 +144,6 @@ Public Class frmPesquisaPadraoPraticagem
                 frm_Chamou = frm_Nome
             End If
 
-            dgv_Pesquisa.AutoSize = True
             dgv_Pesquisa.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells
 
             ' Columns are copied from the template grid. campo.Index is used on dgv_Pesquisa, so

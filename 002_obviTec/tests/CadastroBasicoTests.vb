@@ -162,4 +162,34 @@ Public Class CadastroBasicoTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The "..." of Unidade Produtiva Saída opens the six-column unit search, which lists the outgoing producer's units
+    ''' and returns the one chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub Transferencia_pesquisa_unidade_produtiva_do_produtor_saida()
+        Dim f = Abrir(Of frm_Cereais_Transferencia_Produtor)()
+        Dim produtor = Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '529.982.247-25'")
+        Dim listadas = -1
+        Dialogos.Quando("frmPesquisaPadraoPraticagem", Sub(p)
+                                                           Dim grade = CType(Campo(p, "dgv_Pesquisa"), DataGridView)
+                                                           Dim redimensionada = False
+                                                           AddHandler grade.SizeChanged, Sub() redimensionada = True
+                                                           ' A grid that resizes itself as it paints is painted again and again: the search never shows.
+                                                           grade.Refresh()
+                                                           If redimensionada Then p.Close() : Exit Sub
+                                                           Chamar(p, "Pesquisar")
+                                                           listadas = grade.RowCount
+                                                           Chamar(p, "Selecionar")
+                                                       End Sub)
+        Try
+            Assert.True(Digitar(f, "txt_Produtor_Saida", produtor))
+            CType(Campo(f, "btnUnidadeProdutivaSaida"), Button).PerformClick()
+            Assert.Equal(CInt(Valor("SELECT COUNT(*) FROM DBO.TBL_CLIENTES_INSCRICOES_PRODUTOR WHERE CD_ENTIDADE = " & produtor)), listadas)
+            Assert.Equal(Valor("SELECT DS_DESCRICAO FROM DBO.TBL_CLIENTES_INSCRICOES_PRODUTOR WHERE CD_ID = " & Campo(f, "txtUnidadeProdutivaSaida").Text), Campo(f, "lblUnidadeProdutivaSaida").Text)
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
 End Class
