@@ -144,6 +144,8 @@ Public Class frmPesquisaPadraoPraticagem
                 frm_Chamou = frm_Nome
             End If
 
+            ' The grid is not AutoSize: it fills the dialog (.NET ignores AutoSize there), and on Mono an AutoSize grid
+            ' whose columns or rows did not fit grew as it painted, and painted again as the dialog shrank it, endlessly.
             dgv_Pesquisa.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells
 
             ' Columns are copied from the template grid. campo.Index is used on dgv_Pesquisa, so
