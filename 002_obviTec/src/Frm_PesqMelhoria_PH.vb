@@ -96,6 +96,8 @@ Public Class frm_PesqMelhoria_PH
             '''
             sta_Info.Text = "Pronto."
         Catch Ex As Exception
+            Call Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(Ex.Message & Chr(13) & Chr(10) & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
