@@ -57,6 +57,7 @@ Partial Public Class frm_Transportador
             ' and the fields stay as Type_Cast left them.
             If TbClientes.RecordCount <= 0 Then
                 Controla_Botoes(4)
+                frm_Principal.st_Status.Text = "Pronto."
                 Exit Sub
             End If
 
