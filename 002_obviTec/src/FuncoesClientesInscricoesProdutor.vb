@@ -120,9 +120,13 @@ Module FuncoesClientesInscricoesProdutor
                     Dim req As HttpWebRequest
                     req = WebRequest.Create("http://www.byjg.com.br/site/webservice.php/ws/cep?httpmethod=obterlogradouroauth&cep=" & txt_CEP.Text & "&usuario=<usuario>&senha=<senha>")
                     Dim wresp As HttpWebResponse = req.GetResponse()
-                    Dim sr As New StreamReader(wresp.GetResponseStream)
-                    varDadosEndereco = sr.ReadToEnd
-                    sr.Close()
+                    Try
+                        Using sr As New StreamReader(wresp.GetResponseStream)
+                            varDadosEndereco = sr.ReadToEnd
+                        End Using
+                    Finally
+                        wresp.Close()
+                    End Try
 
                     wresp = Nothing
                     If varDadosEndereco.ToUpper.Contains("MAX REQUISICOES") Then
@@ -130,7 +134,7 @@ Module FuncoesClientesInscricoesProdutor
                         Exit Sub
                     ElseIf Trim(varDadosEndereco) <> "" Then
                         Dim varDadosByjgSeparado() As String = varDadosEndereco.Split(",")
-                        If varDadosByjgSeparado.Length > 1 Then
+                        If varDadosByjgSeparado.Length > 3 Then
                             varPesquisaByjg = "BYJG"
                             cepEncontrado = True
                             Exit While
@@ -195,7 +199,7 @@ Module FuncoesClientesInscricoesProdutor
                     varCidade = viaCepEndereco.Localidade
                     varUf = viaCepEndereco.UF
                 ElseIf varPesquisaByjg = "BYJG" Then
-                    If Trim(byjgSeparada(4)) <> "" Then
+                    If byjgSeparada.Length > 4 AndAlso Trim(byjgSeparada(4)) <> "" Then
                         varIbge = byjgSeparada(4)
                     Else
                         varCidade = byjgSeparada(2)
@@ -287,16 +291,23 @@ Module FuncoesClientesInscricoesProdutor
         rec.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         rec.Open(sql.ToString, ConexaoBd.CnBanco, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
 
-        For Each status As ToolStripStatusLabel In controles.Items.OfType(Of ToolStripStatusLabel)()
-            If Not status.Tag = Nothing And Not status.Tag = "" Then
-                status.Text = rec.Fields(status.Tag).Value
-            End If
-        Next
+        Try
+            If rec.EOF Then Return False
+
+            For Each status As ToolStripStatusLabel In controles.Items.OfType(Of ToolStripStatusLabel)()
+                If Not status.Tag = Nothing And Not status.Tag = "" Then
+                    status.Text = rec.Fields(status.Tag).Value
+                End If
+            Next
+            Return True
+        Finally
+            rec.Close()
+        End Try
     End Function
 
     Private Function LocalizarGravarDadosControlesPorTag(gravacao As Boolean, ByRef controles As Collections.ICollection, nometabelaDados As String, Optional nomeCampoCodigo As String = "", Optional sqlPesquisa As String = "", Optional ocultarMensagemErro As Boolean = False) As Boolean
+        Dim tabelaDados As New ADODB.Recordset
         Try
-            Dim tabelaDados As New ADODB.Recordset
             Dim camposTabela As New ArrayList
 
 
@@ -319,6 +330,7 @@ Module FuncoesClientesInscricoesProdutor
                     If Not ocultarMensagemErro Then
                         MsgBox("Nenhum Registro Localizado!" + Chr(13) + Chr(10) + "O Código Digitado é Utilizado Apenas para Pesquisa.", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                     End If
+                    FecharRecordset(tabelaDados)
                     Loading_Fim()
                     Return False
                 End If
@@ -348,10 +360,21 @@ Module FuncoesClientesInscricoesProdutor
             Return True
         Catch ex As Exception
             Procedures.Trata_Erros($"{ex.Message}{Chr(13) + Chr(10)}Natureza do Evento: {MethodBase.GetCurrentMethod().Name}", nometabelaDados)
+            FecharRecordset(tabelaDados)
             Loading_Fim()
             Return False
         End Try
     End Function
+
+    Private Sub FecharRecordset(rec As ADODB.Recordset)
+        Try
+            If rec IsNot Nothing AndAlso rec.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If rec.EditMode <> ADODB.EditModeEnum.adEditNone Then rec.CancelUpdate()
+                rec.Close()
+            End If
+        Catch
+        End Try
+    End Sub
 
     Function TratarListaControlesPesquisaOuGravacao(ByRef controles As Collections.ICollection, ByRef tabelaDados As ADODB.Recordset, camposTabela As ArrayList, gravacao As Boolean, nomeCampoCodigo As String)
         For Each Campo As Control In controles
@@ -430,7 +453,6 @@ Module FuncoesClientesInscricoesProdutor
                 Dim my_control = Campo
                 Dim novaLista As Collections.ICollection = my_control.Controls
                 InicializaCamposPorTag(novaLista)
-                my_control.Controls = novaLista
             End If
         Next
 
@@ -575,6 +597,7 @@ Module FuncoesClientesInscricoesProdutor
             Return MsgBox(mensagem, vbQuestion + vbYesNo, "Atenção") = MsgBoxResult.Yes
         Catch ex As Exception
             Procedures.Trata_Erros($"{ex.Message}{vbCrLf}Natureza do Evento: {MethodBase.GetCurrentMethod.Name}", "TBL_ORDEM_SERVICO_PRATICAGEM_MANOBRAS_PRATICO")
+            FecharRecordset(recListaPraticos)
 
         End Try
     End Function
