@@ -4,7 +4,7 @@ Imports System.Xml.Serialization
 ''' <summary>
 ''' Serializes as root element "ide" in the NF-e portal namespace.
 ''' </summary>
-<Global.System.SerializableAttribute(), Global.System.Xml.Serialization.XmlRootAttribute("ide", DataType:="String", IsNullable:=False, [Namespace]:="http://www.portalfiscal.inf.br/nfe")> _
+<Global.System.SerializableAttribute(), Global.System.Xml.Serialization.XmlRootAttribute("ide", IsNullable:=False, [Namespace]:="http://www.portalfiscal.inf.br/nfe")> _
 Public Class IdentificacaoProdutor
 
     ''' <summary>
