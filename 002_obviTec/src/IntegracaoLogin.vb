@@ -48,6 +48,9 @@ Public Class IntegracaoLogin
     Private Sub CriarConexaoBancoLogLegado()
 
         Try
+            If ConexaoBd.CnBanco_Log IsNot Nothing AndAlso ConexaoBd.CnBanco_Log.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                ConexaoBd.CnBanco_Log.Close()
+            End If
             ConexaoBd.CnBanco_Log = New ADODB.ConnectionClass
             ConexaoBd.CnBanco_Log.ConnectionTimeout = 120
             ConexaoBd.CnBanco_Log.CommandTimeout = 120
