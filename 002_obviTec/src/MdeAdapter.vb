@@ -15,7 +15,6 @@ Public Class MdeAdapter
     Public Sub New(manifestacao As NfeManifestoDestinatario, nrCnpjEmissor As String, nrAmbiente As Integer, siglaUf As String)
         Me.manifestacao = manifestacao
         Me.nrCnpjEmissor = nrCnpjEmissor
-        nrAmbiente = 2
         Me.nrAmbiente = nrAmbiente
         Me.siglaUF = siglaUf
         eventoEnvio = New envEvento()
