@@ -66,10 +66,6 @@ Partial Module Procedures
             CnBanco.BeginTrans()
             Return True
         Catch ex As Exception
-            Try
-                CnBanco.RollbackTrans()
-            Catch
-            End Try
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
         ' Return Nothing in a Boolean function yields False, so callers get False whenever the
