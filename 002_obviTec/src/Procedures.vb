@@ -53,6 +53,8 @@ Partial Module Procedures
 
     Public Sub Deleta_RegTabela(Tabela As String, Campo As String, Valor As Long)
 
+        Dim Rst As ADODB.Recordset = Nothing
+
         Try
 
             ' An empty table name exits without touching the status bar or the database.
@@ -63,7 +65,7 @@ Partial Module Procedures
 
             Dim SQL_Itens As String
 
-            Dim Rst As New ADODB.Recordset
+            Rst = New ADODB.Recordset
             Rst.ActiveConnection = ConexaoBd.CnBanco
             ' A client-side cursor makes RecordCount return the real row count. A server-side
             ' cursor may report -1, and the delete loop would then be skipped.
@@ -94,6 +96,8 @@ Partial Module Procedures
 
         Catch ex As Exception
             Trata_Erros(ex.Message + vbNewLine + "Natureza do Evento: " + Reflection.MethodBase.GetCurrentMethod().Name, "")
+        Finally
+            If Rst IsNot Nothing AndAlso Rst.State <> ADODB.ObjectStateEnum.adStateClosed Then Rst.Close()
         End Try
 
     End Sub
