@@ -27,12 +27,13 @@ Public Class UtilitariosRelatorio
         frmVisualizar.Show()
     End Sub
     Public Shared Function VerificarRelatorioPadraoNovo(nomeRelatorio As String) As Boolean
-        Dim rel As New ReportDocument
+        Using rel As New ReportDocument
 
-        rel.Load($"{My.Application.Info.DirectoryPath}\rpt\grafico\{nomeRelatorio}.lay")
+            rel.Load($"{My.Application.Info.DirectoryPath}\rpt\grafico\{nomeRelatorio}.lay")
 
-        ' True only when the report file defines at least one parameter field.
-        Return rel.ParameterFields.Count > 0
+            ' True only when the report file defines at least one parameter field.
+            Return rel.ParameterFields.Count > 0
+        End Using
     End Function
     ''' <summary>
     ''' Recurses into panels. Only text boxes with text and a Tag count. Each fragment starts with "
@@ -55,7 +56,9 @@ Public Class UtilitariosRelatorio
                     ' Non-numeric parts are dropped: Tag CD_SILO with text "3;x;7" gives " AND
                     ' CD_SILO in (3,7)".
                     Dim codigos = texto.Text.Split(";"c).Where(Function(codigo) IsNumeric(codigo))
-                    filtro += $" AND {texto.Tag} in ({String.Join(",", codigos)})"
+                    If codigos.Any() Then
+                        filtro += $" AND {texto.Tag} in ({String.Join(",", codigos)})"
+                    End If
                 End If
             End If
         Next
