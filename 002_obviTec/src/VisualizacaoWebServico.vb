@@ -32,7 +32,9 @@ Public Class VisualizacaoWebServico
 
     Public Sub MostrarForm(form As frmVisualizacaoWeb)
         _formVisualizador = form
-        AddHandler _formVisualizador.FormClosed, Sub(a, b) _formVisualizador = Nothing
+        AddHandler _formVisualizador.FormClosed, Sub(a, b)
+                                                     If _formVisualizador Is form Then _formVisualizador = Nothing
+                                                 End Sub
         _formVisualizador.Show()
     End Sub
 End Class
