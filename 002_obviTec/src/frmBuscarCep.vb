@@ -83,9 +83,8 @@ Public Class frmBuscarCep
 
             If String.IsNullOrEmpty(txt_Texto.Text) Then : Exit Sub : End If
 
-            ' Filtering happens only when an origin form is set. Text made only of spaces falls
-            ' through to the full list.
-            If Not String.IsNullOrEmpty(txt_Texto.Text.Trim) AndAlso _formOrigem IsNot Nothing Then
+            ' Text made only of spaces falls through to the full list.
+            If Not String.IsNullOrEmpty(txt_Texto.Text.Trim) Then
                 Dim enderecos As List(Of Endereco) = New List(Of Endereco)
                 Select Case cmb_Campos.SelectedIndex
                     Case _cepMenu
@@ -134,11 +133,8 @@ Public Class frmBuscarCep
             Application.DoEvents()
             If _formOrigem IsNot Nothing Then
                 ' This is late bound, so the origin form must expose a writable Endereco property.
-                ' The lookup runs over the full list, and SingleOrDefault throws if more than one
-                ' address contains the selected CEP.
-                _formOrigem.Endereco = (From endereco In _enderecos
-                                        Where endereco.CEP.Contains(dgv_Pesquisa.CurrentRow.Cells("CEP").Value)
-                                        Select endereco).SingleOrDefault
+                ' The address bound to the selected row is passed on.
+                _formOrigem.Endereco = CType(dgv_Pesquisa.CurrentRow.DataBoundItem, Endereco)
             End If
 
             SendKeys.Send("{TAB}")
