@@ -57,6 +57,7 @@ Public Class frmClientesInscricoesProdutor
             ' CD_ENTIDADE) is what Localizar, Gravar and Excluir filter by.
             If Not FuncoesClientesInscricoesProdutor.LocalizarDadosPorTag(Me.gpxCabecalho.Controls, "TBL_ENTIDADES", querySql) Then
                 Me.Close()
+                Return
             End If
             _codigoCliente = codigoCliente
             Call PesquisarDadosGrid()
@@ -124,6 +125,8 @@ Public Class frmClientesInscricoesProdutor
                             If e.CloseReason = System.Windows.Forms.CloseReason.MdiFormClosing Then
                                 Me.Dispose()
                             End If
+                        Else
+                            e.Cancel = True
                         End If
                     Case MsgBoxResult.No
                         frm_Principal.ErrorProvider.Clear()
@@ -328,8 +331,8 @@ Public Class frmClientesInscricoesProdutor
     Private Sub Excluir()
 
         ' Deletes the row keyed by item and customer only when btnExcluir is enabled and txtItem
-        ' is locked. Otherwise the user is only asked to drop the entry being typed.
-        If btnExcluir.Enabled = True And txtItem.Enabled = False Then
+        ' holds a saved item number. Otherwise the user is only asked to drop the entry being typed.
+        If btnExcluir.Enabled = True And IsNumeric(txtItem.Text) Then
             frm_Principal.st_Status.Text = "Aguarde... Excluíndo Dados."
             Me.estado = "EXCLUINDO"
             Call Application.DoEvents()
@@ -532,7 +535,7 @@ Public Class frmClientesInscricoesProdutor
             barMenu.Focus()
     End Sub
     Public Sub ChamarPesquisasSecundariosDigitacao()
-        If txtItem.Focused Then
+        If txtCidade.Focused Then
             btnCidade.PerformClick()
         End If
     End Sub
@@ -553,7 +556,7 @@ Public Class frmClientesInscricoesProdutor
         parametros.AdicionarColunaGrid("Estado", "DS_UF",,)
 
         parametros.tabelaPesquisa = "TBL_ENDERECO_CIDADES"
-        parametros.tituloFormulario = "Pesquisa de Unidades Produtivas"
+        parametros.tituloFormulario = "Pesquisa de Cidades"
         parametros.sqlPesquisa = "SELECT CD_CIDADE, DS_CIDADE, DS_UF FROM TBL_ENDERECO_CIDADES"
 
         Dim frm = New frmPesquisaPadraoPraticagem(parametros)
