@@ -151,6 +151,8 @@ Public Class frmPesqTransportadorVeiculos
             sta_Info.Text = "Pronto."
 
         Catch Err As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(Err.Message + Chr(13) + Chr(10) + "Natureza do Evento: " + System.Reflection.MethodBase.GetCurrentMethod().Name)
         End Try
     End Sub
