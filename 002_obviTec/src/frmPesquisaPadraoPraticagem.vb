@@ -232,7 +232,7 @@ Public Class frmPesquisaPadraoPraticagem
                     filtro_Sql = $" WHERE ({configuracoesPesquisa.GetCampoTabela(cmb_Campos.SelectedIndex)} LIKE '{IIf(cmb_Metodo.SelectedIndex = 0, "", "%")}{txt_Texto.Text.Replace("'", "''")}%')"
                 Else
                     If configuracoesPesquisa.GetCampoTabela(cmb_Campos.SelectedIndex).Substring(0, 2) = "DT" Then
-                        filtro_Sql = $" {filtro_Sql} AND ({configuracoesPesquisa.GetCampoTabela(cmb_Campos.SelectedIndex)} = (CONVERT(DATETIME, '{txt_Texto.Text.Replace("'", "''")}')))"
+                        filtro_Sql = $" WHERE ({configuracoesPesquisa.GetCampoTabela(cmb_Campos.SelectedIndex)} = (CONVERT(DATETIME, '{txt_Texto.Text.Replace("'", "''")}')))"
                     Else
                         ' For VL fields and names containing "NR_", a decimal comma becomes a dot,
                         ' so "12,50" becomes '12.50'. Quotes are doubled after that replacement.
@@ -287,6 +287,8 @@ Public Class frmPesquisaPadraoPraticagem
             st_Pesquisa.Text = "Pronto."
 
         Catch ex As Exception
+            Loading_Fim()
+            st_Pesquisa.Text = "Pronto."
             Trata_Erros(String.Format("{0}{1}Natureza do Evento: {2}", ex.Message, vbNewLine, System.Reflection.MethodBase.GetCurrentMethod().Name), Me.Name)
         End Try
 
