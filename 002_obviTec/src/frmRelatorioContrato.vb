@@ -115,6 +115,7 @@ Public Class frmRelatorioContrato
     End Sub
 
     Private Sub btnProdutor_Click(sender As Object, e As System.EventArgs) Handles btnProdutor.Click
+        Variaveis.SelecionouRegistroPesquisa = False
         Variaveis.frm_Nome = Me.Name
         Centra_Pesquisa(frm_PesqEntidades, "frm_contratos")
         If Variaveis.SelecionouRegistroPesquisa = True Then
@@ -153,8 +154,8 @@ Public Class frmRelatorioContrato
         ' Status has no such shift, so the index is the stored code: "Pendente" at index 1 gives
         ' CD_STATUS = 1. Each fragment starts with AND so it can follow the filters built before
         ' it.
-        If cbxStatus.SelectedIndex > 0 Then filtro &= "AND " & cbxStatus.Tag & " = " & cbxStatus.SelectedIndex
-        If cbxTipoContrato.SelectedIndex > 0 Then filtro &= "AND " & cbxTipoContrato.Tag & " = " & cbxTipoContrato.SelectedIndex - 1
+        If cbxStatus.SelectedIndex > 0 Then filtro &= " AND " & cbxStatus.Tag & " = " & cbxStatus.SelectedIndex
+        If cbxTipoContrato.SelectedIndex > 0 Then filtro &= " AND " & cbxTipoContrato.Tag & " = " & cbxTipoContrato.SelectedIndex - 1
 
         Return filtro
     End Function
@@ -164,13 +165,18 @@ Public Class frmRelatorioContrato
     '############################################################################
     Private Function CriarRelatorio() As ReportDocument
         Dim relatorio As New ReportDocument
-        relatorio.Load(CarregarRelatorio())
-        ' The logon uses the report server and database names, not the application connection.
-        relatorio.SetDatabaseLogon(ConexaoBd.User_DB, ConexaoBd.Senha_DB, Variaveis.Ds_ServerName_Relatorio, Variaveis.Ds_DatabaseName_Relatorio)
-        relatorio.SetParameterValue("dataInicial", txtDataInicial.Text)
-        relatorio.SetParameterValue("dataFinal", txtDataFinal.Text)
-        ' The three fragments are joined in order into the single "filtros" report parameter.
-        relatorio.SetParameterValue("filtros", UtilitariosRelatorio.RetornarFiltros(pnlFiltros) & RetornarFiltrosComboBox() & RetornarFiltroMonsanto(relatorio))
+        Try
+            relatorio.Load(CarregarRelatorio())
+            ' The logon uses the report server and database names, not the application connection.
+            relatorio.SetDatabaseLogon(ConexaoBd.User_DB, ConexaoBd.Senha_DB, Variaveis.Ds_ServerName_Relatorio, Variaveis.Ds_DatabaseName_Relatorio)
+            relatorio.SetParameterValue("dataInicial", txtDataInicial.Text)
+            relatorio.SetParameterValue("dataFinal", txtDataFinal.Text)
+            ' The three fragments are joined in order into the single "filtros" report parameter.
+            relatorio.SetParameterValue("filtros", UtilitariosRelatorio.RetornarFiltros(pnlFiltros) & RetornarFiltrosComboBox() & RetornarFiltroMonsanto(relatorio))
+        Catch
+            relatorio.Dispose()
+            Throw
+        End Try
 
         Return relatorio
     End Function
@@ -196,7 +202,7 @@ Public Class frmRelatorioContrato
                 Provider_Erro(frm_Principal.ErrorProvider, cmb_Resultado_Teste, "")
             End If
 
-            If cmb_Soja_Monsanto.SelectedIndex < 3 Then filtro &= String.Format("AND ({0}.NR_MONSANTO_SOJA = {1})", campoTabela, cmb_Soja_Monsanto.SelectedIndex)
+            If cmb_Soja_Monsanto.SelectedIndex < 3 Then filtro &= String.Format(" AND ({0}.NR_MONSANTO_SOJA = {1})", campoTabela, cmb_Soja_Monsanto.SelectedIndex)
             ' Index 3 is the blank item and adds nothing. Otherwise the index is the stored
             ' result: "Positivo" gives X_MONSANTO_RESULTADO_TESTE = 1.
             filtro &= If(cmb_Resultado_Teste.SelectedIndex < 3, String.Format(" AND ({0}.X_MONSANTO_RESULTADO_TESTE = {1})", campoTabela, cmb_Resultado_Teste.SelectedIndex), "")
@@ -297,7 +303,7 @@ Public Class frmRelatorioContrato
     Private Sub BuscarNomeSubGrupo(codigos As String)
         If codigos.Contains(";") Then
             lblSubGrupo.Text = "[MULTI SELEÇÃO]"
-            txtSubGrupo.Text = Variaveis.Codigos_Pesquisados
+            txtSubGrupo.Text = codigos
         Else
             FuncoesClientesInscricoesProdutor.BuscaNomePesquisaSecundaria(codigos, "TBL_MATERIAIS_SUBGRUPO", lblSubGrupo, txtSubGrupo, "DS_SUBGRUPO", "CD_SUBGRUPO", "", False)
         End If
@@ -311,7 +317,7 @@ Public Class frmRelatorioContrato
     Private Sub BuscarNomeEntidade(codigos As String)
         If codigos.Contains(";") Then
             lblProdutor.Text = "[MULTI SELEÇÃO]"
-            txtProdutor.Text = Variaveis.Codigos_Pesquisados
+            txtProdutor.Text = codigos
         Else
             FuncoesClientesInscricoesProdutor.BuscaNomePesquisaSecundaria(codigos, "TBL_ENTIDADES", lblProdutor, txtProdutor, "DS_ENTIDADE", "CD_ENTIDADE", "", False)
         End If
@@ -412,6 +418,10 @@ Public Class frmRelatorioContrato
     Private Sub txt_Outro_Recebedor_Validated(sender As Object, e As EventArgs) Handles txt_Outro_Recebedor.Validated
         ' MaxLength 9 keeps a digits-only value within Integer range (999999999 is below
         ' 2147483647).
-        If txt_Outro_Recebedor.Text <> "" Then lbl_Outro_Recebedor.Text = _repositorioEntidade.ObterEntidade(CInt(txt_Outro_Recebedor.Text)).Nome
+        Dim codigo As Integer
+        If Integer.TryParse(txt_Outro_Recebedor.Text, codigo) Then
+            Dim entidade = _repositorioEntidade.ObterEntidade(codigo)
+            lbl_Outro_Recebedor.Text = If(entidade Is Nothing, "", entidade.Nome)
+        End If
     End Sub
 End Class
