@@ -96,7 +96,7 @@ Partial Public Class frmTransportadorVeiculos
                     ' The stored CPF is masked by position, so "12345678901" becomes
                     ' "123.456.789-01". Mid is 1-based, and the last group takes two characters.
                     If IsNumeric(.Fields("NR_CPF").Value) = True Then txtCPF.Text = String.Format("{0}.{1}.{2}-{3}", Mid(.Fields("NR_CPF").Value, 1, 3), Mid(.Fields("NR_CPF").Value, 4, 3), Mid(.Fields("NR_CPF").Value, 7, 3), Mid(.Fields("NR_CPF").Value, 10, 2))
-                    If IsNumeric(.Fields("NR_RG").Value) = True Then txtRG.Text = .Fields("NR_RG").Value
+                    If IsDBNull(.Fields("NR_RG").Value) = False Then txtRG.Text = .Fields("NR_RG").Value
 
                     ' These two combos are set without a null check. Their item order must match
                     ' the stored numbers.
