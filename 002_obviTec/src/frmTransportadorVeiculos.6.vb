@@ -440,15 +440,18 @@ Partial Public Class frmTransportadorVeiculos
                     ' The default button is No, so pressing Enter in this message keeps the
                     ' duplicate out.
                     If MsgBox("Placa já Cadastrada Para Esse Transportador Para o Veículo: " & .Fields("CD_VEICULO").Value & vbCr & vbCr & "Confirma Cadastrar Placa Duplicada?", MsgBoxStyle.Question + vbYesNo + MsgBoxStyle.DefaultButton2, My.Application.Info.Title) = vbYes Then
+                        .Close()
                         Verifica_Veiculo_Duplicado = True
                         Exit Function
                     End If
 
+                    .Close()
                     Verifica_Veiculo_Duplicado = False
                     Exit Function
 
                 End If
 
+                .Close()
                 Verifica_Veiculo_Duplicado = True
             End With
 
