@@ -96,6 +96,9 @@ Public Class frmVisualizacaoWeb
             If CertificadoDigital IsNot Nothing Then
                 ' This check runs before any request can install the certificate.
                 _certificadoJaExistiaNaStore = UtilitarioCertificadoDigital.CertificadoExisteNoStore(CertificadoDigital.Thumbprint)
+                If Not _certificadoJaExistiaNaStore Then
+                    UtilitarioCertificadoDigital.InstalarCertificadoSeNecessario(CertificadoDigital)
+                End If
             Else
                 _certificadoJaExistiaNaStore = True
             End If
@@ -104,8 +107,10 @@ Public Class frmVisualizacaoWeb
             ' need it.
             Await WebView21.EnsureCoreWebView2Async()
 
-            Dim urlBase = New Uri(Url).GetLeftPart(UriPartial.Authority)
-            WebView21.CoreWebView2.AddWebResourceRequestedFilter($"{urlBase}/*", Microsoft.Web.WebView2.Core.CoreWebView2WebResourceContext.All)
+            If Not String.IsNullOrEmpty(Url) Then
+                Dim urlBase = New Uri(Url).GetLeftPart(UriPartial.Authority)
+                WebView21.CoreWebView2.AddWebResourceRequestedFilter($"{urlBase}/*", Microsoft.Web.WebView2.Core.CoreWebView2WebResourceContext.All)
+            End If
 
             AddHandler WebView21.CoreWebView2.WebResourceRequested, AddressOf WebView_WebResourceRequested
             AddHandler WebView21.CoreWebView2.NavigationCompleted, AddressOf WebView_NavigationCompleted
