@@ -255,6 +255,7 @@ Public Class frm_Aviacao_Aeronave
                     If IsNumeric(Me.lbl_Cod.Text) = False Then
                         .AddNew()
                         .Fields("CD_USUARIO").Value = Codigo_Usuario
+                        .Fields("DT_CADASTRO").Value = Busca_DataHora_Servidor(1)
                     End If
 
                     .Fields("CD_USUARIOAT").Value = Codigo_Usuario
@@ -285,7 +286,6 @@ Public Class frm_Aviacao_Aeronave
                     .Fields("HR_TOTAIS").Value = txt_Horas_Totais.Text
                     .Fields("HR_APOS_REVISAO").Value = txt_Horas_Apos_Revisao.Text
 
-                    .Fields("DT_CADASTRO").Value = Busca_DataHora_Servidor(1)
                     .Fields("DT_ATUALIZACAO").Value = Busca_DataHora_Servidor(4)
 
                     .Update()
