@@ -59,10 +59,12 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
         ComFocus(txt_Numero_Total_Horas, "Número Total de Horas.", 0)
 
         If IsNumeric(txt_Hora_Final_Horimetro.Text) Then
-            ' Both texts are converted to numbers implicitly, and only the final reading is
-            ' checked first. For example, 1250.5 - 1248.0 gives 2.5. This runs on every focus, so
+            ' Both texts are converted to numbers implicitly, once both readings are checked as
+            ' numeric. For example, 1250.5 - 1248.0 gives 2.5. This runs on every focus, so
             ' it overwrites any value typed into the field earlier.
-            txt_Numero_Total_Horas.Text = txt_Hora_Final_Horimetro.Text - txt_Hora_Inicial_Horimetro.Text
+            If IsNumeric(txt_Hora_Inicial_Horimetro.Text) Then
+                txt_Numero_Total_Horas.Text = txt_Hora_Final_Horimetro.Text - txt_Hora_Inicial_Horimetro.Text
+            End If
         End If
 
     End Sub
@@ -147,11 +149,12 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
 
         ComFocus(txt_Valor_Total, "Valor Total.", 0)
 
-        ' The text is compared numerically with 0, so the total is filled in only while it is zero
-        ' and a total typed by hand is kept. For example, 35 per hectare * 120 hectares - 200
+        ' The total is filled in only while it is empty or numerically zero, and only when the
+        ' other three fields are numeric, so a total typed by hand is kept. For example, 35 per hectare * 120 hectares - 200
         ' discount gives 4000. The amount subtracted is taken from txt_Desconto, not
         ' txt_Valor_Desconto.
-        If txt_Valor_Total.Text = 0 Then
+        If IsNumeric(txt_Valor_Unitario.Text) AndAlso IsNumeric(txt_Numero_Hectares.Text) AndAlso IsNumeric(txt_Desconto.Text) _
+            AndAlso (txt_Valor_Total.Text = "" OrElse (IsNumeric(txt_Valor_Total.Text) AndAlso txt_Valor_Total.Text = 0)) Then
             txt_Valor_Total.Text = (txt_Valor_Unitario.Text * txt_Numero_Hectares.Text) - txt_Desconto.Text
         End If
 
