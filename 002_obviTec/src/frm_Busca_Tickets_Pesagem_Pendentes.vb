@@ -73,6 +73,8 @@ Public Class frm_Busca_Tickets_Pesagem_Pendentes
             SqlString = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Procedures.Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros _
             (ex.Message + vbNewLine + _
             "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name _
