@@ -417,6 +417,7 @@ Partial Public Class frm_Cereais_Operacoes
 
                 If tb_Tipo_Doc.RecordCount = 0 Then
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_TipoDoc, "Nenhum Tipo de Documento com este Código")
+                    lbl_TipoDoc.Text = ""
 
                     e.Cancel = True
 
@@ -510,6 +511,7 @@ Partial Public Class frm_Cereais_Operacoes
                 sql = String.Empty
                 If tb_Serie_NF.RecordCount = 0 Then
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Serie_Padrao_NF, "Nenhum Registro com este Código.")
+                    lbl_Serie_Padrao_NF.Text = ""
 
                     e.Cancel = True
 
