@@ -114,7 +114,7 @@ Partial Public Class frm_Cereais_Operacoes
 
         Dim parametros As New ParametrosPesquisa
 
-        parametros.tituloFormulario = "Pesquisa Documento Saída"
+        parametros.tituloFormulario = If(operacaoCodigo = 1, "Pesquisa Documento Entrada", "Pesquisa Documento Saída")
 
         parametros.AdicionarColunaGrid("Código", "CD_TIPODOCUMENTO", False, 160, True, False, DataGridViewContentAlignment.NotSet)
         parametros.AdicionarColunaGrid("Nome", "DS_TIPODOCUMENTO", True, 160, True, True, DataGridViewContentAlignment.NotSet)
