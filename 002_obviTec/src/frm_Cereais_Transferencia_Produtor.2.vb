@@ -348,11 +348,11 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
 
     Private Function ValidarCampos() As Boolean
 
-        If CDbl(txt_Nr_Peso.Text) = 0 Then
+        If Not IsNumeric(txt_Nr_Peso.Text) OrElse CDbl(txt_Nr_Peso.Text) = 0 Then
             Call Provider_Erro(My.Forms.frm_Principal.ErrorProvider, txt_Nr_Peso, "Peso é Obrigatório.")
         End If
 
-        If CDbl(txtValorUnitario.Text) = 0 Then
+        If Not IsNumeric(txtValorUnitario.Text) OrElse CDbl(txtValorUnitario.Text) = 0 Then
             Call Provider_Erro(My.Forms.frm_Principal.ErrorProvider, txtValorUnitario, "Valor Unitário é Obrigatório.")
         End If
 
