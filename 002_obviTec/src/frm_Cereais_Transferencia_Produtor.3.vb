@@ -299,10 +299,11 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
                IsNumeric(txtRendimentoFinal.Text) = True AndAlso
                CDbl(txtRendimentoInicial.Text) > 0 AndAlso CDbl(txtRendimentoFinal.Text) > 0 Then
                 ed_RendimentoResultado.Text = txtRendimentoInicial.Text & " X " & txtRendimentoFinal.Text
+            Else
+                ed_RendimentoResultado.Text = ""
             End If
 
-            ' When both values are numeric but either is zero or below, nothing here changes, and
-            ' the earlier result text stays.
+            ' When either value is zero, below zero or not numeric, the result text is cleared.
             If txtRendimentoInicial.Text = "" OrElse txtRendimentoFinal.Text = "" Then
                 ed_RendimentoResultado.Text = ""
             End If
