@@ -411,7 +411,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
         Handles txt_Filial.Validating
         Try
 
-            If lbl_Filial.Text = Variaveis.txt_DescCampo Then Exit Sub
+            If txt_Filial.Text = Variaveis.txt_DescCampo Then Exit Sub
             If IsNumeric(txt_Filial.Text) Then
                 frm_Principal.st_Status.Text = "Aguarde... Pesquisando Empresa."
                 Application.DoEvents()
