@@ -214,7 +214,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
             ' A code of 0 from the search skips clearing the error indicator.
             If Variaveis.Codigo_Pesquisado = 0 Then Exit Sub
 
-            Call Provider_Erro(frm_Principal.ErrorProvider, txt_Operacao, "")
+            Call Provider_Erro(frm_Principal.ErrorProvider, txt_Produtor_Saida, "")
 
         Catch Ex As Exception
 
@@ -417,8 +417,6 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
             If txt_Nr_Peso.Text = "" Then
 
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Nr_Peso, "Peso é Obrigatório.")
-
-                lbl_Produto.Text = ""
 
                 Exit Sub
 
