@@ -31,8 +31,8 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
     ''' </summary>
     Private Function ObterOutrasNotas(codigoEntidade As Integer, codigoTipoDocumento As Integer) As OutrasNotas
         ' The production unit comes from the incoming box when the document type counts as
-        ' incoming, and from the outgoing box otherwise. The header value is the material's
-        ' ValorVenda, while the typed unit price goes only to the item. _operacao and _material
+        ' incoming, and from the outgoing box otherwise. The header value is the typed unit
+        ' price times the typed weight, matching the item total. _operacao and _material
         ' must already be loaded before this runs.
         Dim outras As New OutrasNotas With {
             .CodigoTipoDocumento = codigoTipoDocumento,
@@ -58,7 +58,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
             .CodigoTabelaContabil = BuscarCodigoTabelaContabilTipoDocumentoProduto(codigoTipoDocumento, txt_Produto.Text),
             .ValorRoyaltie = 0,
             .ValorSenar = 0,
-            .Valor = _material.ValorVenda,
+            .Valor = CType(txtValorUnitario.Text * txt_Nr_Peso.Text, Decimal),
             .Observacao = $"Transferência entre Produtores n. {lbl_Cod.Text} de {DateTime.Now:dd/MM/yyyy}",
             .CodigoUnidadeProdutiva =
                 If(VerificarTipoDocumento(codigoTipoDocumento),
@@ -107,7 +107,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
 
         ' Each note gets a single item, always numbered 1. ValorTotal multiplies the raw text of
         ' price and weight; for example, 2.50 × 1000 gives 2500. ValorSenar applies the Senar rate
-        ' to ValorVenda, so 100 at 0.2% gives 0.2, and a rate of zero or less gives 0.
+        ' to ValorTotal, so 100 at 0.2% gives 0.2, and a rate of zero or less gives 0.
         Dim outras As New OutrasNotasItem With {
                 .CodigoLancamento = codigoNota,
                 .CodigoItem = 1,
@@ -129,7 +129,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
                 .DataAtualizacao = DateTime.Now,
                 .CodigoLote = Nothing,
                 .AliquotaSenar = _entidades.Senar,
-                .ValorSenar = If(_entidades.Senar > 0, (_material.ValorVenda * _entidades.Senar / 100), 0)
+                .ValorSenar = If(_entidades.Senar > 0, (CType(txtValorUnitario.Text * txt_Nr_Peso.Text, Decimal) * _entidades.Senar / 100), 0)
         }
 
         Return outras
