@@ -104,9 +104,13 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
     Private Sub txt_Cod_Outro_Recebedor_Validating(sender As Object, e As CancelEventArgs) Handles txt_Cod_Outro_Recebedor.Validating
         ' Empty or non-numeric text skips the lookup and leaves the label showing the previous
         ' name.
-        If IsNumeric(txt_Cod_Outro_Recebedor.Text) Then
-            lblOutroRecebedor.Text = _repositorioEntidade.ObterEntidade(CInt(txt_Cod_Outro_Recebedor.Text)).Nome
-        End If
+        Try
+            If IsNumeric(txt_Cod_Outro_Recebedor.Text) Then
+                lblOutroRecebedor.Text = _repositorioEntidade.ObterEntidade(CInt(txt_Cod_Outro_Recebedor.Text)).Nome
+            End If
+        Catch ex As Exception
+            Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod().Name, "")
+        End Try
     End Sub
 
 #End Region
