@@ -309,8 +309,8 @@ Public Class frm_Cereais_Variacao_Precos
                                    "(CD_FILIAL = " & txt_Filial.Text & ") AND " & _
                                    "(CD_MATERIAL = " & txt_Produto.Text & ") AND " & _
                                    "(CD_OPERACAO = " & txt_Operacao.Text & ") AND " & _
-                                   "(DT_INICIO <= CONVERT(DATETIME, '" & Format(CDate(txt_DtInicial.Text), "yyyy-MM-dd") & "', 102) AND " & _
-                                   "DT_FIM >= CONVERT(DATETIME, '" & Format(CDate(txt_DtFinal.Text), "yyyy-MM-dd") & "', 102)) ORDER BY DT_FIM DESC"
+                                   "(DT_INICIO <= CONVERT(DATETIME, '" & Format(CDate(txt_DtFinal.Text), "yyyy-MM-dd") & "', 102) AND " & _
+                                   "DT_FIM >= CONVERT(DATETIME, '" & Format(CDate(txt_DtInicial.Text), "yyyy-MM-dd") & "', 102)) ORDER BY DT_FIM DESC"
                     .Open(Consulta_Sql, System.Reflection.Missing.Value, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                     Consulta_Sql = String.Empty
                     If .RecordCount > 0 Then
@@ -318,6 +318,7 @@ Public Class frm_Cereais_Variacao_Precos
                                "INTERVALO DE VARIAÇÃO DE PREÇO JÁ CADASTRADO PARA ESTE PRODUTO." & vbNewLine & vbNewLine & _
                                "NÃO É PERMITIDO CADASTRAR NOVA VARIAÇÃO COM O MESMO PERÍODO!", vbExclamation, My.Application.Info.Title)
                         Call txt_DtInicial.Focus()
+                        .Close()
                         Exit Sub
                     End If
                     .Close()
@@ -575,6 +576,8 @@ Public Class frm_Cereais_Variacao_Precos
                             Else
                                 MsgBox("Já existe Variação de Preço Cadastrado para este produto!", vbInformation, My.Application.Info.Title)
                                 Codigo_Pesquisado = 0
+                                .Close()
+                                AdoRs_Consulta.Close()
                                 Exit Sub
                             End If
                         End With
@@ -583,10 +586,13 @@ Public Class frm_Cereais_Variacao_Precos
                 Else
                     MsgBox("Nenhum Cadastro de Variação de Preço Encontrado com o Código do Material Informado.", vbExclamation + vbOKOnly, My.Application.Info.Title)
                     Codigo_Pesquisado = 0
+                    .Close()
                     Exit Sub
                 End If
 
             End With
+            If AdoRs_Carga.State = 1 Then AdoRs_Carga.Close()
+            If AdoRs_Consulta.State = 1 Then AdoRs_Consulta.Close()
 
             Dim cancel As New System.ComponentModel.CancelEventArgs
             Codigo_Pesquisado = 0
