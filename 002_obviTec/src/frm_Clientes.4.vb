@@ -121,7 +121,7 @@ Partial Public Class frm_Clientes
                     End If
                     .Fields("NR_CAIXAPOSTAL").Value = txt_CxPostal.Text
                     .Fields("DS_LETRA").Value = txt_Letra.Text
-                    If IsDBNull(txt_Complemento.Text) = False Then
+                    If Trim(txt_Complemento.Text) <> "" Then
                         .Fields("DS_COMPLEMENTO").Value = txt_Complemento.Text
                     Else
                         .Fields("DS_COMPLEMENTO").Value = DBNull.Value
@@ -181,7 +181,7 @@ Partial Public Class frm_Clientes
                     Else
                         .Fields("NR_NUMERO_COBRANCA").Value = DBNull.Value
                     End If
-                    If IsDBNull(txt_Complemento_Cobranca.Text) = False Then
+                    If Trim(txt_Complemento_Cobranca.Text) <> "" Then
                         .Fields("DS_COMPLEMENTO_COBRANCA").Value = txt_Complemento_Cobranca.Text
                     Else
                         .Fields("DS_COMPLEMENTO_COBRANCA").Value = DBNull.Value
@@ -191,27 +191,27 @@ Partial Public Class frm_Clientes
                     Else
                         .Fields("CD_CIDADE_COBRANCA").Value = DBNull.Value
                     End If
-                    If IsDBNull(txt_Endereco_Cobranca.Text) = False Then
+                    If Trim(txt_Endereco_Cobranca.Text) <> "" Then
                         .Fields("DS_ENDERECO_COBRANCA").Value = txt_Endereco_Cobranca.Text
                     Else
                         .Fields("DS_ENDERECO_COBRANCA").Value = DBNull.Value
                     End If
-                    If IsDBNull(txt_CxPostal_Cobranca.Text) = False Then
+                    If Trim(txt_CxPostal_Cobranca.Text) <> "" Then
                         .Fields("NR_CAIXAPOSTAL_COBRANCA").Value = txt_CxPostal_Cobranca.Text
                     Else
                         .Fields("NR_CAIXAPOSTAL_COBRANCA").Value = DBNull.Value
                     End If
-                    If IsDBNull(txt_Bairro_Cobranca.Text) = False Then
+                    If Trim(txt_Bairro_Cobranca.Text) <> "" Then
                         .Fields("DS_BAIRRO_COBRANCA").Value = txt_Bairro_Cobranca.Text
                     Else
                         .Fields("DS_BAIRRO_COBRANCA").Value = DBNull.Value
                     End If
-                    If IsDBNull(txt_CEP_Cobranca.Text) = False Then
+                    If Trim(txt_CEP_Cobranca.Text) <> "" Then
                         .Fields("NR_CEP_COBRANCA").Value = txt_CEP_Cobranca.Text
                     Else
                         .Fields("NR_CEP_COBRANCA").Value = DBNull.Value
                     End If
-                    If IsDBNull(txt_Letra_Cobranca.Text) = False Then
+                    If Trim(txt_Letra_Cobranca.Text) <> "" Then
                         .Fields("DS_LETRA_COBRANCA").Value = txt_Letra_Cobranca.Text
                     Else
                         .Fields("DS_LETRA_COBRANCA").Value = DBNull.Value
