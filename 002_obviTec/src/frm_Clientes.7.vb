@@ -571,8 +571,10 @@ Partial Public Class frm_Clientes
                         ' as SendKeys expects. It is queued and is handled only after this handler
                         ' returns.
                         Call SendKeys.Send("{" & Busca_Descricao_Tecla(Cd_Editar) & "}")
+                        .Close()
                         Return True
                     Else
+                        .Close()
                         Return False
                     End If
                 End If
