@@ -311,7 +311,7 @@ Partial Public Class frm_Contratos
         txtFrete.Text = dadosContratoCereal.CodigoFrete
 
         If dadosContratoCereal.CodigoFormaPagamento IsNot Nothing Then txt_FrPagto.Text = dadosContratoCereal.CodigoFormaPagamento
-        If dadosContratoCereal.CodigoFormaPagamento IsNot Nothing Then txt_Carteira.Text = dadosContratoCereal.CodigoCarteira
+        If dadosContratoCereal.CodigoCarteira IsNot Nothing Then txt_Carteira.Text = dadosContratoCereal.CodigoCarteira
         If dadosContratoCereal.CodigoUnidadeProdutiva IsNot Nothing Then txtUnidadeProdutiva.Text = dadosContratoCereal.CodigoUnidadeProdutiva
         If dadosContratoCereal.CodigoSafra IsNot Nothing Then txtSafra.Text = dadosContratoCereal.CodigoSafra
 
