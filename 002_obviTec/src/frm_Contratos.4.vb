@@ -478,6 +478,7 @@ Partial Public Class frm_Contratos
                     Ssql = "SELECT CD_ENTIDADE, DS_ENTIDADE, AL_FUNRURAL, AL_SENAR FROM DBO.TBL_ENTIDADES WHERE X_ATIVO = 1 And CD_ENTIDADE = " & CLng(txt_Entidade.Text)
                     TbEntidade.Open(Ssql, , 2, 1)
                     Ssql = String.Empty
+                    Try
                     If TbEntidade.RecordCount = 0 Then
                         Provider_Erro(frm_Principal.ErrorProvider, txt_Entidade, "Nenhuma Entidade com este Código.")
                         txtAlFunrural.Text = "0,00"
@@ -494,8 +495,10 @@ Partial Public Class frm_Contratos
                         ' previous entity is never kept.
                         txtUnidadeProdutiva.Text = ""
                     End If
+                    Finally
                     TbEntidade.Close()
                     TbEntidade = Nothing
+                    End Try
                 Else
                     lbl_Entidade.Text = ""
                     Provider_Erro(frm_Principal.ErrorProvider, txt_Entidade, "Código da Entidade é Obrigatório.")
