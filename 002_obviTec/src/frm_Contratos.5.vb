@@ -210,7 +210,7 @@ Partial Public Class frm_Contratos
 
     Private Sub txt_FrPagto_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txt_FrPagto.Validating
         Dim Select_Sql As String
-        Dim Rst_Local As ADODB.Recordset
+        Dim Rst_Local As ADODB.Recordset = Nothing
         Try
             If txt_FrPagto.Text = txt_DescCampo Then
                 Exit Sub
@@ -235,7 +235,7 @@ Partial Public Class frm_Contratos
 
                 ' The detail button is enabled only for payment methods whose CD_TIPO_PAGAMENTO is
                 ' not 0.
-                If Rst_Local.Fields("CD_TIPO_PAGAMENTO").Value = 0 Then
+                If Rst_Local.RecordCount = 0 OrElse Rst_Local.Fields("CD_TIPO_PAGAMENTO").Value = 0 Then
                     btnDetalhamento.Enabled = False
                 Else
                     btnDetalhamento.Enabled = True
@@ -251,6 +251,10 @@ Partial Public Class frm_Contratos
             End If
         Catch ex As Exception
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
+        Finally
+            If Rst_Local IsNot Nothing AndAlso Rst_Local.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                Rst_Local.Close()
+            End If
         End Try
     End Sub
 
