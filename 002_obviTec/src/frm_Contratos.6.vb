@@ -46,7 +46,7 @@ Partial Public Class frm_Contratos
     ''' and -1 otherwise.
     ''' </summary>
     Private Function ValidarCamposAliquota() As Integer
-        If Not IsNumeric(txtTotalRCV.Text) OrElse Not IsNumeric(txtTotalRCV.Text) OrElse Not IsNumeric(txtAlRoyalties.Text) OrElse Not IsNumeric(txtValorFunrural.Text) OrElse Not IsNumeric(txtAlFunrural.Text) Then
+        If Not IsNumeric(txtTotalRCV.Text) OrElse Not IsNumeric(txtAlSenar.Text) OrElse Not IsNumeric(txtAlRoyalties.Text) OrElse Not IsNumeric(txtValorFunrural.Text) OrElse Not IsNumeric(txtAlFunrural.Text) Then
             Return False
         End If
         Return True
@@ -180,10 +180,10 @@ Partial Public Class frm_Contratos
     Private Function ValidarStatus() As Boolean
         Dim status As String = Me.ed_Status.Text
         Select Case status
-            Case CInt(Enumeradores.StatusContratoRcv.Cancelado)
+            Case CStr(CInt(Enumeradores.StatusContratoRcv.Cancelado))
                 MsgBox("Contrato atual esta cancelado!", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                 Return False
-            Case CInt(Enumeradores.StatusContratoRcv.Finalizado)
+            Case CStr(CInt(Enumeradores.StatusContratoRcv.Finalizado))
                 MsgBox("Contrato já Finalizado! Impossível Atualizar Situação.", MsgBoxStyle.Exclamation, My.Application.Info.Title)
                 Return False
         End Select
@@ -319,8 +319,8 @@ Partial Public Class frm_Contratos
         Try
             Dim repositorioFatura As New Mivorio.Empresarial.Repositorio.Faturamentos.FaturamentoRepositorio
             Dim parcelas As New FrmContratoRcvParcelas(_contratoRcv, repositorioFatura.ObterFormaPagamento(CInt(Me.txt_FrPagto.Text)))
-            parcelas.ShowDialog()
             parcelas.WindowState = FormWindowState.Maximized
+            parcelas.ShowDialog()
             parcelas.Dispose()
         Catch ex As Exception
             Trata_Erros(ex.Message & vbNewLine & _
