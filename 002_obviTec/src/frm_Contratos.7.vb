@@ -36,7 +36,7 @@ Partial Public Class frm_Contratos
         parametrosPesquisa.tituloFormulario = "Pesquisa de Safra"
         parametrosPesquisa.AdicionarColunaGrid("Código", "CD_SAFRA", False, 160, True, False, DataGridViewContentAlignment.NotSet)
         parametrosPesquisa.AdicionarColunaGrid("Descrição", "DS_SAFRA", True, 450, True, True, DataGridViewContentAlignment.NotSet)
-        parametrosPesquisa.tabelaPesquisa = "TBL_CEREAIS_OPERACOES"
+        parametrosPesquisa.tabelaPesquisa = "TBL_CEREAIS_SAFRAS"
         parametrosPesquisa.sqlPesquisa = $"SELECT CD_SAFRA, DS_SAFRA FROM TBL_CEREAIS_SAFRAS "
 
         ' Reset before the dialog so an earlier search's code is not reused if the user closes
@@ -292,6 +292,7 @@ Partial Public Class frm_Contratos
                 SQL = "SELECT DS_LAVOURA FROM DBO.TBL_CEREAIS_LAVOURAS WHERE CD_LAVOURA = " & CLng(txtLavoura.Text)
                 tabelaTmp.Open(SQL, Missing.Value, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
                 SQL = String.Empty
+                Try
                 ' No matching row clears the description, so a stale name is not left beside an
                 ' unknown code.
                 If tabelaTmp.RecordCount = 0 Then
@@ -304,9 +305,10 @@ Partial Public Class frm_Contratos
                     lblLavoura.Text = CStr(tabelaTmp.Fields("DS_LAVOURA").Value)
                     Provider_Erro(frm_Principal.ErrorProvider, txtLavoura, "")
                 End If
-                ' Closed in both branches. An exception before this line leaves the recordset open
-                ' until it is collected.
+                Finally
+                ' Closed in both branches, and also when an exception is raised after the open.
                 tabelaTmp.Close()
+                End Try
 
                 tabelaTmp = Nothing
 
