@@ -199,6 +199,7 @@ Public Class frm_Email
 
             End If
 
+            If rsx.State = 1 Then rsx.Close()
             rsx = Nothing
             rsSmtp = Nothing
             rsContato = Nothing
@@ -469,8 +470,8 @@ Public Class frm_Email
                                 .Fields("DS_NOME_ARQUIVO").Value = "Boleto.pdf"
                             ElseIf lst_Anexos.Items.Item(i).ToString().IndexOf("Relatorio.pdf") >= 0 Then
                                 .Fields("DS_NOME_ARQUIVO").Value = "Relatorio.pdf"
-                            ElseIf lst_Anexos.Items.Item(i).ToString().IndexOf("Relatorio.pdf") >= 0 Then
-                                .Fields("DS_NOME_ARQUIVO").Value = "Relatorio.pdf"
+                            ElseIf lst_Anexos.Items.Item(i).ToString().IndexOf("Relatorio_Extra.pdf") >= 0 Then
+                                .Fields("DS_NOME_ARQUIVO").Value = "Relatorio_Extra.pdf"
                             ElseIf lst_Anexos.Items.Item(i).ToString().IndexOf("-nfe_sign.xml") >= 0 Then
                                 .Fields("DS_NOME_ARQUIVO").Value = "NFE-nfe_sign.xml"
                             ElseIf lst_Anexos.Items.Item(i).ToString().IndexOf("-procNFe.xml") >= 0 Then
@@ -490,6 +491,7 @@ Public Class frm_Email
                 Next
             End If
 
+            If rsx.State = 1 Then rsx.Close()
             rsx = Nothing
 
             Loading_Fim()
