@@ -347,7 +347,7 @@ Public Module Funcoes
             Dim Tipo_Local As String = CStr(Rst.Fields("DATA_TYPE").Value)
             Select Case LCase(Tipo_Local)
                 Case "char", "varchar", "nchar", "nvarchar", "binary", "varbinary", "character varying", "character"
-                    Tipo_Local &= "(" & Rst.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
+                    Tipo_Local &= "(" & IIf(Rst.Fields("CHARACTER_MAXIMUM_LENGTH").Value.ToString() = "-1", "max", Rst.Fields("CHARACTER_MAXIMUM_LENGTH").Value) & ")"
                 Case "decimal", "numeric"
                     Tipo_Local &= "(" & Rst.Fields("NUMERIC_PRECISION").Value & ", " & Rst.Fields("NUMERIC_SCALE").Value & ")"
             End Select

@@ -94,12 +94,13 @@ Partial Public Class frm_Erros
 
                         Select Case Prc_Rst.Fields("DATA_TYPE").Value
 
-                            Case Is = "varchar", "char"
+                            Case Is = "varchar", "char", "nvarchar", "nchar", "varbinary", "binary"
 
-                                ' Example: varchar with length 50 gives "varchar(50)".
+                                ' Example: varchar with length 50 gives "varchar(50)"; a length of
+                                ' -1 gives "varchar(max)".
                                 Associado_Tipo_Dado =
                                     Prc_Rst.Fields("DATA_TYPE").Value & "(" &
-                                    Prc_Rst.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
+                                    IIf(CLng(Prc_Rst.Fields("CHARACTER_MAXIMUM_LENGTH").Value) = -1, "max", Prc_Rst.Fields("CHARACTER_MAXIMUM_LENGTH").Value) & ")"
 
                             Case Is = "decimal", "numeric"
 
@@ -171,7 +172,7 @@ Partial Public Class frm_Erros
                                     Prc_String = Prc_String & "ALTER TABLE [dbo].[" & Vetor_Tabela(Prc_Ctr_2_9) & "]" & vbCrLf
                                     ' ALTER COLUMN cannot carry a DEFAULT clause, so the default
                                     ' is added as a separate named constraint below.
-                                    Prc_String = Prc_String & "ALTER COLUMN [" & Prc_Rst.Fields("COLUMN_NAME").Value & "] " & Associado_Tipo_Dado & " " &
+                                    Prc_String = Prc_String & "ALTER COLUMN [" & Prc_Rst.Fields("COLUMN_NAME").Value & "] " & Replace(Associado_Tipo_Dado, " IDENTITY(1,1) ", "") & " " &
                                                Prc_Rst.Fields("IS_NULLABLE").Value & vbCrLf
 
                                     If Trim(Associado_Constraint) <> "" Then
@@ -250,13 +251,15 @@ Partial Public Class frm_Erros
                               "INFORMATION_SCHEMA.TABLE_CONSTRAINTS.TABLE_NAME, " &
                               "INFORMATION_SCHEMA.TABLE_CONSTRAINTS.CONSTRAINT_NAME, " &
                               "INFORMATION_SCHEMA.TABLE_CONSTRAINTS.CONSTRAINT_TYPE, " &
-                              "INFORMATION_SCHEMA.KEY_COLUMN_USAGE.COLUMN_NAME " &
+                              "INFORMATION_SCHEMA.KEY_COLUMN_USAGE.COLUMN_NAME, " &
+                              "INFORMATION_SCHEMA.KEY_COLUMN_USAGE.ORDINAL_POSITION " &
                               "FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS " &
                               "INNER JOIN INFORMATION_SCHEMA.KEY_COLUMN_USAGE " &
                               "ON INFORMATION_SCHEMA.TABLE_CONSTRAINTS.CONSTRAINT_NAME = INFORMATION_SCHEMA.KEY_COLUMN_USAGE.CONSTRAINT_NAME " &
                               "WHERE INFORMATION_SCHEMA.TABLE_CONSTRAINTS.TABLE_NAME = '" &
                              Vetor_Tabela(Prc_Ctr_2_9) & "' AND " &
-                             "INFORMATION_SCHEMA.TABLE_CONSTRAINTS.CONSTRAINT_TYPE = 'PRIMARY KEY'"
+                             "INFORMATION_SCHEMA.TABLE_CONSTRAINTS.CONSTRAINT_TYPE = 'PRIMARY KEY' " &
+                             "ORDER BY INFORMATION_SCHEMA.KEY_COLUMN_USAGE.ORDINAL_POSITION"
                 Prc_Rst.Open(Prc_Str,, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                 Prc_Str = String.Empty
 
@@ -325,7 +328,8 @@ Partial Public Class frm_Erros
                                   "AND TBL_PAI.CONSTRAINT_SCHEMA = CHAVE.UNIQUE_CONSTRAINT_SCHEMA " &
                                   "AND TBL_PAI.CONSTRAINT_NAME = CHAVE.UNIQUE_CONSTRAINT_NAME " &
                                   "AND TBL_PAI.ORDINAL_POSITION = TBL_FILHO.ORDINAL_POSITION " &
-                              "WHERE TBL_FILHO.TABLE_NAME = '" & Vetor_Tabela(Prc_Ctr_2_9) & "'"
+                              "WHERE TBL_FILHO.TABLE_NAME = '" & Vetor_Tabela(Prc_Ctr_2_9) & "' " &
+                              "ORDER BY TBL_FILHO.CONSTRAINT_NAME, TBL_FILHO.ORDINAL_POSITION"
 
                 Prc_Rst.Open(Prc_Str,, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                 Prc_Str = String.Empty
@@ -345,15 +349,23 @@ Partial Public Class frm_Erros
                             ' WITH CHECK validates existing rows; if any row has no parent, the
                             ' statement fails and the error is ignored.
                             Prc_String = Prc_String & "ALTER TABLE [dbo].[" & Vetor_Tabela(Prc_Ctr_2_9) & "] WITH CHECK " & vbCrLf
-                            Prc_String = Prc_String & "ADD CONSTRAINT [" & Prc_Rst.Fields("FK_NOME").Value & "] FOREIGN KEY " &
-                                         "([" & Prc_Rst.Fields("TBL_FILHO_COLUNA").Value & "]) REFERENCES [dbo].[" &
-                                         Prc_Rst.Fields("TBL_PAI").Value & "] ([" & Prc_Rst.Fields("TBL_PAI_COLUNA").Value & "]) " &
+                            Dim FK_Nome As String = Prc_Rst.Fields("FK_NOME").Value
+                            Dim FK_Pai As String = Prc_Rst.Fields("TBL_PAI").Value
+                            Dim FK_Colunas_Filho As String = ""
+                            Dim FK_Colunas_Pai As String = ""
+                            Do While Not Prc_Rst.EOF
+                                If Prc_Rst.Fields("FK_NOME").Value <> FK_Nome Then Exit Do
+                                FK_Colunas_Filho = FK_Colunas_Filho & IIf(FK_Colunas_Filho = "", "", ",") & "[" & Prc_Rst.Fields("TBL_FILHO_COLUNA").Value & "]"
+                                FK_Colunas_Pai = FK_Colunas_Pai & IIf(FK_Colunas_Pai = "", "", ",") & "[" & Prc_Rst.Fields("TBL_PAI_COLUNA").Value & "]"
+                                Prc_Rst.MoveNext()
+                            Loop
+                            Prc_String = Prc_String & "ADD CONSTRAINT [" & FK_Nome & "] FOREIGN KEY " &
+                                         "(" & FK_Colunas_Filho & ") REFERENCES [dbo].[" &
+                                         FK_Pai & "] (" & FK_Colunas_Pai & ") " &
                                          "ON UPDATE NO ACTION ON DELETE NO ACTION" & vbCrLf
                             Try
                                 CnBanco.Execute(Prc_String)
-                                Prc_Rst.MoveNext()
                             Catch iErro As Exception
-                                Prc_Rst.MoveNext()
                             End Try
 
                         Else
@@ -391,26 +403,23 @@ Partial Public Class frm_Erros
 
                     Dim CT_CS As Long = 0
                     If Prc_Rst.RecordCount > 0 Then
-                        ' The count is taken once, from the first trigger's name, and decides
-                        ' between ALTER and CREATE for every trigger of this table.
-                        CT_CS = Busca_Count("SYS.TRIGGERS",
-                            "NAME = '" & Prc_Rst.Fields("NOME_TRIGGER").Value & "'")
-
                         Do While Not Prc_Rst.EOF
+                            ' The count is taken from each trigger's name and decides between
+                            ' ALTER and CREATE for that trigger.
+                            CT_CS = Busca_Count("SYS.TRIGGERS",
+                                "NAME = '" & Prc_Rst.Fields("NOME_TRIGGER").Value & "'")
 
                             If CT_CS > 0 Then
                                 st_Status.Text = "Aguarde... Atualizando Gatilho."
                                 Application.DoEvents()
-                                ' Mid from position 7 drops the first six characters, which must
-                                ' be the word CREATE, and puts ALTER or CREATE in their place.
+                                ' Leading blanks and comments are skipped, then the six characters
+                                ' of the word CREATE are replaced by ALTER or CREATE.
                                 ' Example: "CREATE TRIGGER t ..." becomes "ALTER  TRIGGER t ...".
-                                ' A definition starting with a comment or blank line would be cut
-                                ' in the wrong place.
-                                CnBanco.Execute("ALTER " & Microsoft.VisualBasic.Mid(Prc_Rst.Fields("DEFINITION").Value, 7, Microsoft.VisualBasic.Len(Prc_Rst.Fields("DEFINITION").Value)))
+                                CnBanco.Execute(Troca_Comando_Definicao(CStr(Prc_Rst.Fields("DEFINITION").Value), "ALTER"))
                             Else
                                 st_Status.Text = "Aguarde... Criando Gatilho."
                                 Application.DoEvents()
-                                CnBanco.Execute("CREATE " & Microsoft.VisualBasic.Mid(Prc_Rst.Fields("DEFINITION").Value, 7, Microsoft.VisualBasic.Len(Prc_Rst.Fields("DEFINITION").Value)))
+                                CnBanco.Execute(Troca_Comando_Definicao(CStr(Prc_Rst.Fields("DEFINITION").Value), "CREATE"))
                             End If
 
                             Prc_Rst.MoveNext()
@@ -502,13 +511,13 @@ Partial Public Class frm_Erros
                         If CT_ES > 0 Then
                             st_Status.Text = "Aguarde... Atualizando Tabela - Views."
                             Application.DoEvents()
-                            ' As with triggers, the first six characters of the definition must be
-                            ' CREATE.
-                            CnBanco.Execute("ALTER " & Microsoft.VisualBasic.Mid(Prc_Rst.Fields("DEFINITION").Value, 7, Microsoft.VisualBasic.Len(Prc_Rst.Fields("DEFINITION").Value)))
+                            ' As with triggers, the word CREATE after leading blanks and comments
+                            ' is replaced.
+                            CnBanco.Execute(Troca_Comando_Definicao(CStr(Prc_Rst.Fields("DEFINITION").Value), "ALTER"))
                         Else
                             st_Status.Text = "Aguarde... Criando Tabela - Views."
                             Application.DoEvents()
-                            CnBanco.Execute("CREATE " & Microsoft.VisualBasic.Mid(Prc_Rst.Fields("DEFINITION").Value, 7, Microsoft.VisualBasic.Len(Prc_Rst.Fields("DEFINITION").Value)))
+                            CnBanco.Execute(Troca_Comando_Definicao(CStr(Prc_Rst.Fields("DEFINITION").Value), "CREATE"))
                         End If
 
                     End If
@@ -525,11 +534,31 @@ Partial Public Class frm_Erros
             st_Status.Text = "Pronto."
 
         Catch ex As Exception
+            btn_OK.Enabled = True
+            Me.Cursor = Cursors.Default
             ' The method name is added to the message so the source of the error can be traced.
             Call Trata_Erros(ex.Message & vbCrLf &
                              "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
 
         End Try
     End Sub
+
+    Private Function Troca_Comando_Definicao(ByVal Definicao As String, ByVal Comando As String) As String
+        Dim Pos As Integer = 0
+        Do While Pos < Definicao.Length
+            If Char.IsWhiteSpace(Definicao(Pos)) Then
+                Pos += 1
+            ElseIf String.CompareOrdinal(Definicao, Pos, "--", 0, 2) = 0 Then
+                Dim Fim As Integer = Definicao.IndexOf(ControlChars.Lf, Pos)
+                Pos = If(Fim < 0, Definicao.Length, Fim + 1)
+            ElseIf String.CompareOrdinal(Definicao, Pos, "/*", 0, 2) = 0 Then
+                Dim Fim As Integer = Definicao.IndexOf("*/", Pos + 2, StringComparison.Ordinal)
+                Pos = If(Fim < 0, Definicao.Length, Fim + 2)
+            Else
+                Exit Do
+            End If
+        Loop
+        Return Comando & " " & Definicao.Substring(Math.Min(Pos + 6, Definicao.Length))
+    End Function
 
 End Class
