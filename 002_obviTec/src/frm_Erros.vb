@@ -195,11 +195,12 @@ Partial Public Class frm_Erros
     ''' </summary>
     Public Function ConvertBMP(ByVal BMPFullPath As String, ByVal imgFormat As System.Drawing.Imaging.ImageFormat) As Boolean
         Try
-            Dim BmpImage As Bitmap = New Bitmap(BMPFullPath)
-            Dim DestinationPath As String = System.IO.Path.GetDirectoryName(BMPFullPath)
-            DestinationPath += System.IO.Path.GetFileNameWithoutExtension(BMPFullPath)
-            DestinationPath = DestinationPath & "." & imgFormat.ToString
-            BmpImage.Save(DestinationPath, imgFormat)
+            Using BmpImage As Bitmap = New Bitmap(BMPFullPath)
+                Dim DestinationPath As String = System.IO.Path.GetDirectoryName(BMPFullPath)
+                DestinationPath = System.IO.Path.Combine(DestinationPath, System.IO.Path.GetFileNameWithoutExtension(BMPFullPath))
+                DestinationPath = DestinationPath & "." & imgFormat.ToString
+                BmpImage.Save(DestinationPath, imgFormat)
+            End Using
             Return True
         Catch ex As Exception
             Return False
@@ -219,31 +220,30 @@ Partial Public Class frm_Erros
             Threading.Thread.Sleep(500)
 
             ' Only the primary screen is captured; other monitors are left out of the image.
-            Dim myImage As New Bitmap(Screen.PrimaryScreen.Bounds.Width,
-                                Screen.PrimaryScreen.Bounds.Height,
-                                Imaging.PixelFormat.Format32bppArgb)
+            Using myImage As New Bitmap(Screen.PrimaryScreen.Bounds.Width,
+                                    Screen.PrimaryScreen.Bounds.Height,
+                                    Imaging.PixelFormat.Format32bppArgb)
 
-            Dim myGraphic As Graphics = Graphics.FromImage(myImage)
-            myGraphic.CopyFromScreen(Screen.PrimaryScreen.Bounds.X,
-                                     Screen.PrimaryScreen.Bounds.Y,
-                                     0,
-                                     0,
-                                     Screen.PrimaryScreen.Bounds.Size,
-                                     CopyPixelOperation.SourceCopy)
+                Using myGraphic As Graphics = Graphics.FromImage(myImage)
+                    myGraphic.CopyFromScreen(Screen.PrimaryScreen.Bounds.X,
+                                             Screen.PrimaryScreen.Bounds.Y,
+                                             0,
+                                             0,
+                                             Screen.PrimaryScreen.Bounds.Size,
+                                             CopyPixelOperation.SourceCopy)
 
-            myImage.Save(My.Application.Info.DirectoryPath + "\Print_Erro.jpeg", ImageFormat.Gif)
+                    myImage.Save(My.Application.Info.DirectoryPath + "\Print_Erro.jpeg", ImageFormat.Gif)
 
-            ResizeBitmap(myImage, 800, 600)
+                    ResizeBitmap(myImage, 800, 600)
 
-            Threading.Thread.Sleep(500)
+                    Threading.Thread.Sleep(500)
 
-            ' The report is sent only after the capture file has been written.
-            Procedures.Enviar_Relatorio_Erro(txt_Erro.Text, Variaveis.frm_Nome)
+                    ' The report is sent only after the capture file has been written.
+                    Procedures.Enviar_Relatorio_Erro(txt_Erro.Text, Variaveis.frm_Nome)
 
-            Me.Cursor = Cursors.Default
-
-            myGraphic.Dispose()
-            myImage.Dispose()
+                    Me.Cursor = Cursors.Default
+                End Using
+            End Using
 
             ' The dialog closes only after a successful report; on failure it stays open with the
             ' message shown.
