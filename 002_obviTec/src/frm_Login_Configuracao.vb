@@ -59,13 +59,13 @@ Public Class frm_Login_Configuracao
                 fi.WriteLine("<ip>" & TirarAcento(txt_IP.Text) & "</ip>")
                 fi.WriteLine("<bd>" & TirarAcento(txt_Database.Text) & "</bd>")
                 ' User and updater path are written without TirarAcento, unlike name, ip and bd.
-                fi.WriteLine("<user>" & txt_Usuario.Text & "</user>")
+                fi.WriteLine("<user>" & System.Security.SecurityElement.Escape(txt_Usuario.Text) & "</user>")
                 ' Load passes the stored text to clsCrypto with False, so this True/False pairing
                 ' must stay in step.
                 fi.WriteLine("<password>" & Conexao.clsCrypto(txt_Senha.Text, True) & "</password>")
                 fi.WriteLine("</conection_" & TirarAcento(txt_Conexao.Text) & ">")
                 fi.WriteLine("<extras>")
-                fi.WriteLine("<dir_atualizador>" & txt_Atualizador.Text & "</dir_atualizador>")
+                fi.WriteLine("<dir_atualizador>" & System.Security.SecurityElement.Escape(txt_Atualizador.Text) & "</dir_atualizador>")
                 fi.WriteLine("</extras>")
                 fi.WriteLine("</config>")
                 fi.Close()
@@ -94,9 +94,9 @@ Public Class frm_Login_Configuracao
                     Next
                 End If
 
-                ' Only a name equal to NomeConexao updates a block in place. Any other name
-                ' appends a new block, even if a block with that name already exists.
-                If txt_Conexao.Text = NomeConexao Then
+                ' Only a name equal to NomeConexao, whose block exists, updates a block in place.
+                ' Any other name appends a new block, even if a block with that name already exists.
+                If txt_Conexao.Text = NomeConexao AndAlso Not doc.SelectSingleNode("//conection_" & NomeConexao) Is Nothing Then
                     Dim delNodefileName As String = My.Application.Info.DirectoryPath + "\conexao.xml"
                     Dim delNodedoc As New XmlDocument
                     ' Reloaded after the extras save above, so this save keeps the updater path
@@ -126,7 +126,10 @@ Public Class frm_Login_Configuracao
                     If File.Exists(My.Application.Info.DirectoryPath + "\conexao.xml") = True Then
                         Do
                             line = Last.ReadLine()
-                            If line = "</config>" Then
+                            If line Is Nothing Then
+                                Last.Close()
+                                Throw New InvalidDataException("Linha </config> não encontrada em conexao.xml.")
+                            ElseIf line = "</config>" Then
                                 ' The reader must be closed before CreateText below reopens the
                                 ' same path for writing; an open read handle makes that open fail.
                                 Last.Close()
@@ -140,9 +143,9 @@ Public Class frm_Login_Configuracao
                         ' the new block; XML ignores it.
                         fi.WriteLine(FullFile)
                         fi.WriteLine("<conection_" & TirarAcento(txt_Conexao.Text) & ">")
-                        fi.WriteLine("<ip>" & TirarAcento(txt_IP.Text) & "</ip>")
+                        fi.WriteLine("<ip>" & System.Security.SecurityElement.Escape(TirarAcento(txt_IP.Text)) & "</ip>")
                         fi.WriteLine("<bd>" & TirarAcento(txt_Database.Text) & "</bd>")
-                        fi.WriteLine("<user>" & txt_Usuario.Text & "</user>")
+                        fi.WriteLine("<user>" & System.Security.SecurityElement.Escape(txt_Usuario.Text) & "</user>")
                         fi.WriteLine("<password>" & Conexao.clsCrypto(txt_Senha.Text, True) & "</password>")
                         fi.WriteLine("</conection_" & TirarAcento(txt_Conexao.Text) & ">")
                         fi.WriteLine("</config>")
