@@ -397,8 +397,8 @@ Partial Public Class frm_Lotes
     End Sub
 
     Private Sub txt_NrEmbalagem_Validating(sender As Object, e As CancelEventArgs) Handles txt_NrEmbalagem.Validating
-        ' The check is on txt_PrGerminacao even though this handler validates txt_NrEmbalagem.
-        If txt_PrGerminacao.Text <> txt_DescCampo Then Formata_Campos()
+        ' The check is on txt_NrEmbalagem, the field this handler validates.
+        If txt_NrEmbalagem.Text <> txt_DescCampo Then Formata_Campos()
     End Sub
 #End Region
 
