@@ -91,6 +91,8 @@ Public Class frm_PesqAviacao_Culturas
             Sql_Pesquisa = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
