@@ -148,6 +148,8 @@ Public Class frm_PesqAviacao_Relatorio_Aplicacao
             sta_Info.Text = "Pronto."
 
         Catch Exc As Exception
+            Call Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(Exc.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod().Name, "")
         End Try
 
