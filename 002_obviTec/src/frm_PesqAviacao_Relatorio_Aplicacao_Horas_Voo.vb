@@ -95,6 +95,8 @@ Public Class frm_PesqAviacao_Relatorio_Aplicacao_Horas_Voo
             vSql = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Procedures.Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
