@@ -99,6 +99,8 @@ Public Class frm_PesqCarteira
             sta_Info.Text = "Pronto."
 
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod.Name, "")
         End Try
 
