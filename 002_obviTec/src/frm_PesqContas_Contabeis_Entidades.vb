@@ -89,6 +89,8 @@ Public Class frm_PesqContas_Contabeis_Entidades
             mySql = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Call Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name)
         End Try
     End Sub
