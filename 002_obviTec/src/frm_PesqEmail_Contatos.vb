@@ -105,6 +105,8 @@ Public Class frm_PesqEmail_Contatos
 			st_Pesquisa.Text = "Pronto."
 
 		Catch ex As Exception
+			Call Loading_Fim()
+			st_Pesquisa.Text = "Pronto."
 			Call Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, Me.Name)
 		End Try
 
@@ -122,7 +124,8 @@ Public Class frm_PesqEmail_Contatos
 
 			Select Case frm_Chamou
 
-				Case "enviar_Email"
+				Case "enviar_Email",
+					  "frm_Email"
 
 					' The recipient field is replaced, not appended to.
 					frm_Email.txt_Destinatario.Text = ""
@@ -140,7 +143,9 @@ Public Class frm_PesqEmail_Contatos
 					Next
 
 					' Drops the trailing separator. For example, "a@x;b@y;" becomes "a@x;b@y".
-					frm_Email.txt_Destinatario.Text = Mid(frm_Email.txt_Destinatario.Text, 1, Len(frm_Email.txt_Destinatario.Text) - 1)
+					If Len(frm_Email.txt_Destinatario.Text) > 0 Then
+						frm_Email.txt_Destinatario.Text = Mid(frm_Email.txt_Destinatario.Text, 1, Len(frm_Email.txt_Destinatario.Text) - 1)
+					End If
 
 					Call Provider_Erro(frm_Principal.ErrorProvider, frm_Email.txt_Destinatario, "")
 
