@@ -83,6 +83,8 @@ Public Class frm_PesqEmpresa
             txt_Query = String.Empty
             Me.sta_Info.Text = "Pronto."
         Catch erro As Exception
+            Loading_Fim()
+            Me.sta_Info.Text = "Pronto."
             Trata_Erros(erro.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
