@@ -106,6 +106,8 @@ Public Class frm_PesqEntidades_Classificacao
             sta_Info.Text = "Pronto."
 
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbCrLf & _
                    "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod().Name)
         End Try
