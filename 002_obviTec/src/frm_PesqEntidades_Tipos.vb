@@ -97,6 +97,8 @@ Public Class frm_PesqEntidades_Tipos
       sta_Info.Text = "Pronto."
 
     Catch ex As Exception
+      Loading_Fim()
+      sta_Info.Text = "Pronto."
       Trata_Erros(ex.Message & vbNewLine & _
                   "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod().Name(), "")
     End Try
