@@ -126,6 +126,8 @@ Public Class frm_PesqFilial_Serie_NF
             st_Pesquisa.Text = "Pronto."
 
         Catch ex As Exception
+            Call Procedures.Loading_Fim()
+            st_Pesquisa.Text = "Pronto."
             Call Procedures.Trata_Erros(ex.Message & vbCr & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, Me.Name)
         End Try
     End Sub
