@@ -121,6 +121,8 @@ Public Class frm_PesqForma_Pagamento
             sta_Info.Text = "Pronto."
 
         Catch Exc As Exception
+            Call Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(Exc.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")
         End Try
 
