@@ -99,6 +99,8 @@ Public Class frm_PesqFormularios
             'Atualiza Barra de Status
             Me.sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            Me.sta_Info.Text = "Pronto."
             Call Trata_Erros(ex.Message & vbCrLf & _
                             "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
