@@ -118,6 +118,8 @@ Public Class frm_PesqFormularios_Modulos
 
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
 
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
 
