@@ -135,6 +135,8 @@ Public Class frm_PesqImportar_Arquivos
             sta_Info.Text = "Pronto."
 
         Catch Ex As Exception
+            Call Procedures.Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(Ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod().Name, "")
         End Try
 
