@@ -154,6 +154,8 @@ Public Class frm_PesqLog_Alteracoes
             st_Pesquisa.Text = "Pronto."
 
         Catch ex As Exception
+            Call Loading_Fim()
+            st_Pesquisa.Text = "Pronto."
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, Me.Name)
         End Try
     End Sub
