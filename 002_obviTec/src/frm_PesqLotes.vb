@@ -125,6 +125,8 @@ Public Class frm_PesqLotes
             '
             Me.sta_Info.Text = "Pronto."
         Catch Ex As Exception
+            Loading_Fim()
+            Me.sta_Info.Text = "Pronto."
             Trata_Erros(Ex.Message + vbCrLf + "Natureza do Evento: " + System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
