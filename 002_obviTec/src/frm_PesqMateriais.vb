@@ -116,6 +116,8 @@ Public Class frm_PesqMateriais
             SelComando = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
