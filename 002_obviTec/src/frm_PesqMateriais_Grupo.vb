@@ -94,6 +94,8 @@ Public Class frm_PesqMateriais_Grupo
             CmdTexto = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
