@@ -94,6 +94,8 @@ Public Class frm_PesqMateriais_Marca
 
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(ex.Message + vbCrLf + "Natureza do Evento: " + System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
