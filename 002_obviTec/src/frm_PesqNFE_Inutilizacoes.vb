@@ -97,6 +97,8 @@ Public Class frm_PesqNFE_Inutilizacoes
             Me.sta_Info.Text = "Pronto."
 
         Catch ex As Exception
+            Call Loading_Fim()
+            Me.sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
