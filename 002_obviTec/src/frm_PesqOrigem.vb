@@ -86,6 +86,8 @@ Public Class frm_PesqOrigem
             sSql = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Call Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(ex.Message + vbCrLf + "Natureza do Evento: " + Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
