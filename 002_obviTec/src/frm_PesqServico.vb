@@ -112,6 +112,8 @@ Public Class frm_PesqServico
             sta_Info.Text = "Pronto."
 
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
