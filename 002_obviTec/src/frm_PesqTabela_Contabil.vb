@@ -113,6 +113,7 @@ Public Class frm_PesqTabela_Contabil
                 MsgBox("Nenhum Registro Localizado." + Chr(13) +
                        "Verifique seus Critérios de Pesquisa.",
                         vbInformation + vbOKOnly, My.Application.Info.Title)
+                Call Pesquisar_Itens()
             Else
                 'Foca o resultado na pesquisa.
                 Me.dgv_Pesquisa.Focus()
@@ -126,6 +127,8 @@ Public Class frm_PesqTabela_Contabil
             SelectData = String.Empty
             Me.st_Pesquisa.Text = "Pronto."
         Catch ex As Exception
+            Call Loading_Fim()
+            Me.st_Pesquisa.Text = "Pronto."
             Call Trata_Erros(ex.Message + vbNewLine + "Natureza do Evento: " + System.Reflection.MethodBase.GetCurrentMethod().Name, Me.Name)
         End Try
     End Sub
@@ -145,7 +148,7 @@ Public Class frm_PesqTabela_Contabil
             ' The hidden column chooses between the multiple and the single configuration view.
             ' Both load into the same DataSet table, so the detail grid binds the same columns
             ' either way.
-            If Me.dgv_Pesquisa.CurrentRow.Cells("X_MULTIPLA_CONTABILIZACAO").Value = True Then
+            If Me.dgv_Pesquisa.RowCount > 0 AndAlso Me.dgv_Pesquisa.CurrentRow.Cells("X_MULTIPLA_CONTABILIZACAO").Value = True Then
                 SelectData = "SELECT * FROM DBO.SEL_CONTABIL_TABELA_CONTABIL_CONFIGURACAO_MULTIPLA AS SEL_CONTABIL_TABELA_CONTABIL_CONFIGURACAO WHERE" +
                 " (" + Complemento + ") ORDER BY CD_TABELA_CONTABIL"
             Else
