@@ -117,6 +117,9 @@ Public Class frm_PesqTipo_Documentos
 
         Catch ex As Exception
 
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
+
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")
 
         End Try
