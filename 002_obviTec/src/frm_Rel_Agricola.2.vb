@@ -245,7 +245,7 @@ Partial Public Class frm_Rel_Agricola
         rpt.RecordSelectionFormula = Ds_Formula_Relatorio
         ' Formula fields hold Crystal formula text, so string values are wrapped in single quotes
         ' to become string literals.
-        rpt.DataDefinition.FormulaFields.Item("Nome_Empresa").Text = "'" & obviTec.frm_Principal.st_Empresa.Text & "'"
+        rpt.DataDefinition.FormulaFields.Item("Nome_Empresa").Text = "'" & obviTec.frm_Principal.st_Empresa.Text.Replace("'", "''") & "'"
         rpt.DataDefinition.FormulaFields.Item("Titulo_Relatorio").Text = "'RELATÓRIO DE EXTRATO DE PRODUTOR LAYOUT 1'"
         rpt.DataDefinition.FormulaFields.Item("DT_INICIAL").Text = "'" & Me.txt_DtInicial.Text & "'"
         rpt.DataDefinition.FormulaFields.Item("DT_FINAL").Text = "'" & Me.txt_DtFinal.Text & "'"
@@ -274,7 +274,7 @@ Partial Public Class frm_Rel_Agricola
 
         rpt.DataDefinition.RecordSelectionFormula = Ds_Formula_Relatorio
         rpt.RecordSelectionFormula = Ds_Formula_Relatorio
-        rpt.DataDefinition.FormulaFields.Item("Nome_Empresa").Text = "'" & obviTec.frm_Principal.st_Empresa.Text & "'"
+        rpt.DataDefinition.FormulaFields.Item("Nome_Empresa").Text = "'" & obviTec.frm_Principal.st_Empresa.Text.Replace("'", "''") & "'"
         rpt.DataDefinition.FormulaFields.Item("Titulo_Relatorio").Text = "'AGRUPADO POR ENTIDADE'"
         rpt.DataDefinition.FormulaFields.Item("DT_INICIAL").Text = "'" & Me.txt_DtInicial.Text & "'"
         rpt.DataDefinition.FormulaFields.Item("DT_FINAL").Text = "'" & Me.txt_DtFinal.Text & "'"
