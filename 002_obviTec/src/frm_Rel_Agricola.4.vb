@@ -71,10 +71,10 @@ Partial Public Class frm_Rel_Agricola
                     "(DT_ENTRADA BETWEEN CONVERT(DATETIME, '" & Format(CDate(txt_DtInicial.Text), "yyyy-MM-dd") & "', 102) AND " & _
                     "CONVERT(DATETIME, '" & Format(CDate(txt_DtFinal.Text), "yyyy-MM-dd") & "', 102))"
 
-            ' This filter and the other IsNumeric-gated ones below are added only when the whole
+            ' The IsNumeric-gated filters below are added only when the whole
             ' text passes IsNumeric. Otherwise the field adds no condition.
-            If IsNumeric(txt_Filial.Text) Then
-                Filtro = Filtro & " AND (CD_FILIAL = " & Replace(txt_Filial.Text, ";", " OR CD_FILIAL = ") & ")"
+            If Trim(txt_Filial.Text) <> "" Then
+                Filtro = Filtro & " AND (CD_FILIAL = " & Lista_Codigos(txt_Filial.Text, "CD_FILIAL") & ")"
             End If
 
             If IsNumeric(txt_Empresa.Text) Then
