@@ -457,9 +457,10 @@ Partial Public Class frm_Rel_Agricola
             FormPesquisa.ShowDialog()
             FormPesquisa.Dispose()
 
-            ' Assigned before the length test, so whatever the search leaves in
+            ' Assigned before the length test, so any string the search leaves in
             ' Codigos_Pesquisados, even an empty string, replaces the earlier vehicle code; the
             ' production unit search keeps its earlier value instead.
+            If Codigos_Pesquisados Is Nothing Then Exit Sub
             txtVeiculo.Text = Codigos_Pesquisados
 
             If Codigos_Pesquisados.Length > 0 Then
