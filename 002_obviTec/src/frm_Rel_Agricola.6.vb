@@ -90,11 +90,11 @@ Partial Public Class frm_Rel_Agricola
             ' The label is cleared first, so empty or non-numeric text leaves it blank.
             lblSilo.Text = ""
             If txtSilo.Text = txt_DescCampo Then Exit Sub
+            Provider_Erro(frm_Principal.ErrorProvider, txtSilo, "")
             If Not IsNumeric(txtSilo.Text) Then
                 Exit Sub
             End If
             BuscarInformacoesSilo()
-            Provider_Erro(frm_Principal.ErrorProvider, txtSilo, "")
         Catch ex As System.Exception
             Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")
         End Try
