@@ -164,9 +164,9 @@ Partial Public Class frm_Rel_Agricola_OLD
                 With rst
                     .ActiveConnection = CnBanco
                     .CursorLocation = ADODB.CursorLocationEnum.adUseClient
-                    ' The branch is looked up under Codigo_Empresa, not under the code typed in
-                    ' txt_Empresa.
-                    texto = "SELECT DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE CD_FILIAL = " & CLng(txt_Filial.Text) & " AND CD_EMPRESA = " & Codigo_Empresa
+                    ' The branch is looked up under the code typed in txt_Empresa, or under
+                    ' Codigo_Empresa when that box holds no numeric code.
+                    texto = "SELECT DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE CD_FILIAL = " & CLng(txt_Filial.Text) & " AND CD_EMPRESA = " & If(IsNumeric(txt_Empresa.Text), CStr(CLng(txt_Empresa.Text)), CStr(Codigo_Empresa))
                     .Open(texto, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                     texto = String.Empty
 
