@@ -50,7 +50,7 @@ Partial Public Class frm_Rel_Agricola_OLD
             If IsNumeric(txt_Empresa.Text) Then sSql &= " AND (CD_EMPRESA = " & txt_Empresa.Text & ")"
             ' The product field accepts a list. "7;12" becomes "(CD_MATERIAL = 7 OR CD_MATERIAL =
             ' 12)". The outer parentheses keep the OR from escaping the surrounding ANDs.
-            If Trim(txt_Produto.Text) <> "" Then sSql &= " AND (CD_MATERIAL = " & Replace(Codigos_Numericos(txt_Produto.Text), ";", " OR CD_MATERIAL = ") & ")"
+            If Codigos_Numericos(txt_Produto.Text) <> "" Then sSql &= " AND (CD_MATERIAL = " & Replace(Codigos_Numericos(txt_Produto.Text), ";", " OR CD_MATERIAL = ") & ")"
             If IsNumeric(txt_SubGrupo.Text) Then sSql &= " AND (CD_SUBGRUPO = " & txt_SubGrupo.Text & ")"
             If IsNumeric(txt_Entidade.Text) Then sSql &= " AND (CD_CLIENTE = " & txt_Entidade.Text & ")"
 
@@ -284,7 +284,7 @@ Partial Public Class frm_Rel_Agricola_OLD
             If IsNumeric(txt_Operacao.Text) Then sSql &= " AND (CD_OPERACAO = " & txt_Operacao.Text & ")"
             ' Status accepts a semicolon list here, built the same way as the product list in
             ' Controle_Entrega.
-            If Trim(txt_Status.Text) <> "" Then sSql &= " AND (CD_STATUS = " & Replace(Codigos_Numericos(txt_Status.Text), ";", " OR CD_STATUS = ") & ")"
+            If Codigos_Numericos(txt_Status.Text) <> "" Then sSql &= " AND (CD_STATUS = " & Replace(Codigos_Numericos(txt_Status.Text), ";", " OR CD_STATUS = ") & ")"
             If IsNumeric(txt_Classe.Text) Then sSql &= " AND (CD_CLASSE = " & txt_Classe.Text & ")"
             ' A service typed with a decimal comma, such as 1,5, is sent as 1.5, since SQL
             ' literals use a dot.
