@@ -442,6 +442,8 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                     lbl_Status.Text = "CONCLUIDO"
                 ElseIf txt_Status.Text <> "1" Or txt_Status.Text <> "2" Then
                     MsgBox("Status só pode ser igual a 1 ou 2.", vbCritical, My.Application.Info.Title)
+                    lbl_Status.Text = ""
+                    e.Cancel = True
                     If txt_Status.Enabled Then
                         txt_Status.Focus()
                     End If
