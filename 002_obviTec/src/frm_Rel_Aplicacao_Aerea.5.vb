@@ -21,6 +21,7 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
 
                 Sql_Texto = "SELECT DS_MATERIAL FROM DBO.TBL_MATERIAIS WHERE CD_MATERIAL = " & txt_Produto.Text
                 rsConsulta.Open(Sql_Texto, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
 
                 Sql_Texto = String.Empty
                 ' A zero count means the code does not exist. Setting Cancel keeps focus in the
@@ -34,11 +35,13 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                     lbl_Produto.Text = rsConsulta.Fields("DS_MATERIAL").Value
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Produto, "")
                 End If
+                Finally
 
-                ' This is reached only when Open succeeds. Any error from Open or from reading the
-                ' field jumps to the Catch instead.
+                ' This is reached whenever Open succeeds, even if reading the field fails. An
+                ' error from Open jumps to the Catch instead.
                 rsConsulta.Close()
                 rsConsulta = Nothing
+                End Try
             Else
                 lbl_Produto.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Produto, "")
@@ -106,6 +109,7 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                 ' rejected in the other.
                 Sql_Texto = "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.SEL_ENTIDADES WHERE CD_ENTIDADE = " & txt_Executor.Text
                 rsConsulta.Open(Sql_Texto, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
 
                 Sql_Texto = String.Empty
                 If rsConsulta.RecordCount = 0 Then
@@ -117,9 +121,11 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                     lbl_Executor.Text = rsConsulta.Fields("DS_ENTIDADE").Value
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Executor, "")
                 End If
+                Finally
 
                 rsConsulta.Close()
                 rsConsulta = Nothing
+                End Try
             Else
                 lbl_Executor.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Executor, "")
@@ -179,6 +185,7 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                 ' Same entity source as the executor, so the same codes are valid for both boxes.
                 Sql_Texto = "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.SEL_ENTIDADES WHERE CD_ENTIDADE = " & txt_Piloto.Text
                 rsConsulta.Open(Sql_Texto, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
 
                 Sql_Texto = String.Empty
                 If rsConsulta.RecordCount = 0 Then
@@ -188,9 +195,11 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                     lbl_Piloto.Text = rsConsulta.Fields("DS_ENTIDADE").Value
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Piloto, "")
                 End If
+                Finally
 
                 rsConsulta.Close()
                 rsConsulta = Nothing
+                End Try
             Else
                 lbl_Piloto.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Piloto, "")
@@ -250,6 +259,7 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                 ' lookups.
                 Sql_Texto = "SELECT DS_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE CD_ENTIDADE = " & txt_Responsavel.Text
                 rsConsulta.Open(Sql_Texto, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
 
                 Sql_Texto = String.Empty
                 If rsConsulta.RecordCount = 0 Then
@@ -259,9 +269,11 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                     lbl_Responsavel.Text = rsConsulta.Fields("DS_ENTIDADE").Value
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Responsavel, "")
                 End If
+                Finally
 
                 rsConsulta.Close()
                 rsConsulta = Nothing
+                End Try
             Else
                 lbl_Responsavel.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Responsavel, "")
@@ -320,6 +332,7 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                 ' Both the model and the prefix are read because the label shows the two together.
                 Sql_Texto = "SELECT DS_MODELO, DS_PREFIXO FROM DBO.TBL_AVIACAO_AERONAVE WHERE CD_AERONAVE = " & txt_Aeronave.Text
                 rsConsulta.Open(Sql_Texto, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
 
                 Sql_Texto = String.Empty
                 If rsConsulta.RecordCount = 0 Then
@@ -331,9 +344,11 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                     lbl_Aeronave.Text = rsConsulta.Fields("DS_MODELO").Value & "/" & rsConsulta.Fields("DS_PREFIXO").Value
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Aeronave, "")
                 End If
+                Finally
 
                 rsConsulta.Close()
                 rsConsulta = Nothing
+                End Try
             Else
                 lbl_Aeronave.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Aeronave, "")
@@ -392,6 +407,7 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                 ' cancels validation.
                 Sql_Texto = "SELECT DS_EQUIPE FROM DBO.TBL_AVIACAO_EQUIPES WHERE CD_EQUIPE = " & txt_Equipe.Text
                 rsConsulta.Open(Sql_Texto, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                Try
 
                 Sql_Texto = String.Empty
                 If rsConsulta.RecordCount = 0 Then
@@ -401,9 +417,11 @@ Partial Public Class frm_Rel_Aplicacao_Aerea
                     lbl_Equipe.Text = rsConsulta.Fields("DS_EQUIPE").Value
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Equipe, "")
                 End If
+                Finally
 
                 rsConsulta.Close()
                 rsConsulta = Nothing
+                End Try
             Else
                 lbl_Equipe.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Equipe, "")
