@@ -245,18 +245,18 @@ Partial Public Class frm_Rel_Aplicacao_Aerea_OLD
                                     "CONVERT(DATETIME, '" & Format(CDate(txt_DtFinal.Text), "yyyy-MM-dd") & "', 102))"
 
 
-            ' An empty or non-numeric box means no filter on that field. A numeric box is pasted
-            ' into the SQL as typed.
+            ' An empty or non-numeric box means no filter on that field. A numeric box is
+            ' rewritten by CLng before it goes into the SQL.
             If IsNumeric(txt_Filial.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_FILIAL = " & txt_Filial.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_FILIAL = " & CLng(txt_Filial.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Empresa.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_EMPRESA = " & txt_Empresa.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_EMPRESA = " & CLng(txt_Empresa.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Cidade.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_CIDADE_CLIENTE = " & txt_Cidade.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_CIDADE_CLIENTE = " & CLng(txt_Cidade.Text).ToString() & ")"
             End If
 
             If Trim(txt_Status.Text) = "" Then
@@ -279,34 +279,34 @@ Partial Public Class frm_Rel_Aplicacao_Aerea_OLD
             End If
 
             If IsNumeric(txt_Safra.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_SAFRA = " & txt_Safra.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_SAFRA = " & CLng(txt_Safra.Text).ToString() & ")"
             End If
             If IsNumeric(txt_Tipo_Servico.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_TIPO_SERVICO = " & txt_Tipo_Servico.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_TIPO_SERVICO = " & CLng(txt_Tipo_Servico.Text).ToString() & ")"
             End If
             If IsNumeric(txt_Produto.Text) Then
                 ' This adds to the fixed CD_PRODUTO > 0 condition, so a product code of zero or
                 ' below matches nothing.
-                Ws_Filtro = Ws_Filtro & " AND (CD_PRODUTO = " & txt_Produto.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_PRODUTO = " & CLng(txt_Produto.Text).ToString() & ")"
             End If
             If IsNumeric(txt_Executor.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_EXECUTOR = " & txt_Executor.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_EXECUTOR = " & CLng(txt_Executor.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Piloto.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_PILOTO = " & txt_Piloto.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_PILOTO = " & CLng(txt_Piloto.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Responsavel.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_RESPONSAVEL = " & txt_Responsavel.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_RESPONSAVEL = " & CLng(txt_Responsavel.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Aeronave.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_AERONAVE = " & txt_Aeronave.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_AERONAVE = " & CLng(txt_Aeronave.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Equipe.Text) Then
-                Ws_Filtro = Ws_Filtro & " AND (CD_EQUIPE = " & txt_Equipe.Text & ")"
+                Ws_Filtro = Ws_Filtro & " AND (CD_EQUIPE = " & CLng(txt_Equipe.Text).ToString() & ")"
             End If
 
             ' From here on the temp table changes. Only the current user's rows are deleted, so
