@@ -46,15 +46,15 @@ Partial Public Class frm_Rel_Aplicacao_Aerea_OLD
             ' A blank or non-numeric field skips its filter instead of raising an error. The same
             ' rule applies to the other numeric filters.
             If IsNumeric(txt_Filial.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_FILIAL = " & txt_Filial.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_FILIAL = " & CLng(txt_Filial.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Empresa.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_EMPRESA = " & txt_Empresa.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_EMPRESA = " & CLng(txt_Empresa.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Cidade.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_CIDADE_CLIENTE = " & txt_Cidade.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_CIDADE_CLIENTE = " & CLng(txt_Cidade.Text).ToString() & ")"
             End If
 
             ' Status accepts several codes separated by ";", which are joined with OR. For
@@ -72,35 +72,35 @@ Partial Public Class frm_Rel_Aplicacao_Aerea_OLD
             End If
 
             If IsNumeric(txt_Safra.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_SAFRA = " & txt_Safra.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_SAFRA = " & CLng(txt_Safra.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Tipo_Servico.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_TIPO_SERVICO = " & txt_Tipo_Servico.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_TIPO_SERVICO = " & CLng(txt_Tipo_Servico.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Produto.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_PRODUTO = " & txt_Produto.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_PRODUTO = " & CLng(txt_Produto.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Executor.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_EXECUTOR = " & txt_Executor.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_EXECUTOR = " & CLng(txt_Executor.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Piloto.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_PILOTO = " & txt_Piloto.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_PILOTO = " & CLng(txt_Piloto.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Responsavel.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_RESPONSAVEL = " & txt_Responsavel.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_RESPONSAVEL = " & CLng(txt_Responsavel.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Aeronave.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_AERONAVE = " & txt_Aeronave.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_AERONAVE = " & CLng(txt_Aeronave.Text).ToString() & ")"
             End If
 
             If IsNumeric(txt_Equipe.Text) Then
-                ds_Filtro = ds_Filtro & " AND (CD_EQUIPE = " & txt_Equipe.Text & ")"
+                ds_Filtro = ds_Filtro & " AND (CD_EQUIPE = " & CLng(txt_Equipe.Text).ToString() & ")"
             End If
 
             frm_Principal.st_Status.Text = "Aguarde... Limpando Tabelas Temporárias."
