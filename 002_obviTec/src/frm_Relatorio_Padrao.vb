@@ -327,7 +327,7 @@ Public Class frm_Relatorio_Padrao
         For Each subRelatorio In relatorioCopia.Subreports
             subRelatorio.SetDatabaseLogon(connectionInfo.UserID, connectionInfo.Password, connectionInfo.ServerName, connectionInfo.DatabaseName)
 
-            For Each formulaFieldDefinitionSub In subRelatorio.DataDefinition.FormulaFields
+            For Each formulaFieldDefinitionSub In relatorioOriginal.Subreports.Item(subRelatorio.Name).DataDefinition.FormulaFields
                 Dim nomeCampoFormulaSub As String = formulaFieldDefinitionSub.Name
                 Dim valorCampoFormulaSub As String = formulaFieldDefinitionSub.Text
 

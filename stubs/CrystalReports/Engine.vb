@@ -19,6 +19,7 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property DataDefinition As New DataDefinition
         Public ReadOnly Property ParameterFields As New ParameterFields
         Public ReadOnly Property Subreports As New Subreports
+        Public Property Name As String = ""
         Public Property RecordSelectionFormula As String = ""
         Public Property IsLoaded As Boolean
 
@@ -212,6 +213,12 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
 
     Public Class Subreports
         Inherits List(Of ReportDocument)
+
+        Default Public Overloads ReadOnly Property Item(name As String) As ReportDocument
+            Get
+                Return Me.First(Function(r) String.Equals(r.Name, name, StringComparison.OrdinalIgnoreCase))
+            End Get
+        End Property
     End Class
 
 End Namespace
