@@ -271,7 +271,7 @@ Partial Public Class frm_Transportador
 
             ' Pending field edits are discarded so the recordset is not left mid-edit for the next
             ' save.
-            TbClientes.CancelUpdate()
+            If TbClientes.State <> ADODB.ObjectStateEnum.adStateClosed Then TbClientes.CancelUpdate()
 
             Trata_Erros((ex.Message + vbCrLf + "Natureza do Evento: " + System.Reflection.MethodInfo.GetCurrentMethod.Name), Me.Name)
 
