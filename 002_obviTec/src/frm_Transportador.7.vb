@@ -151,7 +151,7 @@ Partial Public Class frm_Transportador
                 ' on it; a server-side forward-only cursor reports -1.
                 .CursorLocation = CursorLocationEnum.adUseClientBatch
             End With
-            Consulta_sql = "SELECT CD_ENTIDADE, NR_CPFCNPJ, DS_ENTIDADE, NR_IE, DS_FILIAL_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE DBO.LIMPAR_CNPJ_ALFANUMERICO(NR_CPFCNPJ) = DBO.NUMEROS_STRING('" & Replace(txt_NrCNPJ.Text, "'", "''") & "')"
+            Consulta_sql = "SELECT CD_ENTIDADE, NR_CPFCNPJ, DS_ENTIDADE, NR_IE, DS_FILIAL_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE DBO.LIMPAR_CNPJ_ALFANUMERICO(NR_CPFCNPJ) = DBO.LIMPAR_CNPJ_ALFANUMERICO('" & Replace(txt_NrCNPJ.Text, "'", "''") & "')"
             Call Abrir_RecordSet(System.Reflection.MethodInfo.GetCurrentMethod().Name, Me.Name, 0, RG_Consulta, Consulta_sql)
             Consulta_sql = ""
 
