@@ -108,7 +108,7 @@ Partial Public Class frm_Transportador
                     txt_Telefone.Text = Mid(txt_Telefone.Text, 1, 4) & "-" & _
                        Mid(txt_Telefone.Text, 5, 11)
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Telefone, "")
-                ElseIf Len(txt_Telefone.Text) < 8 Then
+                ElseIf Len(txt_Telefone.Text) <> 9 Then
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Telefone, _
                        "Nr. de Telefone Informado é Inválido.")
                     e.Cancel = True
@@ -202,6 +202,7 @@ Partial Public Class frm_Transportador
                     Call Abrir_RecordSet(MethodBase.GetCurrentMethod.Name, Me.Name, 0, frs_Lotes, Cd_Sql)
                     Cd_Sql = String.Empty
                     If .RecordCount = 0 Then
+                        lbl_Origem.Text = ""
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Origem, _
                            "Nenhuma Origem com este Código.")
                         e.Cancel = True
@@ -212,6 +213,7 @@ Partial Public Class frm_Transportador
                     .Close()
                 End With
                 frs_Lotes = Nothing
+                frm_Principal.st_Status.Text = "Pronto."
             Else
                 lbl_Origem.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Origem, "")
