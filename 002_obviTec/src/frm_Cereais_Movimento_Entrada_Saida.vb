@@ -475,6 +475,8 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
             frm_Principal.st_Status.Text = "Pronto."
 
         Catch ex As Exception
+            Call Loading_Fim()
+            frm_Principal.st_Status.Text = "Pronto."
             Call Trata_Erros(ex.Message & vbNewLine &
                              "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try

@@ -355,6 +355,8 @@ Partial Public Class frm_Cereais_Tabela_Descontos
             frm_Principal.st_Status.Text = "Pronto."
 
         Catch ex As Exception
+            Call Loading_Fim()
+            frm_Principal.st_Status.Text = "Pronto."
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub

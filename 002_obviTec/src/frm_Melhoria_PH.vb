@@ -375,6 +375,8 @@ Public Class frm_Melhoria_PH
             Call Controla_Botoes(4)
             frm_Principal.sta_Menu.Items.Item(0).Text = "Pronto."
         Catch ex As Exception
+            Call Loading_Fim()
+            frm_Principal.sta_Menu.Items.Item(0).Text = "Pronto."
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
