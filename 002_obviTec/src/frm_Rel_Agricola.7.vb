@@ -144,10 +144,10 @@ Partial Public Class frm_Rel_Agricola
                     "(DT_ENTRADA BETWEEN CONVERT(DATETIME, '" & Format(CDate(txt_DtInicial.Text), "yyyy-MM-dd") & "', 102) AND " &
                     "CONVERT(DATETIME, '" & Format(CDate(txt_DtFinal.Text), "yyyy-MM-dd") & "', 102))"
 
-            If IsNumeric(txt_Filial.Text) Then Filtro = Filtro & " AND (CD_FILIAL = " & Replace(txt_Filial.Text, ";", " OR CD_FILIAL = ") & ")"
-            If IsNumeric(txt_Empresa.Text) Then Filtro = Filtro & " AND (CD_EMPRESA = " & Replace(txt_Empresa.Text, ";", " OR CD_EMPRESA = ") & ")"
+            If Trim(txt_Filial.Text) <> "" Then Filtro = Filtro & " AND (CD_FILIAL = " & Lista_Codigos(txt_Filial.Text, "CD_FILIAL") & ")"
+            If Trim(txt_Empresa.Text) <> "" Then Filtro = Filtro & " AND (CD_EMPRESA = " & Lista_Codigos(txt_Empresa.Text, "CD_EMPRESA") & ")"
             If Trim(txt_Produto.Text) <> "" Then Filtro = Filtro & " AND (CD_PRODUTO = " & Lista_Codigos(txt_Produto.Text, "CD_PRODUTO") & ")"
-            If IsNumeric(txt_SubGrupo.Text) Then Filtro = Filtro & " AND (CD_SUBGRUPO = " & Replace(txt_SubGrupo.Text, ";", " OR CD_SUBGRUPO = ") & ")"
+            If Trim(txt_SubGrupo.Text) <> "" Then Filtro = Filtro & " AND (CD_SUBGRUPO = " & Lista_Codigos(txt_SubGrupo.Text, "CD_SUBGRUPO") & ")"
             If Trim(txt_Entidade.Text) <> "" Then Filtro = Filtro & " AND (CD_ENTIDADE = " & Lista_Codigos(txt_Entidade.Text, "CD_ENTIDADE") & ")"
             If Trim(txt_Operacao.Text) <> "" Then Filtro = Filtro & " AND (CD_OPERACAO = " & Lista_Codigos(txt_Operacao.Text, "CD_OPERACAO") & ")"
             If Trim(txt_Status.Text) <> "" Then Filtro = Filtro & " AND (CD_STATUS = " & Lista_Codigos(txt_Status.Text, "CD_STATUS") & ")"
@@ -155,7 +155,7 @@ Partial Public Class frm_Rel_Agricola
             If IsNumeric(txt_Servicos.Text) Then Filtro = Filtro & " AND (NR_SERVICO = " & Replace(txt_Servicos.Text, ",", ".") & ")"
             If Trim(txt_Safra.Text) <> "" Then Filtro = Filtro & " AND (CD_SAFRA = " & Lista_Codigos(txt_Safra.Text, "CD_SAFRA") & ")"
             If Trim(txt_Area.Text) <> "" Then Filtro = Filtro & " AND (CD_AREA = " & Lista_Codigos(txt_Area.Text, "CD_AREA") & ")"
-            If IsNumeric(txt_Transportador.Text) Then Filtro = Filtro & " AND (CD_TRANSPORTADOR = " & txt_Transportador.Text & ")"
+            If IsNumeric(txt_Transportador.Text) Then Filtro = Filtro & " AND (CD_TRANSPORTADOR = " & CLng(txt_Transportador.Text) & ")"
             If Trim(txt_Variedade.Text) <> "" Then Filtro = Filtro & " AND (CD_VARIEDADE = " & Lista_Codigos(txt_Variedade.Text, "CD_VARIEDADE") & ")"
             If Trim(txt_Lavoura.Text) <> "" Then Filtro = Filtro & " AND (CD_LAVOURA = " & Lista_Codigos(txt_Lavoura.Text, "CD_LAVOURA") & ")"
             If Trim(txtSilo.Text) <> "" Then Filtro = Filtro & " AND (CD_SILO = " & Lista_Codigos(txtSilo.Text, "CD_SILO") & ")"
