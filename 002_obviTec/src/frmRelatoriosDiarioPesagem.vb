@@ -104,7 +104,7 @@ Public Class frmRelatoriosDiarioPesagem
             relatorio.Load($"{My.Application.Info.DirectoryPath}\rpt\grafico\{nomeRelatorio}")
             relatorio.SetDatabaseLogon(ConexaoBd.User_DB, ConexaoBd.Senha_DB, Variaveis.Ds_ServerName_Relatorio, Variaveis.Ds_DatabaseName_Relatorio)
             relatorio.RecordSelectionFormula = RetornarFormula()
-            relatorio.DataDefinition.FormulaFields.Item("Nome_Empresa").Text = "'" & frm_Principal.st_Empresa.Text & "'"
+            relatorio.DataDefinition.FormulaFields.Item("Nome_Empresa").Text = "'" & frm_Principal.st_Empresa.Text.Replace("'", "''") & "'"
             relatorio.DataDefinition.FormulaFields.Item("Titulo_Relatorio").Text = "'" & UCase(Me.Text) & "'"
             relatorio.DataDefinition.FormulaFields.Item("DT_INICIAL").Text = "'" & txtDataInicial.Text & "'"
             relatorio.DataDefinition.FormulaFields.Item("DT_FINAL").Text = "'" & txtDataFinal.Text & "'"
