@@ -115,6 +115,8 @@ Partial Public Class frm_Rel_Aplicacao_Aerea_OLD
                     lbl_Status.Text = "CONCLUIDO"
                 Else
                     MsgBox("Status só pode ser igual a 1 ou 2.", vbCritical, My.Application.Info.Title)
+                    lbl_Status.Text = ""
+                    e.Cancel = True
                     If txt_Status.Enabled Then txt_Status.Focus()
                 End If
             Else
