@@ -56,7 +56,7 @@ Public Class frm_Login_Configuracao
                 ' cannot hold spaces. This is why txt_Conexao_KeyPress drops the space key. Load
                 ' and the update path look the block up as "//conection_" & NomeConexao.
                 fi.WriteLine("<conection_" & TirarAcento(txt_Conexao.Text) & ">")
-                fi.WriteLine("<ip>" & TirarAcento(txt_IP.Text) & "</ip>")
+                fi.WriteLine("<ip>" & System.Security.SecurityElement.Escape(TirarAcento(txt_IP.Text)) & "</ip>")
                 fi.WriteLine("<bd>" & TirarAcento(txt_Database.Text) & "</bd>")
                 ' User and updater path are written without TirarAcento, unlike name, ip and bd.
                 fi.WriteLine("<user>" & System.Security.SecurityElement.Escape(txt_Usuario.Text) & "</user>")
