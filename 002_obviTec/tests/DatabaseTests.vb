@@ -72,6 +72,38 @@ Public Class DatabaseTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The login's connection has no block in conexao.xml yet: saving it under its own name, with a database user
+    ''' holding an ampersand, writes its block, and the login still reads every connection of the file.
+    ''' </summary>
+    <Fact>
+    Public Sub Conexao_sem_bloco_no_conexao_xml_e_gravada_e_lida_pelo_login()
+        Entrar()
+        Dim arquivo = IO.Path.Combine(PastaPrograma(), "conexao.xml")
+        Dim anterior = IO.File.ReadAllText(arquivo)
+        Dim nomeAnterior = Variaveis.NomeConexao
+        Try
+            Variaveis.NomeConexao = "LOCAL2"
+            Dim configuracao As New frm_Login_Configuracao
+            configuracao.Show()
+            Campo(configuracao, "txt_Conexao").Text = "LOCAL2"
+            Campo(configuracao, "txt_IP").Text = "localhost"
+            Campo(configuracao, "txt_Database").Text = "obvitec"
+            Campo(configuracao, "txt_Usuario").Text = "CEREAIS&GRAOS"
+            Campo(configuracao, "txt_Senha").Text = "obvitec"
+            Chamar(configuracao, "btn_Gravar_Click", configuracao, EventArgs.Empty)
+
+            Dim login As New Mivorio.Empresarial.Design.ViewModels.Login.LoginViewModel(Mivorio.Empresarial.Entities.Padroes.[Enum].Sistema.Cereais, "1.0.0.0") With {.ArquivoConexoes = arquivo}
+            login.CarregarConexoes()
+            Assert.Equal({"obvitec", "LOCAL2"}, login.Conexoes.Select(Function(c) c.Nome))
+            Assert.Equal("CEREAIS&GRAOS", login.Conexoes(1).NomeUsuario)
+            Assert.Equal("obvitec", login.Conexoes(1).SenhaBanco)
+        Finally
+            Variaveis.NomeConexao = nomeAnterior
+            IO.File.WriteAllText(arquivo, anterior)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Recordset_inclui_edita_cancela_e_exclui_o_que_outro_Recordset_le()
         Entrar()
