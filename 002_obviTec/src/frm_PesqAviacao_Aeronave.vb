@@ -79,6 +79,8 @@ Public Class frm_PesqAviacao_Aeronave
             sta_Info.Text = "Pronto."
 
         Catch ex As Exception
+            Call Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub

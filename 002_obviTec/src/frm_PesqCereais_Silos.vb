@@ -84,6 +84,8 @@ Public Class frm_PesqCereais_Silos
             Campo_Where = String.Empty : Sql = String.Empty
             sta_Info.Text = "Pronto."
         Catch Except As Exception          'Chamada do Módulo de Tratamento de erros.
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Trata_Erros(Except.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub

@@ -83,6 +83,8 @@ Public Class frm_PesqFrete
             X_Select = String.Empty
             sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            sta_Info.Text = "Pronto."
             Call Trata_Erros(ex.Message + Chr(13) + Chr(10) + "Natureza do Evento: " + Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub

@@ -87,6 +87,8 @@ Partial Public Class frm_PesqRegiao
             consulta = String.Empty
             Me.sta_Info.Text = "Pronto."
         Catch ex As Exception
+            Loading_Fim()
+            Me.sta_Info.Text = "Pronto."
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
