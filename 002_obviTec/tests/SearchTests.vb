@@ -164,6 +164,30 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub Contatos_escolhidos_juntos_vao_para_o_destinatario_do_email()
+        Entrar()
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_ENTIDADES (DS_ENTIDADE, DS_EMAIL, X_ATIVO) VALUES ('PESQ CONTATO UM', 'pesq.um@exemplo.com.br', 1), ('PESQ CONTATO DOIS', 'pesq.dois@exemplo.com.br', 1)")
+        Try
+            Dim emails As String = ""
+            Dialogos.Quando("frm_PesqEmail_Contatos", Sub(p)
+                Dim linhas = Pesquisar(p, 0, 0, "PESQ CONTATO")
+                linhas(0).Selected = True
+                linhas(1).Selected = True
+                emails = linhas(0).Cells("DS_EMAIL").Value & ";" & linhas(1).Cells("DS_EMAIL").Value
+                Chamar(p, "btn_MultiSelecao_Click", p, EventArgs.Empty)
+            End Sub)
+            ' the e-mail window opened without a report (frmVisualizacaoWeb's "Enviar por E-mail"), its Contatos button
+            Dim email = Padrao(Of frm_Email)()
+            Campo(email, "txt_Destinatario").Text = ""
+            Chamar(email, "btn_Contatos_Click", email, EventArgs.Empty)
+            Assert.Equal("pesq.um@exemplo.com.br;pesq.dois@exemplo.com.br", emails)
+            Assert.Equal(emails, Campo(email, "txt_Destinatario").Text)
+        Finally
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_ENTIDADES WHERE DS_ENTIDADE LIKE 'PESQ CONTATO %'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Cidade_digitada_pelo_nome_abre_a_pesquisa_ja_filtrada()
         Entrar()
         Dim nomes As List(Of String) = Nothing
