@@ -77,16 +77,16 @@ Partial Public Class frm_Rel_Agricola
                 Filtro = Filtro & " AND (CD_FILIAL = " & Lista_Codigos(txt_Filial.Text, "CD_FILIAL") & ")"
             End If
 
-            If IsNumeric(txt_Empresa.Text) Then
-                Filtro = Filtro & " AND (CD_EMPRESA = " & Replace(txt_Empresa.Text, ";", " OR CD_EMPRESA = ") & ")"
+            If Trim(txt_Empresa.Text) <> "" Then
+                Filtro = Filtro & " AND (CD_EMPRESA = " & Lista_Codigos(txt_Empresa.Text, "CD_EMPRESA") & ")"
             End If
 
-            If IsNumeric(txt_Produto.Text) Then
-                Filtro = Filtro & " AND (CD_PRODUTO = " & Replace(txt_Produto.Text, ";", " OR CD_PRODUTO = ") & ")"
+            If Trim(txt_Produto.Text) <> "" Then
+                Filtro = Filtro & " AND (CD_PRODUTO = " & Lista_Codigos(txt_Produto.Text, "CD_PRODUTO") & ")"
             End If
 
-            If IsNumeric(txt_SubGrupo.Text) Then
-                Filtro = Filtro & " AND (CD_SUBGRUPO = " & Replace(txt_SubGrupo.Text, ";", " OR CD_SUBGRUPO = ") & ")"
+            If Trim(txt_SubGrupo.Text) <> "" Then
+                Filtro = Filtro & " AND (CD_SUBGRUPO = " & Lista_Codigos(txt_SubGrupo.Text, "CD_SUBGRUPO") & ")"
             End If
 
             If Trim(txt_Entidade.Text) <> "" Then
