@@ -46,13 +46,13 @@ Partial Public Class frm_Rel_Agricola_OLD
             ' on the client's regional date format. BETWEEN includes both ends.
             sSql &= " AND (DT_LANCAMENTO BETWEEN CONVERT(DATETIME, '" & Format(CDate(txt_DtInicial.Text), "yyyy-MM-dd") & "', 102) AND CONVERT(DATETIME, '" & Format(CDate(txt_DtFinal.Text), "yyyy-MM-dd") & "', 102))"
             ' Blank or non-numeric filter fields are simply left out of the WHERE clause.
-            If IsNumeric(txt_Filial.Text) Then sSql &= " AND (CD_FILIAL = " & txt_Filial.Text & ")"
-            If IsNumeric(txt_Empresa.Text) Then sSql &= " AND (CD_EMPRESA = " & txt_Empresa.Text & ")"
+            If IsNumeric(txt_Filial.Text) Then sSql &= " AND (CD_FILIAL = " & CLng(txt_Filial.Text) & ")"
+            If IsNumeric(txt_Empresa.Text) Then sSql &= " AND (CD_EMPRESA = " & CLng(txt_Empresa.Text) & ")"
             ' The product field accepts a list. "7;12" becomes "(CD_MATERIAL = 7 OR CD_MATERIAL =
             ' 12)". The outer parentheses keep the OR from escaping the surrounding ANDs.
             If Codigos_Numericos(txt_Produto.Text) <> "" Then sSql &= " AND (CD_MATERIAL = " & Replace(Codigos_Numericos(txt_Produto.Text), ";", " OR CD_MATERIAL = ") & ")"
-            If IsNumeric(txt_SubGrupo.Text) Then sSql &= " AND (CD_SUBGRUPO = " & txt_SubGrupo.Text & ")"
-            If IsNumeric(txt_Entidade.Text) Then sSql &= " AND (CD_CLIENTE = " & txt_Entidade.Text & ")"
+            If IsNumeric(txt_SubGrupo.Text) Then sSql &= " AND (CD_SUBGRUPO = " & CLng(txt_SubGrupo.Text) & ")"
+            If IsNumeric(txt_Entidade.Text) Then sSql &= " AND (CD_CLIENTE = " & CLng(txt_Entidade.Text) & ")"
 
             frm_Principal.st_Status.Text = "Aguarde... Limpando Tabelas Temporárias."
             Application.DoEvents()
@@ -275,25 +275,25 @@ Partial Public Class frm_Rel_Agricola_OLD
             ' This report filters on the entry date (DT_ENTRADA), not DT_LANCAMENTO.
             Dim sSql As String = "(CD_LANCAMENTO > 0)"
             sSql &= " AND (DT_ENTRADA BETWEEN CONVERT(DATETIME, '" & Format(CDate(txt_DtInicial.Text), "yyyy-MM-dd") & "', 102) AND CONVERT(DATETIME, '" & Format(CDate(txt_DtFinal.Text), "yyyy-MM-dd") & "', 102))"
-            If IsNumeric(txt_Filial.Text) Then sSql &= " AND (CD_FILIAL = " & txt_Filial.Text & ")"
-            If IsNumeric(txt_Empresa.Text) Then sSql &= " AND (CD_EMPRESA = " & txt_Empresa.Text & ")"
+            If IsNumeric(txt_Filial.Text) Then sSql &= " AND (CD_FILIAL = " & CLng(txt_Filial.Text) & ")"
+            If IsNumeric(txt_Empresa.Text) Then sSql &= " AND (CD_EMPRESA = " & CLng(txt_Empresa.Text) & ")"
             ' Here the product must be a single numeric code; a list is ignored.
-            If IsNumeric(txt_Produto.Text) Then sSql &= " AND (CD_PRODUTO = " & txt_Produto.Text & ")"
-            If IsNumeric(txt_SubGrupo.Text) Then sSql &= " AND (CD_SUBGRUPO = " & txt_SubGrupo.Text & ")"
-            If IsNumeric(txt_Entidade.Text) Then sSql &= " AND (CD_ENTIDADE = " & txt_Entidade.Text & ")"
-            If IsNumeric(txt_Operacao.Text) Then sSql &= " AND (CD_OPERACAO = " & txt_Operacao.Text & ")"
+            If IsNumeric(txt_Produto.Text) Then sSql &= " AND (CD_PRODUTO = " & CLng(txt_Produto.Text) & ")"
+            If IsNumeric(txt_SubGrupo.Text) Then sSql &= " AND (CD_SUBGRUPO = " & CLng(txt_SubGrupo.Text) & ")"
+            If IsNumeric(txt_Entidade.Text) Then sSql &= " AND (CD_ENTIDADE = " & CLng(txt_Entidade.Text) & ")"
+            If IsNumeric(txt_Operacao.Text) Then sSql &= " AND (CD_OPERACAO = " & CLng(txt_Operacao.Text) & ")"
             ' Status accepts a semicolon list here, built the same way as the product list in
             ' Controle_Entrega.
             If Codigos_Numericos(txt_Status.Text) <> "" Then sSql &= " AND (CD_STATUS = " & Replace(Codigos_Numericos(txt_Status.Text), ";", " OR CD_STATUS = ") & ")"
-            If IsNumeric(txt_Classe.Text) Then sSql &= " AND (CD_CLASSE = " & txt_Classe.Text & ")"
+            If IsNumeric(txt_Classe.Text) Then sSql &= " AND (CD_CLASSE = " & CLng(txt_Classe.Text) & ")"
             ' A service typed with a decimal comma, such as 1,5, is sent as 1.5, since SQL
             ' literals use a dot.
             If IsNumeric(txt_Servicos.Text) Then sSql &= " AND (NR_SERVICO = " & Replace(txt_Servicos.Text, ",", ".") & ")"
-            If IsNumeric(txt_Safra.Text) Then sSql &= " AND (CD_SAFRA = " & txt_Safra.Text & ")"
-            If IsNumeric(txt_Area.Text) Then sSql &= " AND (CD_AREA = " & txt_Area.Text & ")"
-            If IsNumeric(txt_Transportador.Text) Then sSql &= " AND (CD_TRANSPORTADOR = " & txt_Transportador.Text & ")"
-            If IsNumeric(txt_Variedade.Text) Then sSql &= " AND (CD_VARIEDADE = " & txt_Variedade.Text & ")"
-            If IsNumeric(txt_Lavoura.Text) Then sSql &= " AND (CD_LAVOURA = " & txt_Lavoura.Text & ")"
+            If IsNumeric(txt_Safra.Text) Then sSql &= " AND (CD_SAFRA = " & CLng(txt_Safra.Text) & ")"
+            If IsNumeric(txt_Area.Text) Then sSql &= " AND (CD_AREA = " & CLng(txt_Area.Text) & ")"
+            If IsNumeric(txt_Transportador.Text) Then sSql &= " AND (CD_TRANSPORTADOR = " & CLng(txt_Transportador.Text) & ")"
+            If IsNumeric(txt_Variedade.Text) Then sSql &= " AND (CD_VARIEDADE = " & CLng(txt_Variedade.Text) & ")"
+            If IsNumeric(txt_Lavoura.Text) Then sSql &= " AND (CD_LAVOURA = " & CLng(txt_Lavoura.Text) & ")"
 
             frm_Principal.st_Status.Text = "Aguarde... Limpando Tabelas Temporárias."
             Application.DoEvents()
