@@ -52,6 +52,28 @@ Public Class AviacaoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Aeronave_editada_guarda_a_data_de_cadastro()
+        Dim f = Abrir(Of frm_Aviacao_Aeronave)()
+        Dim fornecedor = Valor("SELECT MIN(CD_ENTIDADE) FROM DBO.SEL_ENTIDADES WHERE X_FORNECEDOR = 1")
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_AVIACAO_AERONAVE (CD_EMPRESA, CD_FILIAL, CD_FORNECEDOR, DS_PREFIXO, DS_MODELO, HR_TOTAIS, NR_SERIE, DT_VALIDADE_CA, HR_APOS_REVISAO, " &
+                                  $"CD_FABRICANTE_MOTOR, DS_MOTOR_MODELO, HR_MOTOR_TOTAL, NR_MOTOR_SERIE, DT_CADASTRO) VALUES (1, 1, {fornecedor}, 'PR-DTC', 'IPANEMA 202', '10:30', '200124', " &
+                                  $"CURRENT_DATE + 365, '02:00', {fornecedor}, 'LYCOMING', '10:30', 'L-78', '2020-01-02')")
+        Dim codigo = CLng(Valor("SELECT MAX(CD_AERONAVE) FROM DBO.TBL_AVIACAO_AERONAVE"))
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Localizar(f, "frm_PesqAviacao_Aeronave", codigo)
+            Tecla(f, Variaveis.Cd_Editar)
+            Assert.True(Digitar(f, "txt_Modelo", "IPANEMA 203"))
+            Tecla(f, Variaveis.Cd_Salvar)
+            Assert.Equal("IPANEMA 203", Valor("SELECT DS_MODELO FROM DBO.TBL_AVIACAO_AERONAVE WHERE CD_AERONAVE = " & codigo))
+            Assert.Equal(New Date(2020, 1, 2), CDate(Valor("SELECT DT_CADASTRO FROM DBO.TBL_AVIACAO_AERONAVE WHERE CD_AERONAVE = " & codigo)))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_AVIACAO_AERONAVE WHERE CD_AERONAVE = " & codigo)
+        End Try
+    End Sub
+
     ''' <summary>A new report with client, culture and service (picked through their search screens), aircraft and pilot.</summary>
     Private Shared Function NovoRelatorio() As frm_Aviacao_Relatorio_Aplicacao
         Dim f = Abrir(Of frm_Aviacao_Relatorio_Aplicacao)()
@@ -193,6 +215,26 @@ Public Class AviacaoTests
             Campo(f, "txt_Valor_Total").Text = "3900"
             Chamar(f, "txt_Valor_Total_GotFocus", f, EventArgs.Empty)
             Assert.Equal(3900.0, CDbl(Campo(f, "txt_Valor_Total").Text))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Totais_com_um_campo_vazio_nao_derrubam_a_tela()
+        Dim f = Abrir(Of frm_Aviacao_Relatorio_Aplicacao)()
+        Try
+            Tecla(f, Variaveis.Cd_Novo)
+            Campo(f, "txt_Hora_Inicial_Horimetro").Text = ""
+            Campo(f, "txt_Hora_Final_Horimetro").Text = CStr(1250.5)
+            Chamar(f, "txt_Numero_Total_Horas_GotFocus", f, EventArgs.Empty)
+
+            Campo(f, "txt_Valor_Unitario").Text = "35"
+            Campo(f, "txt_Numero_Hectares").Text = "120"
+            Campo(f, "txt_Desconto").Text = "200"
+            Campo(f, "txt_Valor_Total").Text = ""
+            Chamar(f, "txt_Valor_Total_GotFocus", f, EventArgs.Empty)
+            Assert.Equal(4000.0, CDbl(Campo(f, "txt_Valor_Total").Text))
         Finally
             Fechar(f)
         End Try
