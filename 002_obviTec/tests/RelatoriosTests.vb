@@ -282,6 +282,29 @@ Public Class RelatoriosTests
     End Sub
 
     <Fact>
+    Public Sub Movimento_de_contratos_filtra_por_uma_lista_de_filiais()
+        Dim ticket = "SELECT CD_LANCAMENTO FROM DBO.SRE_TMP_CEREAIS_CONTRATOS WHERE CD_USUARIO = " & Variaveis.Codigo_Usuario & " AND CD_LANCAMENTO = 990041"
+        Limpar()
+        ConexaoBd.CnBanco.Execute($"INSERT INTO DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA (CD_LANCAMENTO, CD_EMPRESA, CD_FILIAL, CD_STATUS, CD_OPERACAO, CD_ENTIDADE, CD_PRODUTO, CD_CONTRATO, DT_ENTRADA) " &
+                                  $"VALUES (990041, 1, 1, 2, 1, {Entidade()}, 1, 1, LOCALTIMESTAMP)")
+        Dim f = Menu("mnu_Pesagem_Relatorios_Saldos_Contratos", "frm_Rel_Agricola_Saldos_Contratos")
+        Try
+            Datas(f, Date.Today, Date.Today)
+            Campo(f, "txt_Filial").Text = "2;3"
+            Executar(f)
+            Assert.Null(Valor(ticket))
+
+            Dialogos.Iniciar()
+            Campo(f, "txt_Filial").Text = "2;1"
+            Executar(f)
+            Assert.Equal(990041, CInt(Valor(ticket)))
+        Finally
+            Limpar()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Relatorios_de_pesagem_leem_os_tickets_e_filtram_pela_safra()
         Dim e = Entidade(), p = CLng(Valor("SELECT MIN(CD_MATERIAL) FROM DBO.TBL_MATERIAIS"))
         Dim safra = CLng(Valor("SELECT MIN(CD_SAFRA) FROM DBO.TBL_CEREAIS_SAFRAS"))
