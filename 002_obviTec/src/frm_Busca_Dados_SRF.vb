@@ -67,7 +67,7 @@ Public Class frm_Busca_Dados_SRF
             If Dados Is Nothing Then Exit Sub
 
             Dim Rst As ADODB.Recordset = Funcoes.Executar_Consulta(CnBanco,
-                "SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE DBO.LIMPAR_CNPJ_ALFANUMERICO(NR_CPFCNPJ) = DBO.NUMEROS_STRING(?)", Dados("cnpj"))
+                "SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE DBO.LIMPAR_CNPJ_ALFANUMERICO(NR_CPFCNPJ) = DBO.LIMPAR_CNPJ_ALFANUMERICO(?)", Dados("cnpj"))
             Dim Cd_Entidade As Long = If(Rst.EOF, 0, CLng(Rst.Fields(0).Value))
             Rst.Close()
 
