@@ -82,6 +82,7 @@ Partial Public Class frm_Clientes
                 With rsCidade
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Cidade, "Nenhuma Cidade com este Código.")
+                        lbl_Cidade.Text = ""
                         ' Cancelling keeps focus in the box until a code that exists is typed or
                         ' picked.
                         e.Cancel = True
@@ -384,6 +385,7 @@ Partial Public Class frm_Clientes
                     ' An unknown code keeps focus in the box, the same as for the city.
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Regiao, "Nenhuma Região com este Código.")
+                        lbl_Regiao.Text = ""
                         e.Cancel = True
                     Else
                         lbl_Regiao.Text = .Fields("DS_REGIAO").Value
