@@ -263,6 +263,7 @@ Partial Public Class frm_Transportador
                 If RG_Consulta.RecordCount = 0 Then
 
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Regiao, "Nenhuma Região com este Código.")
+                    lbl_Regiao.Text = ""
                     ' Cancel keeps focus in the field until a code that exists is entered.
                     e.Cancel = True
 
@@ -341,6 +342,7 @@ Partial Public Class frm_Transportador
                 If RG_Consulta.RecordCount = 0 Then
 
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Cidade, "Nenhuma Cidade com este Código.")
+                    lbl_Cidade.Text = ""
                     e.Cancel = True
 
                 Else
@@ -402,6 +404,7 @@ Partial Public Class frm_Transportador
                 If RG_Consulta.RecordCount = 0 Then
 
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Atividade, "Nenhuma Atividade com este Código.")
+                    lbl_Atividade.Text = ""
                     e.Cancel = True
 
                 Else
