@@ -109,6 +109,7 @@ Partial Public Class frmTransportadorVeiculos
                     If .RecordCount = 0 Then
 
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Modelo, "Nenhum Registro com este Código.")
+                        lbl_Modelo.Text = ""
                         e.Cancel = True
 
                     Else
@@ -252,6 +253,7 @@ Partial Public Class frmTransportadorVeiculos
                     If .RecordCount = 0 Then
 
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Proprietario, "Nenhum Registro com este Código.")
+                        lbl_Proprietario.Text = ""
                         e.Cancel = True
 
                     Else
@@ -600,6 +602,7 @@ Partial Public Class frmTransportadorVeiculos
                 If Tb.RecordCount = 0 Then
 
                     Call Provider_Erro(frm_Principal.ErrorProvider, txt_Conta_Gerencial, "Nenhum Registro com este Código")
+                    lbl_Conta_Gerencial.Text = ""
                     e.Cancel = True
 
                 Else
