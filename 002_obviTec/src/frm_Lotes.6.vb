@@ -151,6 +151,7 @@ Partial Public Class frm_Lotes
                     ' text is no longer numeric.
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Marca, "Nenhuma Marca com este Código.")
+                        lbl_Marca.Text = ""
                         e.Cancel = True
                     Else
                         ' Assigning a null DS_MARCA to Text throws; the Catch reports it and the
@@ -227,6 +228,7 @@ Partial Public Class frm_Lotes
 
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Variedade, "Nenhum Registro com este Código")
+                        lbl_Variedade.Text = ""
                         ' Focus stays here until a known variety code is typed or the field is
                         ' cleared.
                         e.Cancel = True
@@ -298,6 +300,7 @@ Partial Public Class frm_Lotes
 
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Classe, "Nenhum Registro com este Código")
+                        lbl_Classe.Text = ""
                         e.Cancel = True
                     Else
                         lbl_Classe.Text = .Fields("DS_CLASSE").Value
@@ -367,6 +370,7 @@ Partial Public Class frm_Lotes
 
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Safra, "Nenhum Registro com este Código")
+                        lbl_Safra.Text = ""
                         e.Cancel = True
                     Else
                         lbl_Safra.Text = .Fields("DS_SAFRA").Value
