@@ -934,6 +934,7 @@ Public Class frm_Cereais_Variacao_Precos
 
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Produto, "Nenhum Registro com este Código.")
+                        lbl_Produto.Text = ""
                         e.Cancel = True
                     Else
                         lbl_Produto.Text = !DS_MATERIAL.Value
@@ -1022,6 +1023,7 @@ Public Class frm_Cereais_Variacao_Precos
 
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Filial, "Nenhuma Filial com este Código")
+                        lbl_Filial.Text = ""
                         e.Cancel = True
                     Else
                         lbl_Filial.Text = !DS_FILIAL.Value
@@ -1107,6 +1109,7 @@ Public Class frm_Cereais_Variacao_Precos
 
                     If .RecordCount = 0 Then
                         Call Provider_Erro(frm_Principal.ErrorProvider, txt_Operacao, "Nenhum Registro com este Código")
+                        lbl_Operacao.Text = ""
                         e.Cancel = True
                     Else
                         lbl_Operacao.Text = !DS_OPERACAO.Value
