@@ -197,6 +197,7 @@ Partial Public Class frm_Transportador
 
                 RG_Consulta.Close()
                 RG_Consulta = Nothing
+                frm_Principal.st_Status.Text = "Pronto."
 
                 Exit Sub
 
@@ -277,6 +278,7 @@ Partial Public Class frm_Transportador
 
                 RG_Consulta.Close()
                 RG_Consulta = Nothing
+                frm_Principal.st_Status.Text = "Pronto."
 
             Else
 
@@ -417,6 +419,7 @@ Partial Public Class frm_Transportador
 
                 RG_Consulta.Close()
                 RG_Consulta = Nothing
+                frm_Principal.st_Status.Text = "Pronto."
 
             Else
 
