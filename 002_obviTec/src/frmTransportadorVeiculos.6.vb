@@ -122,6 +122,7 @@ Partial Public Class frmTransportadorVeiculos
                     .Close()
                     Tb = Nothing
                 End With
+                frm_Principal.st_Status.Text = "Pronto."
 
             Else
 
@@ -266,6 +267,7 @@ Partial Public Class frmTransportadorVeiculos
                     .Close()
                     Tb = Nothing
                 End With
+                frm_Principal.st_Status.Text = "Pronto."
 
             Else
 
@@ -614,6 +616,7 @@ Partial Public Class frmTransportadorVeiculos
 
                 Tb.Close()
                 Tb = Nothing
+                frm_Principal.st_Status.Text = "Pronto."
 
             Else
 
