@@ -523,6 +523,7 @@ Partial Public Class frm_Cereais_Operacoes
 
                 tb_Serie_NF.Close()
                 tb_Serie_NF = Nothing
+                frm_Principal.st_Status.Text = "Pronto."
 
             Else
                 lbl_Serie_Padrao_NF.Text = ""
