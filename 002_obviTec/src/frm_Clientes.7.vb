@@ -548,6 +548,7 @@ Partial Public Class frm_Clientes
 
             rsCliente.Open(rsSql, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
             rsSql = String.Empty
+            frm_Principal.st_Status.Text = "Pronto."
 
             With rsCliente
                 If .RecordCount > 0 Then
