@@ -263,4 +263,25 @@ Public Class TransportadorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Veiculo_com_RG_pontuado_editado_e_gravado_mantem_o_RG()
+        Entrar()
+        Dim transportador = Novo_Transportador("TRANSPORTADORA DO RG")
+        ConexaoBd.CnBanco.Execute("INSERT INTO DBO.TBL_ENTIDADES_VEICULOS (CD_TRANSPORTADOR, DS_VEICULO, NR_PLACA, CD_UF_PLACA, NR_RG, NR_TIPO_HORIMETRO, X_ATIVO) " &
+                                  "VALUES (" & transportador & ", 'CAMINHAO DO RG', 'RGT1A23', (SELECT CD_ESTADO FROM DBO.TBL_ENDERECO_ESTADOS WHERE DS_UF = 'RS'), '12.345.678-9', 0, 1)")
+        Dim onde = " FROM DBO.TBL_ENTIDADES_VEICULOS WHERE CD_TRANSPORTADOR = " & transportador
+        Dim f = Abrir(Of frmTransportadorVeiculos)()
+        Try
+            Codigo_Pesquisado = CLng(Valor("SELECT CD_VEICULO" & onde))
+            Chamar(f, "Localizar")
+            Chamar(f, "frm_Transportador_Veiculos_KeyDown", f, New KeyEventArgs(CType(Variaveis.Cd_Editar, Keys)))
+            Chamar(f, "frm_Transportador_Veiculos_KeyDown", f, New KeyEventArgs(CType(Variaveis.Cd_Salvar, Keys)))
+            Assert.Equal("12.345.678-9", CStr(Valor("SELECT NR_RG" & onde)))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE" & onde)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_ENTIDADES WHERE CD_ENTIDADE = " & transportador)
+        End Try
+    End Sub
+
 End Class
