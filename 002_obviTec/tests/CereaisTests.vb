@@ -476,4 +476,20 @@ Public Class CereaisTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Variacao_de_preco_recusa_periodo_que_cruza_outro()
+        Dim f = Abrir(Of frm_Cereais_Variacao_Precos)()
+        ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE DT_INICIO >= '2040-01-01'")
+        Try
+            Assert.True(Variacao(f, New Date(2042, 5, 1), New Date(2042, 5, 31), "150"))
+            Dialogos.Responder(DialogResult.No, DialogResult.OK)
+            Assert.False(Variacao(f, New Date(2042, 5, 20), New Date(2042, 6, 10), "160"))
+            Assert.Contains("INTERVALO DE VARIAÇÃO DE PREÇO JÁ CADASTRADO", Dialogos.UltimaMensagem())
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE DT_INICIO >= '2040-01-01'")))
+        Finally
+            Fechar(f)
+            ConexaoBd.CnBanco.Execute("DELETE FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE DT_INICIO >= '2040-01-01'")
+        End Try
+    End Sub
+
 End Class
