@@ -246,4 +246,27 @@ Public Class ClientesTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Inscricao_de_produtor_com_campos_faltando_fica_aberta_ao_salvar_na_saida()
+        Entrar()
+        Dim cliente = Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '529.982.247-25'")
+        Dim i As New frmClientesInscricoesProdutor(CStr(cliente))
+        Try
+            i.Show()
+            Application.DoEvents()
+            Campo(i, "txtDescricao").Text = "FAZENDA SEM ENDERECO"
+            Dialogos.Responder(DialogResult.Yes, DialogResult.OK)
+            i.Close()
+            Application.DoEvents()
+            Assert.Equal("Existem Campos que ainda não Foram Válidados. Favor Corrigir!", Dialogos.UltimaMensagem())
+            Assert.True(i.Visible)
+            Assert.Equal("FAZENDA SEM ENDERECO", Campo(i, "txtDescricao").Text)
+        Finally
+            Dialogos.Responder(DialogResult.No)
+            i.Close()
+            i.Dispose()
+            Provedor().Clear()
+        End Try
+    End Sub
+
 End Class
