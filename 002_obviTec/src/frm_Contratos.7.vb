@@ -250,11 +250,16 @@ Partial Public Class frm_Contratos
 
     Private Sub txt_Cod_Outro_Recebedor_Validating(sender As Object, e As CancelEventArgs) Handles txt_Cod_Outro_Recebedor.Validating
         ' An empty code clears the description without a lookup.
-        If txt_Cod_Outro_Recebedor.Text <> "" Then
-            lblOutroRecebedor.Text = RetornarDescricaoRecebedor()
-        Else
-            lblOutroRecebedor.Text = ""
-        End If
+        Try
+            If txt_Cod_Outro_Recebedor.Text <> "" Then
+                lblOutroRecebedor.Text = RetornarDescricaoRecebedor()
+            Else
+                lblOutroRecebedor.Text = ""
+            End If
+        Catch ex As Exception
+            Trata_Erros(ex.Message & vbNewLine & _
+                        "Natureza do Evento: " & Reflection.MethodInfo.GetCurrentMethod.Name, "")
+        End Try
     End Sub
 
     Private Sub txtLavoura_KeyDown(sender As Object, e As KeyEventArgs) Handles txtLavoura.KeyDown
