@@ -445,6 +445,54 @@ Public Class ContratosTests
     End Sub
 
     <Fact>
+    Public Sub Notas_da_transferencia_valem_peso_vezes_valor_unitario_com_o_Senar_sobre_esse_total()
+        Dim f = Abrir(Of frm_Cereais_Transferencia_Produtor)()
+        Try
+            Assert.True(Digitar(f, "txt_DtLancamento", Date.Today.ToString("dd/MM/yyyy")))
+            Assert.True(Digitar(f, "txt_Operacao", Valor("SELECT CD_OPERACAO FROM DBO.TBL_CEREAIS_OPERACOES WHERE NR_TIPO_OPERACAO = 4")))
+            Assert.True(Digitar(f, "txt_Produto", Valor(Soja)))
+            Assert.True(Digitar(f, "txt_Produtor_Saida", Valor(Produtor)))
+            Assert.True(Digitar(f, "txt_Produtor_Entrada", Valor("SELECT CD_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE NR_CPFCNPJ = '123.456.789-09'")))
+            Assert.True(Digitar(f, "txt_Nr_Peso", 1000))
+            Assert.True(Digitar(f, "txtValorUnitario", "2,5"))
+            Dialogos.Responder(DialogResult.Yes)
+            Autorizar()
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = Campo(f, "lbl_Cod").Text
+            Assert.True(IsNumeric(codigo), Dialogos.UltimaMensagem())
+
+            ' Both producers' notes: header and item 1.000 x 2,50, the producers' Senar (0,20%) on that total.
+            Clicar(f, "btnGerarNota")
+            Assert.Equal("2500.00|2500.00|5.00", CStr(Valor("SELECT STRING_AGG(DISTINCT N.VL_TOTAL || '|' || I.VL_TOTAL || '|' || I.VL_SENAR, ';') FROM DBO.TBL_OUTRAS_NOTAS N " &
+                                                         "JOIN DBO.TBL_OUTRAS_NOTAS_ITENS I ON I.CD_LANCAMENTO = N.CD_LANCAMENTO WHERE N.CD_TRANSFERENCIA_PRODUTOR = " & codigo)))
+            Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM DBO.TBL_OUTRAS_NOTAS WHERE CD_TRANSFERENCIA_PRODUTOR = " & codigo)))
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Relatorio_de_contratos_filtra_situacao_tipo_e_soja_declarada_juntos()
+        Entrar()
+        Dim f = Pelo_Menu(Of frmRelatorioContrato)("tsmContratos")
+        Try
+            CType(Campo(f, "cbxStatus"), ComboBox).SelectedIndex = 1
+            CType(Campo(f, "cbxTipoContrato"), ComboBox).SelectedIndex = 1
+            CType(Campo(f, "cmb_Soja_Monsanto"), ComboBox).SelectedIndex = 1
+            Dim antes = Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().ToList()
+            Chamar(f, "btn_Executar_Click", f, EventArgs.Empty)
+            Application.DoEvents()
+            Dim janela = Application.OpenForms.OfType(Of frm_Relatorio_Padrao)().First(Function(j) Not antes.Contains(j))
+            Dim relatorio = CType(janela.Viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            janela.Close()
+            Assert.Equal(" AND TBL_CEREAIS_CONTRATOS.CD_STATUS = 1 AND TBL_CEREAIS_CONTRATOS.NR_TIPO_CONTRATO = 0 AND (TBL_CEREAIS_CONTRATOS.NR_MONSANTO_SOJA = 1)",
+                         CStr(relatorio.ParameterFields.Find("filtros").CurrentValue))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Cliente_gravado_com_CPF_mascarado_e_IE_isento()
         Dim f = Abrir(Of frm_Clientes)()
         Try
