@@ -1,4 +1,0 @@
-Partial Class frm_Rel_Aplicacao_Aerea
-    Inherits System.Windows.Forms.Form
-
-End Class
