@@ -102,10 +102,10 @@ Partial Public Class frm_Contratos
     Private Function DescontarFunruralTotal() As Double
         If IsNumeric(txtTotalRCV.Text) AndAlso IsNumeric(txtValorFunrural.Text) Then
             If chkGerarDescontoFunrural.Checked Then
-                Return CDbl(CDbl(txtTotalRCV.Text) - CDbl(txtValorFunrural.Text))
+                Return CDbl(txtTotalRCV.Text) - CDbl(txtValorFunrural.Text)
 
             Else
-                Return CDbl(CDbl(txtTotalRCV.Text) + CDbl(txtValorFunrural.Text))
+                Return CDbl(txtTotalRCV.Text) + CDbl(txtValorFunrural.Text)
             End If
         End If
     End Function
@@ -116,9 +116,9 @@ Partial Public Class frm_Contratos
     Private Function DescontarSenarTotal() As Double
         If IsNumeric(txtTotalRCV.Text) AndAlso IsNumeric(txtValorSenar.Text) Then
             If chkGerarDescontoSenar.Checked Then
-                Return CDbl(CDbl(txtTotalRCV.Text) - CDbl(txtValorSenar.Text))
+                Return CDbl(txtTotalRCV.Text) - CDbl(txtValorSenar.Text)
             Else
-                Return CDbl(CDbl(txtTotalRCV.Text) + CDbl(txtValorSenar.Text))
+                Return CDbl(txtTotalRCV.Text) + CDbl(txtValorSenar.Text)
             End If
         End If
     End Function
@@ -136,10 +136,10 @@ Partial Public Class frm_Contratos
                 ' With a total of 1000 and a royalty of 20 this returns 980. If txtTotalRCV then
                 ' shows 980, the earlier royalty is 20 and the new one is 25, a later call returns
                 ' 1000 - 25 = 975.
-                Return CDbl(_valorTotalContrato - CDbl(txtValorRoyalties.Text))
+                Return _valorTotalContrato - CDbl(txtValorRoyalties.Text)
             Else
                 _valorTotalContrato = CDbl(txtTotalRCV.Text) + _valorAnteriorRoyaltie
-                Return CDbl(_valorTotalContrato - CDbl(txtValorRoyalties.Text))
+                Return _valorTotalContrato - CDbl(txtValorRoyalties.Text)
             End If
         End If
     End Function
