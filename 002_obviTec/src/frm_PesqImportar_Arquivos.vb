@@ -148,7 +148,7 @@ Public Class frm_PesqImportar_Arquivos
 
             sta_Info.Text = "Aguarde... Selecionando Dados."
 
-            Select Case CType(Variaveis.frm_Chamou, String)
+            Select Case Variaveis.frm_Chamou
 
                 Case ""
 
@@ -172,7 +172,7 @@ Public Class frm_PesqImportar_Arquivos
             sta_Info.Text = "Aguarde... Selecionando Dados."
 
             '' *** Retorna o Código do Arquivo Selecionado Caso tenha sido Chamado de uma Janela Anterior.
-            Select Case CType(Variaveis.frm_Chamou, String)
+            Select Case Variaveis.frm_Chamou
 
                 ' Only this caller gets the chosen code back through Codigo_Pesquisado; for any
                 ' other caller the window just closes.
