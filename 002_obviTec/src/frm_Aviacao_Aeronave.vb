@@ -61,7 +61,7 @@ Public Class frm_Aviacao_Aeronave
             System.Windows.Forms.Application.DoEvents()
 
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Habilita_Campo(2, Me)
+                Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -70,11 +70,11 @@ Public Class frm_Aviacao_Aeronave
                 Select Case Comando
                     Case 1 'NOVO
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                         Else
-                            Habilita_Campo(2, Me)
+                            Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -99,7 +99,7 @@ Public Class frm_Aviacao_Aeronave
 
                     Case 3 'EDITAR
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
 
@@ -112,7 +112,7 @@ Public Class frm_Aviacao_Aeronave
                             btn_Cancelar.Enabled = True
                         End If
                     Case 4 'SALVAR / CANCELAR
-                        Habilita_Campo(2, Me)
+                        Habilita_Campo(Campo_Desabilitado, Me)
 
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
                             btn_Novo.Enabled = True

@@ -66,7 +66,7 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
 
             'Le as permissões do usuário e configura...
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Habilita_Campo(2, Me)
+                Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -78,12 +78,12 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
                     ' filled in, but saving stays disabled.
                     Case 1      'Novo...
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                             txt_Data_Lancamento.Text = Busca_DataHora_Servidor(1)
                         Else
-                            Habilita_Campo(2, Me)
+                            Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -116,7 +116,7 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
                     ' Without alter rights this command changes nothing.
                     Case 3      'Alterar...
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
                             If TbPermissoes.Fields("X_EXCLUIR").Value = True Then
@@ -129,7 +129,7 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
 
                     Case 4      'Cancelar...
 
-                        Habilita_Campo(2, Me)
+                        Habilita_Campo(Campo_Desabilitado, Me)
 
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
                             btn_Novo.Enabled = True

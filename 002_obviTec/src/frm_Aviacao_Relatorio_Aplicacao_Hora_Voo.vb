@@ -47,7 +47,7 @@ Public Class frm_Aviacao_Relatorio_Aplicacao_Hora_Voo
     Private Sub Controla_Botoes(ByVal Comando As Byte)
         Try
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Habilita_Campo(2, Me)
+                Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -66,7 +66,7 @@ Public Class frm_Aviacao_Relatorio_Aplicacao_Hora_Voo
 
                     Case 3 'EDITAR
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
                             btn_Excluir.Enabled = TbPermissoes.Fields("X_EXCLUIR").Value
@@ -74,7 +74,7 @@ Public Class frm_Aviacao_Relatorio_Aplicacao_Hora_Voo
                         End If
 
                     Case 4 'SALVAR / CANCELAR
-                        Habilita_Campo(2, Me)
+                        Habilita_Campo(Campo_Desabilitado, Me)
                         btn_Novo.Enabled = TbPermissoes.Fields("X_INCLUIR").Value
                         btn_Salvar.Enabled = False
                         btn_Editar.Enabled = TbPermissoes.Fields("X_ALTERAR").Value

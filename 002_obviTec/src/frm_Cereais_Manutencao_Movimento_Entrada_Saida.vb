@@ -40,7 +40,7 @@ Public Class frm_Cereais_Manutencao_Movimento_Entrada_Saida
         Try
             Dim Carregado As Boolean = IsNumeric(lbl_Cod.Text)
             Dim Editando As Boolean = Comando = 3 AndAlso Carregado AndAlso TbPermissoes.Fields("X_ALTERAR").Value = True
-            Call Habilita_Campo(If(Editando, 1, 2), gb_Ticket)
+            Call Habilita_Campo(If(Editando, Campo_Habilitado, Campo_Desabilitado), gb_Ticket)
             txt_Empresa.Enabled = Not Editando
             txt_Ticket.Enabled = Not Editando
             btn_Empresa.Enabled = Not Editando

@@ -71,7 +71,7 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
             Application.DoEvents()
 
             If TbPermissoes!X_INCLUIR = False And TbPermissoes!X_EXCLUIR = False And TbPermissoes!X_ALTERAR = False Then
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -80,11 +80,11 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
                 Select Case Comando
                     Case 1 'Novo
                         If TbPermissoes!X_INCLUIR = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                         Else
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -97,14 +97,14 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
                         frm_Principal.ErrorProvider.Clear()
                     Case 3 'Editar
                         If TbPermissoes!X_ALTERAR = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
                             btn_Excluir.Enabled = (TbPermissoes!X_EXCLUIR = True)
                             btn_Cancelar.Enabled = True
                         End If
                     Case 4 'Salvar
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
                         btn_Novo.Enabled = (TbPermissoes!X_INCLUIR = True)
                         btn_Salvar.Enabled = False
                         btn_Editar.Enabled = (TbPermissoes!X_ALTERAR = True)

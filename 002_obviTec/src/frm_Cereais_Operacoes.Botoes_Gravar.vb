@@ -12,7 +12,7 @@ Partial Public Class frm_Cereais_Operacoes
             Application.DoEvents()
 
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Habilita_Campo(2, Me)
+                Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -21,11 +21,11 @@ Partial Public Class frm_Cereais_Operacoes
                 Select Case Comando
                     Case 1 'Novo
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                         Else
-                            Habilita_Campo(2, Me)
+                            Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -39,7 +39,7 @@ Partial Public Class frm_Cereais_Operacoes
 
                     Case 3 'Alterar
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
                             btn_Excluir.Enabled = TbPermissoes.Fields("X_EXCLUIR").Value = True
@@ -48,7 +48,7 @@ Partial Public Class frm_Cereais_Operacoes
                         End If
 
                     Case 4 'Posicionamento
-                        Habilita_Campo(2, Me)
+                        Habilita_Campo(Campo_Desabilitado, Me)
                         btn_Novo.Enabled = TbPermissoes.Fields("X_INCLUIR").Value = True
                         btn_Salvar.Enabled = False
                         btn_Editar.Enabled = TbPermissoes.Fields("X_ALTERAR").Value = True

@@ -108,7 +108,7 @@ Public Class frm_Cereais_Safras
             ' history snapshot in case 4 is never taken.
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
 
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
 
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
@@ -125,14 +125,14 @@ Public Class frm_Cereais_Safras
 
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
 
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
 
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
 
                         Else
 
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
 
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
@@ -156,7 +156,7 @@ Public Class frm_Cereais_Safras
 
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
 
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
 
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
@@ -179,7 +179,7 @@ Public Class frm_Cereais_Safras
 
                         'Comando = 4 - Posicionamente
 
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
 
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
 

@@ -18,7 +18,7 @@ Partial Public Class frm_Cereais_Tabela_Descontos
             Application.DoEvents()
 
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -27,11 +27,11 @@ Partial Public Class frm_Cereais_Tabela_Descontos
                 Select Case Comando
                     Case 1 'Novo
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                         Else
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -44,14 +44,14 @@ Partial Public Class frm_Cereais_Tabela_Descontos
                         frm_Principal.ErrorProvider.Clear()
                     Case 3 'Editar
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
                             btn_Excluir.Enabled = TbPermissoes.Fields("X_EXCLUIR").Value = True
                             btn_Cancelar.Enabled = True
                         End If
                     Case 4 'Posicionamento
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
                         btn_Novo.Enabled = TbPermissoes.Fields("X_INCLUIR").Value = True
                         btn_Salvar.Enabled = False
                         btn_Editar.Enabled = TbPermissoes.Fields("X_ALTERAR").Value = True

@@ -153,7 +153,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
             ' Without insert, delete and change rights the form is read-only whatever command was
             ' passed.
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -163,11 +163,11 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
 
                     Case 1 ' INCLUIR
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                         Else
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -187,7 +187,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
                     Case 3 ' ALTERAR
                         ' Without change permission the buttons and fields stay as they are.
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
 
@@ -200,7 +200,7 @@ Partial Public Class frm_Cereais_Transferencia_Produtor
                             btn_Cancelar.Enabled = True
                         End If
                     Case 4 ' SALVAR
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
 
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
                             btn_Novo.Enabled = True

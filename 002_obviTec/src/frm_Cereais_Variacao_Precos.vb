@@ -87,7 +87,7 @@ Public Class frm_Cereais_Variacao_Precos
             Application.DoEvents()
 
             If TbPermissoes!X_INCLUIR = False And TbPermissoes!X_EXCLUIR = False And TbPermissoes!X_ALTERAR = False Then
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -96,11 +96,11 @@ Public Class frm_Cereais_Variacao_Precos
                 Select Case Comando
                     Case 1 'Novo
                         If TbPermissoes!X_INCLUIR = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                         Else
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -114,7 +114,7 @@ Public Class frm_Cereais_Variacao_Precos
                         frm_Principal.ErrorProvider.Clear()
                     Case 3 'Editar
                         If TbPermissoes!X_ALTERAR = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
                             If TbPermissoes!X_EXCLUIR = True Then
@@ -125,7 +125,7 @@ Public Class frm_Cereais_Variacao_Precos
                             btn_Cancelar.Enabled = True
                         End If
                     Case 4 'Salvar
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
                         If TbPermissoes!X_INCLUIR = True Then
                             btn_Novo.Enabled = True
                         Else

@@ -113,7 +113,7 @@ Partial Public Class frm_Clientes
                TbPermissoes.Fields("X_EXCLUIR").Value = False And
                TbPermissoes.Fields("X_ALTERAR").Value = False Then
 
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
 
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
@@ -131,7 +131,7 @@ Partial Public Class frm_Clientes
 
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
 
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             ' Excluir stays on for an unsaved record so the entry can be
                             ' discarded. Excluir asks "Cancelar Cadastro?" when there is no
@@ -140,7 +140,7 @@ Partial Public Class frm_Clientes
 
                         Else
 
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
 
@@ -175,7 +175,7 @@ Partial Public Class frm_Clientes
 
                             ''Alterando Cadastro
 
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
 
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
@@ -211,7 +211,7 @@ Partial Public Class frm_Clientes
 
                     Case 4
 
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
 
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
                             btn_Novo.Enabled = True

@@ -198,7 +198,7 @@ Partial Public Class frm_Contratos
             ' In read-only mode all fields are locked, and the shared steps at the end of this
             ' method do not run.
             If FormularioSomenteLeitura() Then
-                Habilita_Campo(2, Me)
+                Habilita_Campo(Campo_Desabilitado, Me)
                 Exit Sub
             End If
 
@@ -232,7 +232,7 @@ Partial Public Class frm_Contratos
                         ' falls through to the lines that disable Salvar and Excluir.
                         If Not ed_Status.Text = "2" Then
 
-                            Habilita_Campo(1, Me)
+                            Habilita_Campo(Campo_Habilitado, Me)
 
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
@@ -248,7 +248,7 @@ Partial Public Class frm_Contratos
                     btn_Salvar.Enabled = False
                     btn_Excluir.Enabled = False
                 Case AcaoFormulario.Localizar
-                    Habilita_Campo(2, Me)
+                    Habilita_Campo(Campo_Desabilitado, Me)
                     btn_Novo.Enabled = _usuarioPremissao.Incluir
                     btn_Salvar.Enabled = False
                     btn_Editar.Enabled = _usuarioPremissao.Alterar

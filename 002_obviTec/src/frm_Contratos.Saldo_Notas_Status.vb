@@ -14,7 +14,7 @@ Partial Public Class frm_Contratos
     ''' contract only, and the status buttons follow the user's Alterar right on a saved contract.
     ''' </summary>
     Private Sub HabilitarCampos(Optional habilitar As Boolean = False)
-        If habilitar Then Habilita_Campo(1, Me)
+        If habilitar Then Habilita_Campo(Campo_Habilitado, Me)
         pnlStatus.Visible = IsNumeric(txtCodigo.Text)
         btnAtualizarStatus.Enabled = IsNumeric(txtCodigo.Text) AndAlso _usuarioPremissao.Alterar
         btnVoltarStatus.Enabled = btnAtualizarStatus.Enabled

@@ -68,7 +68,7 @@ Partial Public Class frm_Lotes
 
             'Permissões do Usuário
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -77,13 +77,13 @@ Partial Public Class frm_Lotes
                 Select Case Comando
                     Case 1
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             ' In new-record mode Excluir serves as discard. Without a numeric
                             ' code, Excluir asks to cancel the entry and runs no DELETE.
                             btn_Excluir.Enabled = True
                         Else
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -100,7 +100,7 @@ Partial Public Class frm_Lotes
                         ' Without X_ALTERAR, command 3 changes nothing, so the form stays in view
                         ' mode.
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Editar.Enabled = False
                             If TbPermissoes.Fields("X_EXCLUIR").Value = True Then
@@ -111,7 +111,7 @@ Partial Public Class frm_Lotes
                             btn_Cancelar.Enabled = True
                         End If
                     Case 4
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
                             btn_Novo.Enabled = True
                         Else

@@ -65,7 +65,7 @@ Public Class frm_Melhoria_PH
             Application.DoEvents()
 
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Call Habilita_Campo(2, Me)
+                Call Habilita_Campo(Campo_Desabilitado, Me)
                 btn_Novo.Enabled = False : btn_Salvar.Enabled = False : btn_Editar.Enabled = False : btn_Excluir.Enabled = False
             Else
 
@@ -74,11 +74,11 @@ Public Class frm_Melhoria_PH
 
                         ' GERENCIAR PERMITIR INCLUIR NOVO CADASTRO.
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True
                             btn_Excluir.Enabled = True
                         Else
-                            Call Habilita_Campo(2, Me)
+                            Call Habilita_Campo(Campo_Desabilitado, Me)
                             btn_Salvar.Enabled = False
                             btn_Excluir.Enabled = False
                         End If
@@ -97,7 +97,7 @@ Public Class frm_Melhoria_PH
                         ' GERENCIAR PERMITIR ALTERAR CADASTRO.
                         If TbPermissoes.Fields("X_ALTERAR").Value = True Then
 
-                            Call Habilita_Campo(1, Me)
+                            Call Habilita_Campo(Campo_Habilitado, Me)
                             btn_Salvar.Enabled = True : btn_Editar.Enabled = False
                             btn_Novo_Intervalo.Enabled = True : btn_Excluir_Intervalo.Enabled = True
 
@@ -112,7 +112,7 @@ Public Class frm_Melhoria_PH
                         End If
                     Case 4 'COMANDO DE CONTROLE DOS BOTOES ADICIONAR, EDITAR E EXCLUIR 
 
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
 
                         ' GERENCIAR GRAVACAO LOGO DEPOIS DO CANCELAMENTO SEM PERMITIR INCLUIR NOVO CADASTRO.
                         If TbPermissoes.Fields("X_INCLUIR").Value = True Then

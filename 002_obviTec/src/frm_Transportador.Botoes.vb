@@ -80,7 +80,7 @@ Partial Public Class frm_Transportador
             ' ignored, because of the Exit Sub before the Select Case.
             If TbPermissoes.Fields("X_INCLUIR").Value = False And TbPermissoes.Fields("X_EXCLUIR").Value = False And
            TbPermissoes.Fields("X_ALTERAR").Value = False Then
-                Call Habilita_Campo(2, Me)                  'DESABILITA TODOS OS CAMPOS DO FORMULÁRIO            
+                Call Habilita_Campo(Campo_Desabilitado, Me)                  'DESABILITA TODOS OS CAMPOS DO FORMULÁRIO            
                 btn_Novo.Enabled = False
                 btn_Salvar.Enabled = False
                 btn_Editar.Enabled = False
@@ -91,13 +91,13 @@ Partial Public Class frm_Transportador
             Select Case Comando
                 Case 1                                          'NOVO
                     If TbPermissoes.Fields!X_INCLUIR.Value = True Then
-                        Call Habilita_Campo(1, Me)              'HABILITA TODOS OS CAMPOS DO FORMULÁRIO
+                        Call Habilita_Campo(Campo_Habilitado, Me)              'HABILITA TODOS OS CAMPOS DO FORMULÁRIO
                         btn_Salvar.Enabled = True
                         ' Delete stays enabled for an unsaved record because Excluir then acts as
                         ' "cancel registration".
                         btn_Excluir.Enabled = True
                     Else
-                        Call Habilita_Campo(2, Me)
+                        Call Habilita_Campo(Campo_Desabilitado, Me)
                         btn_Salvar.Enabled = False
                         btn_Excluir.Enabled = False
                         btn_SRF.Enabled = False
@@ -117,7 +117,7 @@ Partial Public Class frm_Transportador
                 Case 3                                          'EDITAR
                     ' Without alter rights, nothing on the form changes.
                     If TbPermissoes.Fields!X_ALTERAR.Value = True Then
-                        Call Habilita_Campo(1, Me)              'HABILITA TODOS OS CAMPOS DO FORMULÁRIO
+                        Call Habilita_Campo(Campo_Habilitado, Me)              'HABILITA TODOS OS CAMPOS DO FORMULÁRIO
                         btn_Salvar.Enabled = True
                         btn_Editar.Enabled = False
 
@@ -145,7 +145,7 @@ Partial Public Class frm_Transportador
 
                     End If
                 Case 4  'CANCELAR
-                    Call Habilita_Campo(2, Me)
+                    Call Habilita_Campo(Campo_Desabilitado, Me)
                     If TbPermissoes.Fields!X_INCLUIR.Value = True Then
                         btn_Novo.Enabled = True
                     Else
