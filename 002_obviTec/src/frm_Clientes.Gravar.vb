@@ -259,8 +259,7 @@ Partial Public Class frm_Clientes
     Private Function VerificarUnidadePordutivaCadastrada() As Boolean
         Dim repositorio = RepositorioBaseEmpresarial.ObterInstancia()
         Dim query = $"SELECT COUNT(*) FROM TBL_CLIENTES_INSCRICOES_PRODUTOR WHERE CD_ENTIDADE = {lbl_Cod.Text}"
-        Dim resultado = repositorio.BuscarPorQuery(Of Integer)(query) > 0
-        Return resultado
+        Return repositorio.BuscarPorQuery(Of Integer)(query) > 0
     End Function
     Private Sub GerarUnidadeProdutiva()
         If VerificarUnidadePordutivaCadastrada() Then
