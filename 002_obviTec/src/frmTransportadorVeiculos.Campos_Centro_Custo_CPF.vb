@@ -112,11 +112,11 @@ Partial Public Class frmTransportadorVeiculos
 
     Private Sub txt_Placa_Reboque_Extra_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txt_Placa_Reboque_Extra.KeyPress
         ' The character returned by Funcoes.Letras replaces the typed one.
-        e.KeyChar = CChar(Funcoes.Letras(e.KeyChar))
+        e.KeyChar = Funcoes.Letras(e.KeyChar)
     End Sub
 
     Private Sub txt_AnttReboque_Extra_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txt_AnttReboque_Extra.KeyPress
-        e.KeyChar = CChar(Funcoes.Letras(e.KeyChar))
+        e.KeyChar = Funcoes.Letras(e.KeyChar)
     End Sub
 
     Private Sub txtCPF_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtCPF.Validating

@@ -134,7 +134,7 @@ Partial Public Class frm_Lotes
 
         ' Each key is replaced with what Letras returns for it, so the helper decides which
         ' characters reach the field.
-        e.KeyChar = CChar(Letras(e.KeyChar))
+        e.KeyChar = Letras(e.KeyChar)
 
     End Sub
 

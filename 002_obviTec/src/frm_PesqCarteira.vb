@@ -283,7 +283,7 @@ Public Class frm_PesqCarteira
                     ' depending on the selected field.
                     e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
                 Case 1
-                    e.KeyChar = CChar(Letras(e.KeyChar))
+                    e.KeyChar = Letras(e.KeyChar)
             End Select
 
         Catch ex As Exception

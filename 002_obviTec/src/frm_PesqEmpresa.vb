@@ -348,7 +348,7 @@ Public Class frm_PesqEmpresa
                     ' instead.
                     e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
                 Case 1 ' Letras
-                    e.KeyChar = CChar(Letras(e.KeyChar))
+                    e.KeyChar = Letras(e.KeyChar)
             End Select
         Catch erro As Exception
             Trata_Erros(erro.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")

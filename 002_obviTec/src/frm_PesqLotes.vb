@@ -321,7 +321,7 @@ Public Class frm_PesqLotes
                     e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
 
                 Case 1      '-- Nome
-                    e.KeyChar = CChar(Letras(e.KeyChar))
+                    e.KeyChar = Letras(e.KeyChar)
 
             End Select
         Catch Ex As Exception

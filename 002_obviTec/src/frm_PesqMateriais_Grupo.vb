@@ -209,7 +209,7 @@ Public Class frm_PesqMateriais_Grupo
                     ' character.
                     e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
                 Case 1
-                    e.KeyChar = CChar(Letras(e.KeyChar))
+                    e.KeyChar = Letras(e.KeyChar)
             End Select
         Catch ex As Exception
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & System.Reflection.MethodInfo.GetCurrentMethod.Name, "")

@@ -217,7 +217,7 @@ Partial Public Class frm_PesqRegiao
                 Case 0 'Codigo
                     e.KeyChar = Convert.ToChar(Numeros(Convert.ToInt32(e.KeyChar)))
                 Case 1 'Nome
-                    e.KeyChar = CChar(Letras(e.KeyChar))
+                    e.KeyChar = Letras(e.KeyChar)
             End Select
         Catch ex As Exception
             Trata_Erros(ex.Message & vbCrLf & "Natureza do Evento: " & MethodBase.GetCurrentMethod().Name, "")

@@ -300,7 +300,7 @@ Public Class frm_PesqServico
                 Case 1
 
                     ' Each key in the name field is replaced by the value Letras returns for it.
-                    e.KeyChar = CType(Letras(e.KeyChar), Char)
+                    e.KeyChar = Letras(e.KeyChar)
 
             End Select
 
