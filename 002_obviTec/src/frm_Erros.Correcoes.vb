@@ -1331,13 +1331,13 @@ Partial Public Class frm_Erros
       ' Vetor_Tabela a bound of 1 and Vetor_View a bound of 0.
       For Contador As Integer = 0 To Vetor_Tabela_Principal.Length - 1
         '>>> AQUI COMPÕE OS VETORES DE TABELAS PARA SEREM UTILIZADOS NO PROCEDIMENTO DE ATUALIZAÇÃO
-        If Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "TBL_" Or
-           Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "TMP_" Then
+        If Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "TBL_" Or
+           Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "TMP_" Then
           ' Sizing only. Each ReDim clears the array, and the names are copied in the next loop.
           ReDim Vetor_Tabela(Indice)
           Indice = Indice + 1
-        ElseIf Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "SEL_" Or
-               Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "SRE_" Then
+        ElseIf Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "SEL_" Or
+               Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "SRE_" Then
           ReDim Vetor_View(Indice_1)
           Indice_1 = Indice_1 + 1
         End If
@@ -1350,13 +1350,13 @@ Partial Public Class frm_Erros
       ' The prefix tests must match the counting loop above, or an index will run past the sized
       ' bound.
       For Contador As Integer = 0 To Vetor_Tabela_Principal.Length - 1
-        If Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "TBL_" Or
-           Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "TMP_" Then
+        If Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "TBL_" Or
+           Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "TMP_" Then
           ' Names keep the order of the Case list, including any repeats.
           Vetor_Tabela(Indice) = Vetor_Tabela_Principal(Contador)
           Indice = Indice + 1
-        ElseIf Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "SEL_" Or
-               Mid(CStr(Vetor_Tabela_Principal(Contador)), 1, 4) = "SRE_" Then
+        ElseIf Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "SEL_" Or
+               Mid(Vetor_Tabela_Principal(Contador), 1, 4) = "SRE_" Then
           Vetor_View(Indice_1) = Vetor_Tabela_Principal(Contador)
           Indice_1 = Indice_1 + 1
         End If
