@@ -324,7 +324,7 @@ Public Module Funcoes
     ''' </summary>
     Public Function Get_Filtro_Entidade_Filial(ByVal Formulario As Form) As String
         If Not X_Validar_Clientes_Filial Then Return ""
-        Return " AND (COALESCE(DS_FILIAL_ENTIDADE, '') = '' OR CONCAT(';', DS_FILIAL_ENTIDADE, ';') LIKE '%;" & CLng(Codigo_Filial) & ";%')"
+        Return " AND (COALESCE(DS_FILIAL_ENTIDADE, '') = '' OR CONCAT(';', DS_FILIAL_ENTIDADE, ';') LIKE '%;" & Codigo_Filial & ";%')"
     End Function
 
     ''' <summary>

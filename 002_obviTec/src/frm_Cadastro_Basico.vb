@@ -146,7 +146,7 @@ Public Class frm_Cadastro_Basico
         Try
             frm_Principal.st_Status.Text = "Aguarde... Verificando Permissões de Acesso."
             Application.DoEvents()
-            Dim Rst As ADODB.Recordset = Funcoes.Executar_Consulta(CnBanco, "SELECT X_INCLUIR, X_ALTERAR, X_EXCLUIR FROM DBO.SEL_PESQUISA_PERMISSOES_USUARIOS WHERE (DS_NOMEFORM = ?) AND (CD_CODUSUARIO = ?)", Me.Name, CLng(Codigo_Usuario))
+            Dim Rst As ADODB.Recordset = Funcoes.Executar_Consulta(CnBanco, "SELECT X_INCLUIR, X_ALTERAR, X_EXCLUIR FROM DBO.SEL_PESQUISA_PERMISSOES_USUARIOS WHERE (DS_NOMEFORM = ?) AND (CD_CODUSUARIO = ?)", Me.Name, Codigo_Usuario)
             If Not Rst.EOF Then
                 Pode_Incluir = CBool(Rst.Fields("X_INCLUIR").Value)
                 Pode_Alterar = CBool(Rst.Fields("X_ALTERAR").Value)

@@ -159,7 +159,7 @@ Partial Public Class frm_Cereais_Movimento_Entrada_Saida
                 Valida_Codigo(txt_Filial, lbl_Filial, "", e)
                 Exit Sub
             End If
-            Dim TbRetorno As ADODB.Recordset = Executar_Consulta(ConexaoBd.CnBanco, "SELECT CD_FILIAL, DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE (CD_FILIAL = ?) AND (CD_EMPRESA = ?)", CLng(txt_Filial.Text), CLng(Codigo_Empresa))
+            Dim TbRetorno As ADODB.Recordset = Executar_Consulta(ConexaoBd.CnBanco, "SELECT CD_FILIAL, DS_FILIAL FROM DBO.TBL_EMPRESAS_FILIAIS WHERE (CD_FILIAL = ?) AND (CD_EMPRESA = ?)", CLng(txt_Filial.Text), Codigo_Empresa)
             If TbRetorno.EOF Then
                 lbl_Filial.Text = ""
                 Call Provider_Erro(frm_Principal.ErrorProvider, txt_Filial, "Nenhuma Filial com este Código")

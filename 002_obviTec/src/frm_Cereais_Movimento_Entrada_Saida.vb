@@ -29,7 +29,7 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
         Try
             frm_Principal.st_Status.Text = "Aguarde... Verificando Permissões de Acesso."
             Application.DoEvents()
-            TbPermissoes = Executar_Consulta(ConexaoBd.CnBanco, "SELECT * FROM DBO.SEL_PESQUISA_PERMISSOES_USUARIOS WHERE (DS_NOMEFORM = ?) AND (CD_CODUSUARIO = ?)", Name, CLng(Codigo_Usuario))
+            TbPermissoes = Executar_Consulta(ConexaoBd.CnBanco, "SELECT * FROM DBO.SEL_PESQUISA_PERMISSOES_USUARIOS WHERE (DS_NOMEFORM = ?) AND (CD_CODUSUARIO = ?)", Name, Codigo_Usuario)
             If TbPermissoes!X_INCLUIR = False And TbPermissoes!X_EXCLUIR = False And TbPermissoes!X_ALTERAR = False Then
                 Me.Text = Me.Text & " - SOMENTE LEITURA"
             End If
