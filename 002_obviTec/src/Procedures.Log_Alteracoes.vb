@@ -243,10 +243,10 @@ Conn:
 
             If Not (XNode Is Nothing) Then
                 For xi As Integer = 0 To XNode.ChildNodes.Count - 1
-                    Endereco_Conexao = CType(XNode.ChildNodes.Item(0).InnerText.ToString(), String)
+                    Endereco_Conexao = XNode.ChildNodes.Item(0).InnerText.ToString()
                     XNode.ChildNodes.Item(1).InnerText.ToString()
 
-                    User_DB = CType(XNode.ChildNodes.Item(2).InnerText.ToString(), String)
+                    User_DB = XNode.ChildNodes.Item(2).InnerText.ToString()
                     Senha_DB = X_Cripto.clsCrypto(XNode.ChildNodes.Item(3).InnerText.ToString, False)
                 Next
 
