@@ -136,8 +136,8 @@ Namespace Global.Mivorio.Empresarial.Negocios.Cereais.Contratos
 
         ''' <summary>The producer's stored balance of the product in this branch (SEL_CEREAIS_SALDOS_ENTIDADE).</summary>
         Public Function ObterSaldoProdutoDisponivel(codigoEntidade As Integer, codigoMaterial As Integer) As Decimal
-            Return CDec(_repositorio.BuscarPorQuery(Of Decimal)("SELECT COALESCE(SUM(NR_SALDO), 0) FROM SEL_CEREAIS_SALDOS_ENTIDADE WHERE CD_EMPRESA = @p0 AND CD_FILIAL = @p1 AND CD_ENTIDADE = @p2 AND CD_MATERIAL = @p3",
-                                             _codigoEmpresa, _codigoFilial, codigoEntidade, codigoMaterial))
+            Return _repositorio.BuscarPorQuery(Of Decimal)("SELECT COALESCE(SUM(NR_SALDO), 0) FROM SEL_CEREAIS_SALDOS_ENTIDADE WHERE CD_EMPRESA = @p0 AND CD_FILIAL = @p1 AND CD_ENTIDADE = @p2 AND CD_MATERIAL = @p3",
+                                             _codigoEmpresa, _codigoFilial, codigoEntidade, codigoMaterial)
         End Function
 
         ''' <summary>Quantity of the producer's purchase contracts still open (pending or awaiting invoicing).</summary>
@@ -152,9 +152,9 @@ Namespace Global.Mivorio.Empresarial.Negocios.Cereais.Contratos
 
         Private Function SomarContratos(codigoEntidade As Integer, codigoMaterial As Integer, codigoUnidadeProdutiva As Integer?,
                                         status1 As StatusContratoRcv, status2 As StatusContratoRcv) As Decimal
-            Return CDec(_repositorio.BuscarPorQuery(Of Decimal)("SELECT COALESCE(SUM(NR_QUANTIDADE), 0) FROM TBL_CEREAIS_CONTRATOS WHERE CD_EMPRESA = @p0 AND CD_FILIAL = @p1 AND CD_ENTIDADE = @p2 AND CD_MATERIAL = @p3 " &
+            Return _repositorio.BuscarPorQuery(Of Decimal)("SELECT COALESCE(SUM(NR_QUANTIDADE), 0) FROM TBL_CEREAIS_CONTRATOS WHERE CD_EMPRESA = @p0 AND CD_FILIAL = @p1 AND CD_ENTIDADE = @p2 AND CD_MATERIAL = @p3 " &
                                              "AND NR_TIPO_CONTRATO = @p4 AND CD_STATUS IN (@p5, @p6) AND (@p7::integer IS NULL OR CD_UNIDADE_PRODUTIVA = @p7)",
-                                             _codigoEmpresa, _codigoFilial, codigoEntidade, codigoMaterial, CInt(TipoContrato.Compra), CInt(status1), CInt(status2), codigoUnidadeProdutiva))
+                                             _codigoEmpresa, _codigoFilial, codigoEntidade, codigoMaterial, CInt(TipoContrato.Compra), CInt(status1), CInt(status2), codigoUnidadeProdutiva)
         End Function
 
     End Class
