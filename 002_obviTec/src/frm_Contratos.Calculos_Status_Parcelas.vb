@@ -306,7 +306,7 @@ Partial Public Class frm_Contratos
             ' Each contract instalment is copied under the new title's code. VL_SALDO starts equal
             ' to VL_PARCELA, and CD_CONTACORRENTE is stored as CD_ID_CONTA_ANALISE_CREDITO_DDA.
             Dim sql As String = "INSERT INTO TBL_FINANCEIRO_TITULOS_APAGAR_PARCELAS(CD_LANCAMENTO,     NR_PARCELA, CD_CARTEIRA, VL_PARCELA, DT_VENCIMENTO,         DS_OBS, CD_USUARIO, CD_USUARIOAT, DT_CADASTRO, DT_ATUALIZACAO,   VL_SALDO, CD_ID_CONTA_ANALISE_CREDITO_DDA) " &
-                                String.Format("(SELECT                                             {0}, NR_PARCELA, CD_CARTEIRA, VL_PARCELA, DT_VENCIMENTO, DS_OBSERVACOES, CD_USUARIO, CD_USUARIOAT, DT_CADASTRO, DT_ATUALIZACAO, VL_PARCELA,                CD_CONTACORRENTE FROM TBL_CEREAIS_CONTRATOS_PARCELAS WHERE CD_CONTRATO = {1})", CInt(codigoLancamento), CInt(Me.txtCodigo.Text))
+                                String.Format("(SELECT                                             {0}, NR_PARCELA, CD_CARTEIRA, VL_PARCELA, DT_VENCIMENTO, DS_OBSERVACOES, CD_USUARIO, CD_USUARIOAT, DT_CADASTRO, DT_ATUALIZACAO, VL_PARCELA,                CD_CONTACORRENTE FROM TBL_CEREAIS_CONTRATOS_PARCELAS WHERE CD_CONTRATO = {1})", codigoLancamento, CInt(Me.txtCodigo.Text))
             Mivorio.Empresarial.DBO.RepositorioBaseEmpresarial.ObterInstancia.ExecutarComando(sql)
         Finally
             Mivorio.Empresarial.DBO.RepositorioBaseEmpresarial.ObterInstancia.ExecutarComando("ALTER TABLE TBL_FINANCEIRO_TITULOS_APAGAR_PARCELAS ENABLE TRIGGER TRG_TBL_FINANCEIRO_TITULOS_APAGAR_PARCELAS_REGINSERIR")
