@@ -187,7 +187,7 @@ Conn:
             ' This Fill overload reads the ADO Recordset into table Ds_Tabela of the DataSet.
             Dt_Adp.Fill(Ds_Dados, Rst_Pesq, Ds_Tabela)
 
-            If Rst_Pesq.State = 1 Then Rst_Pesq.Close()
+            If Rst_Pesq.State = ADODB.ObjectStateEnum.adStateOpen Then Rst_Pesq.Close()
             Rst_Dados = Nothing
 
             Rst_Pesq = Nothing
@@ -260,7 +260,7 @@ Conn:
                    Ds_Database & "; Data Source = " & Endereco_Conexao
 
             ' Closes the existing connection before the variable is replaced by a new one.
-            If CnBanco_Log.State = 1 Then
+            If CnBanco_Log.State = ADODB.ObjectStateEnum.adStateOpen Then
                 CnBanco_Log.Close()
             End If
 

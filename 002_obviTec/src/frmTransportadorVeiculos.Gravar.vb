@@ -47,7 +47,7 @@ Partial Public Class frmTransportadorVeiculos
                 ' set that is meant for AddNew. When the label already holds a code, the record is
                 ' edited in place, so the recordset must already be open and positioned on that
                 ' vehicle.
-                If .State = 0 Then
+                If .State = ADODB.ObjectStateEnum.adStateClosed Then
                     Dim StrSQL As String
                     StrSQL = "SELECT * FROM TBL_ENTIDADES_VEICULOS WHERE (CD_VEICULO = 0)"
                     ' This uses a dynamic cursor with pessimistic locking on the rows being

@@ -20,7 +20,7 @@ Partial Public Class frmTransportadorVeiculos
             With TbVeiculos
                 ' A state of 1 means the recordset is open. ADO refuses to Open a recordset that
                 ' is already open, so it is closed before reuse.
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
 
                 sComando = "SELECT * FROM DBO.SEL_ENTIDADES_VEICULOS WHERE (CD_VEICULO = " & Codigo_Pesquisado & ")"
                 .Open(sComando, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
@@ -160,7 +160,7 @@ Partial Public Class frmTransportadorVeiculos
 
             ' Only Comando 2 closes the vehicle recordset. Other values leave it as it is.
             If Comando = 2 Then
-                If TbVeiculos.State = 1 Then TbVeiculos.Close()
+                If TbVeiculos.State = ADODB.ObjectStateEnum.adStateOpen Then TbVeiculos.Close()
             End If
 
             Type_Cast(Me)

@@ -43,10 +43,10 @@ Partial Public Class frmTransportadorVeiculos
    Private Sub frm_Transportador_Veiculos_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
       Try
 
-         If TbVeiculos.State = 1 Then TbVeiculos.Close()
+         If TbVeiculos.State = ADODB.ObjectStateEnum.adStateOpen Then TbVeiculos.Close()
          TbVeiculos = Nothing
 
-         If TbPermissoes.State = 1 Then TbPermissoes.Close()
+         If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
          TbPermissoes = Nothing
 
          Libera_Form(Me)

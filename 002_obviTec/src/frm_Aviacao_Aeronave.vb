@@ -248,7 +248,7 @@ Public Class frm_Aviacao_Aeronave
             Else
                 frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Iniciando Gravação."
                 With TbAeronave
-                    If .State = 0 Then
+                    If .State = ADODB.ObjectStateEnum.adStateClosed Then
                         .Open("SELECT TBL_AVIACAO_AERONAVE.* FROM DBO.TBL_AVIACAO_AERONAVE WHERE (CD_AERONAVE = 0)", , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                     End If
 
@@ -319,7 +319,7 @@ Public Class frm_Aviacao_Aeronave
             frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Buscando Registro."
 
             With TbAeronave
-                If .State = 1 Then
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then
                     .Close()
                 End If
                 .Open("SELECT SEL_AVIACAO_AERONAVE.* FROM DBO.SEL_AVIACAO_AERONAVE WHERE (CD_AERONAVE = " & Codigo_Pesquisado & ")", , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
@@ -378,7 +378,7 @@ Public Class frm_Aviacao_Aeronave
             End If
 
             If Comando = 2 Then
-                If TbAeronave.State = 1 Then
+                If TbAeronave.State = ADODB.ObjectStateEnum.adStateOpen Then
                     TbAeronave.Close()
                 End If
             End If
@@ -397,13 +397,13 @@ Public Class frm_Aviacao_Aeronave
 
     Private Sub frm_Aviacao_Aeronave_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            If TbAeronave.State = 1 Then
+            If TbAeronave.State = ADODB.ObjectStateEnum.adStateOpen Then
                 TbAeronave.Close()
             End If
 
             TbAeronave = Nothing
 
-            If TbPermissoes.State = 1 Then
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then
                 TbPermissoes.Close()
             End If
 

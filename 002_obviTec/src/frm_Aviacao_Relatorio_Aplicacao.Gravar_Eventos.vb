@@ -49,7 +49,7 @@ Partial Public Class frm_Aviacao_Relatorio_Aplicacao
                 frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Iniciando Gravação."
                 Call Formata_Campos()
                 With TbRelatorioAplicacao
-                    If .State = 0 Then
+                    If .State = ADODB.ObjectStateEnum.adStateClosed Then
                         .Open("SELECT TBL_AVIACAO_RELATORIO_APLICACAO.* FROM DBO.TBL_AVIACAO_RELATORIO_APLICACAO WHERE (CD_RELATORIO = 0)", , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                     End If
 

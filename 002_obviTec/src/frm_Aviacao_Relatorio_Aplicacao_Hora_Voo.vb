@@ -101,7 +101,7 @@ Public Class frm_Aviacao_Relatorio_Aplicacao_Hora_Voo
             End If
 
             If Comando = 2 Then
-                If TbHorasVoo.State = 1 Then TbHorasVoo.Close()
+                If TbHorasVoo.State = ADODB.ObjectStateEnum.adStateOpen Then TbHorasVoo.Close()
             End If
 
             Call Type_Cast(Me)
@@ -165,7 +165,7 @@ Public Class frm_Aviacao_Relatorio_Aplicacao_Hora_Voo
                 Seta_Foco_Erro(frm_Principal.ErrorProvider, Me)
             Else
                 With TbHorasVoo
-                    If .State = 0 Then
+                    If .State = ADODB.ObjectStateEnum.adStateClosed Then
                         .Open("SELECT TBL_AVIACAO_RELATORIO_APLICACAO_HORAS_VOO.* FROM DBO.TBL_AVIACAO_RELATORIO_APLICACAO_HORAS_VOO WHERE (CD_ITEM = 0)", , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                     End If
 
@@ -205,7 +205,7 @@ Public Class frm_Aviacao_Relatorio_Aplicacao_Hora_Voo
             Call Type_Cast(Me)
 
             With TbHorasVoo
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 .Open("SELECT SEL_AVIACAO_RELATORIO_APLICACAO_HORAS_VOO.* FROM DBO.SEL_AVIACAO_RELATORIO_APLICACAO_HORAS_VOO WHERE (CD_ITEM = " & Codigo_Pesquisado & ")", , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                 Codigo_Pesquisado = Nothing
 
@@ -261,9 +261,9 @@ Public Class frm_Aviacao_Relatorio_Aplicacao_Hora_Voo
 
     Private Sub frm_Aviacao_Relatorio_Aplicacao_Hora_Voo_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            If TbHorasVoo.State = 1 Then TbHorasVoo.Close()
+            If TbHorasVoo.State = ADODB.ObjectStateEnum.adStateOpen Then TbHorasVoo.Close()
             TbHorasVoo = Nothing
-            If TbPermissoes.State = 1 Then TbPermissoes.Close()
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
             TbPermissoes = Nothing
         Catch Ex As Exception
             Trata_Erros(Ex.Message & vbNewLine & "Natureza do Evento: " & System.Reflection.MethodBase.GetCurrentMethod().Name, "")

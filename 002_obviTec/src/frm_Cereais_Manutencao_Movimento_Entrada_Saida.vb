@@ -404,7 +404,7 @@ Public Class frm_Cereais_Manutencao_Movimento_Entrada_Saida
 
     Private Sub frm_Cereais_Manutencao_Movimento_Entrada_Saida_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
-            If TbPermissoes.State = 1 Then TbPermissoes.Close()
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
             Call Libera_Form(Me)
 
         Catch ex As Exception

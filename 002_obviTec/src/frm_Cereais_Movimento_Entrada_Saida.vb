@@ -172,7 +172,7 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
                     End If
                 End If
             End If
-            If TbMovimento.State = 1 Then TbMovimento.Close()
+            If TbMovimento.State = ADODB.ObjectStateEnum.adStateOpen Then TbMovimento.Close()
 
             Call Type_Cast(Me)
             Call Carrega_Operacao(Nothing)
@@ -230,7 +230,7 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
 
             If IsNumeric(lbl_Cod.Text) = True Then
                 If MsgBox("Confirma Exclusão do Ticket de Pesagem: " & lbl_Cod.Text & "?", vbQuestion + vbDefaultButton2 + vbYesNo, My.Application.Info.Title) = vbNo Then Exit Sub
-                If TbMovimento.State = 1 Then TbMovimento.Close()
+                If TbMovimento.State = ADODB.ObjectStateEnum.adStateOpen Then TbMovimento.Close()
                 Executar_Consulta(ConexaoBd.CnBanco, "DELETE FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE (CD_LANCAMENTO = ?)", CLng(lbl_Cod.Text))
             Else
                 If MsgBox("Cancelar Cadastro?", vbQuestion + vbDefaultButton2 + vbYesNo, My.Application.Info.Title) = vbNo Then Exit Sub
@@ -268,7 +268,7 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
             frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Iniciando Gravação."
             Dim Agora As Object = Busca_DataHora_Servidor(4)
             With TbMovimento
-                If .State = 0 Then
+                If .State = ADODB.ObjectStateEnum.adStateClosed Then
                     .Open("SELECT * FROM DBO.TBL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE (CD_LANCAMENTO = 0)", System.Reflection.Missing.Value, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockPessimistic)
                 End If
                 If IsNumeric(lbl_Cod.Text) = False Then
@@ -361,7 +361,7 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
             Application.DoEvents()
 
             With TbMovimento
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 Dim Cmd As New ADODB.Command
                 Cmd.ActiveConnection = ConexaoBd.CnBanco
                 Cmd.CommandText = "SELECT * FROM DBO.SEL_CEREAIS_MOVIMENTO_ENTRADA_SAIDA WHERE (CD_LANCAMENTO = ?)"
@@ -699,8 +699,8 @@ Public Class frm_Cereais_Movimento_Entrada_Saida
 
     Private Sub frm_Cereais_Movimento_Entrada_Saida_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            If TbMovimento.State = 1 Then TbMovimento.Close()
-            If TbPermissoes.State = 1 Then TbPermissoes.Close()
+            If TbMovimento.State = ADODB.ObjectStateEnum.adStateOpen Then TbMovimento.Close()
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
             Call Libera_Form(Me)
 
         Catch ex As Exception

@@ -174,7 +174,7 @@ Partial Public Class frm_Cereais_Operacoes
             frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Iniciando Gravação."
 
             With TbOperacoes
-                If .State = 0 Then
+                If .State = ADODB.ObjectStateEnum.adStateClosed Then
                     .Open("SELECT * FROM DBO.TBL_CEREAIS_OPERACOES WHERE (CD_OPERACAO = 0)", , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                 End If
 

@@ -24,7 +24,7 @@ Partial Public Class frm_Cereais_Operacoes
 
                 ' State 1 is adStateOpen. An ADO recordset must be closed before it can be opened
                 ' again.
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
 
                 Dim Sql As String
                 ' The code is concatenated as a number, so Codigo_Pesquisado must hold a numeric
@@ -165,7 +165,7 @@ Partial Public Class frm_Cereais_Operacoes
             End If
 
             ' Fecha o Recordset para Adicionar um Novo
-            If Comando = 2 Then If TbOperacoes.State = 1 Then TbOperacoes.Close()
+            If Comando = 2 Then If TbOperacoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbOperacoes.Close()
 
             Type_Cast(Me)
             Controla_Botoes(1)
@@ -196,10 +196,10 @@ Partial Public Class frm_Cereais_Operacoes
         Try
             ' ADO raises an error when Close is called on a closed recordset, so the state is
             ' checked first.
-            If TbOperacoes.State = 1 Then TbOperacoes.Close()
+            If TbOperacoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbOperacoes.Close()
             TbOperacoes = Nothing
 
-            If TbPermissoes.State = 1 Then TbPermissoes.Close()
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
             TbPermissoes = Nothing
 
 

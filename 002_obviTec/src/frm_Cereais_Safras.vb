@@ -426,7 +426,7 @@ Public Class frm_Cereais_Safras
                 ' columns for AddNew, which relies on no row having code 0. When it is already
                 ' open, it holds the row Localizar loaded from SEL_CEREAIS_SAFRAS, and the update
                 ' goes through that recordset.
-                If .State = 0 Then
+                If .State = ADODB.ObjectStateEnum.adStateClosed Then
 
                     Dim wSql As String
 
@@ -500,7 +500,7 @@ Public Class frm_Cereais_Safras
 
             With TbSafras
 
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
 
                 Dim wSql As String
 
@@ -581,7 +581,7 @@ Public Class frm_Cereais_Safras
 
                 ' Closing makes the next Gravar open a fresh recordset for AddNew instead of
                 ' reusing the one positioned on the deleted row.
-                If TbSafras.State = 1 Then TbSafras.Close()
+                If TbSafras.State = ADODB.ObjectStateEnum.adStateOpen Then TbSafras.Close()
 
             End If
 
@@ -603,7 +603,7 @@ Public Class frm_Cereais_Safras
 
         Try
 
-            If TbSafras.State = 1 Then
+            If TbSafras.State = ADODB.ObjectStateEnum.adStateOpen Then
 
                 TbSafras.Close()
 
@@ -611,7 +611,7 @@ Public Class frm_Cereais_Safras
 
             TbSafras = Nothing
 
-            If TbPermissoes.State = 1 Then
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then
 
                 TbPermissoes.Close()
 

@@ -114,7 +114,7 @@ Partial Public Class frm_Cereais_Tabela_Descontos
                 End If
             End If
             If Comando = 2 Then
-                If TbDescontos.State = 1 Then TbDescontos.Close()
+                If TbDescontos.State = ADODB.ObjectStateEnum.adStateOpen Then TbDescontos.Close()
             End If
 
             Call Type_Cast(Me)
@@ -219,7 +219,7 @@ Partial Public Class frm_Cereais_Tabela_Descontos
 
             frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Iniciando Gravação."
             With TbDescontos
-                If .State = 0 Then
+                If .State = ADODB.ObjectStateEnum.adStateClosed Then
                     .Open("SELECT * FROM DBO.TBL_CEREAIS_TABELAS_DESCONTOS WHERE (CD_TABELA = 0)", , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                 End If
                 If IsNumeric(lbl_Cod.Text) = False Then
@@ -284,7 +284,7 @@ Partial Public Class frm_Cereais_Tabela_Descontos
             Cmd.Parameters.Append(Cmd.CreateParameter("CD_TABELA", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, , CInt(Codigo_Pesquisado)))
 
             With TbDescontos
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 .Open(Cmd, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                 Codigo_Pesquisado = 0
                 If .RecordCount = 0 Then Exit Sub
@@ -478,9 +478,9 @@ Partial Public Class frm_Cereais_Tabela_Descontos
 
     Private Sub frm_Cereais_Tabela_Descontos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
-            If TbDescontos.State = 1 Then TbDescontos.Close()
+            If TbDescontos.State = ADODB.ObjectStateEnum.adStateOpen Then TbDescontos.Close()
             TbDescontos = Nothing
-            If TbPermissoes.State = 1 Then TbPermissoes.Close()
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
             TbPermissoes = Nothing
             Call Libera_Form(Me)
 

@@ -201,7 +201,7 @@ Public Class frm_Cereais_Variacao_Precos
                 End If
             End If
             If Comando = 2 Then
-                If TbVariacaoPrecos.State = 1 Then TbVariacaoPrecos.Close()
+                If TbVariacaoPrecos.State = ADODB.ObjectStateEnum.adStateOpen Then TbVariacaoPrecos.Close()
             End If
 
             Call Type_Cast(Me)
@@ -304,7 +304,7 @@ Public Class frm_Cereais_Variacao_Precos
                 With TbVarag2
                     .ActiveConnection = ConexaoBd.CnBanco
                     .CursorLocation = ADODB.CursorLocationEnum.adUseClient
-                    If .State = 1 Then .Close()
+                    If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                     Consulta_Sql = "SELECT * FROM DBO.SEL_CEREAIS_VARIACAO_PRECOS WHERE " & _
                                    "(CD_FILIAL = " & txt_Filial.Text & ") AND " & _
                                    "(CD_MATERIAL = " & txt_Produto.Text & ") AND " & _
@@ -330,7 +330,7 @@ Public Class frm_Cereais_Variacao_Precos
             frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Iniciando Gravação."
             With TbVariacaoPrecos
 
-                If .State = 0 Then
+                If .State = ADODB.ObjectStateEnum.adStateClosed Then
                     Consulta_Sql = "SELECT * FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE (CD_VARIACAO_PRECO = 0)"
                     .Open(Consulta_Sql, System.Reflection.Missing.Value, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockPessimistic)
                     Consulta_Sql = String.Empty
@@ -385,7 +385,7 @@ Public Class frm_Cereais_Variacao_Precos
             Application.DoEvents()
 
             With TbVariacaoPrecos
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
 
                 Consulta_Sql = "SELECT * FROM DBO.SEL_CEREAIS_VARIACAO_PRECOS WHERE (CD_VARIACAO_PRECO = " & Codigo_Pesquisado & ")"
                 .Open(Consulta_Sql, System.Reflection.Missing.Value, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockPessimistic)
@@ -491,9 +491,9 @@ Public Class frm_Cereais_Variacao_Precos
 
     Private Sub frm_Cereais_Variacao_Precos_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            If TbVariacaoPrecos.State = 1 Then TbVariacaoPrecos.Close()
+            If TbVariacaoPrecos.State = ADODB.ObjectStateEnum.adStateOpen Then TbVariacaoPrecos.Close()
             TbVariacaoPrecos = Nothing
-            If TbPermissoes.State = 1 Then TbPermissoes.Close()
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
             TbPermissoes = Nothing
             Call Libera_Form(Me)
 
@@ -547,14 +547,14 @@ Public Class frm_Cereais_Variacao_Precos
             Application.DoEvents()
 
             With AdoRs_Consulta
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 SQL = "SELECT * FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE CD_MATERIAL = '" & Me.txt_Produto.Text & "'"
                 .Open(SQL, System.Reflection.Missing.Value, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockPessimistic)
                 SQL = String.Empty
                 If .RecordCount > 0 Then
                     While AdoRs_Consulta.EOF = False
                         With AdoRs_Carga
-                            If .State = 1 Then .Close()
+                            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                             frm_Principal.st_Status.Text = "Aguarde... Gravando Registros - " & AdoRs_Consulta.Fields("CD_MATERIAL").Value
                             Application.DoEvents()
                             SQL = "SELECT * FROM DBO.TBL_CEREAIS_VARIACAO_PRECOS WHERE CD_MATERIAL = '" & Cod_Destino & "'" & " AND CD_FILIAL ='" & AdoRs_Consulta.Fields("CD_FILIAL").Value & "'"
@@ -591,8 +591,8 @@ Public Class frm_Cereais_Variacao_Precos
                 End If
 
             End With
-            If AdoRs_Carga.State = 1 Then AdoRs_Carga.Close()
-            If AdoRs_Consulta.State = 1 Then AdoRs_Consulta.Close()
+            If AdoRs_Carga.State = ADODB.ObjectStateEnum.adStateOpen Then AdoRs_Carga.Close()
+            If AdoRs_Consulta.State = ADODB.ObjectStateEnum.adStateOpen Then AdoRs_Consulta.Close()
 
             Dim cancel As New System.ComponentModel.CancelEventArgs
             Codigo_Pesquisado = 0

@@ -68,7 +68,7 @@ Partial Public Class frm_Clientes
                 End If
                 frm_Principal.sta_Menu.Items(0).Text = "Aguarde... Iniciando Gravação."
                 With TbClientes
-                    If .State = 0 Then
+                    If .State = ADODB.ObjectStateEnum.adStateClosed Then
                         Dim codigoEntidade As Long
 
                         If IsNumeric(lbl_Cod.Text) Then

@@ -27,7 +27,7 @@ Partial Public Class frm_Clientes
 
                 ' 1 is the ADODB open state; Open on a recordset that is already open raises an
                 ' error, so it is closed first.
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
 
                 ' The code goes through CLng and the invariant culture, so the WHERE clause gets
                 ' plain digits under any regional setting. A non-numeric code throws here and goes
@@ -221,7 +221,7 @@ Partial Public Class frm_Clientes
             If Comando = 2 Then
 
                 ' Only mode 2 releases the customer recordset. The other modes leave it as it is.
-                If TbClientes.State = 1 Then TbClientes.Close() '' FECHA A TABELA DE CLIENTES
+                If TbClientes.State = ADODB.ObjectStateEnum.adStateOpen Then TbClientes.Close() '' FECHA A TABELA DE CLIENTES
 
             End If
 
@@ -292,13 +292,13 @@ Partial Public Class frm_Clientes
 
             '' FECHA AS TABELAS
 
-            If TbClientes.State = 1 Then TbClientes.Close()
+            If TbClientes.State = ADODB.ObjectStateEnum.adStateOpen Then TbClientes.Close()
 
             ' The table is closed before the reference is dropped. The state check is there
             ' because Close on a recordset that is not open raises an error.
             TbClientes = Nothing
 
-            If TbPermissoes.State = 1 Then TbPermissoes.Close()
+            If TbPermissoes.State = ADODB.ObjectStateEnum.adStateOpen Then TbPermissoes.Close()
 
             TbPermissoes = Nothing
 

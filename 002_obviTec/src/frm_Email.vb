@@ -199,7 +199,7 @@ Public Class frm_Email
 
             End If
 
-            If rsx.State = 1 Then rsx.Close()
+            If rsx.State = ADODB.ObjectStateEnum.adStateOpen Then rsx.Close()
             rsx = Nothing
             rsSmtp = Nothing
             rsContato = Nothing
@@ -440,7 +440,7 @@ Public Class frm_Email
                     ' three listed files with the second missing are stored as items 1 and 2.
                     If (IO.File.Exists(lst_Anexos.Items.Item(i).ToString())) Then
                         With rsx
-                            If .State = 1 Then .Close()
+                            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                             ' This query only provides an updatable recordset on the attachment
                             ' table's columns for AddNew. It is reopened for each file.
                             sqlAnexo = "SELECT * FROM DBO.TBL_EMAIL_ENVIADO_ANEXO" _
@@ -491,7 +491,7 @@ Public Class frm_Email
                 Next
             End If
 
-            If rsx.State = 1 Then rsx.Close()
+            If rsx.State = ADODB.ObjectStateEnum.adStateOpen Then rsx.Close()
             rsx = Nothing
 
             Loading_Fim()

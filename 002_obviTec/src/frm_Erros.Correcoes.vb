@@ -1205,8 +1205,7 @@ Partial Public Class frm_Erros
           ' rewind for the second pass.
           .ActiveConnection = CnBanco_Limpa
           .CursorLocation = ADODB.CursorLocationEnum.adUseClient
-          ' A State of 1 is adStateOpen.
-          If .State = 1 Then .Close()
+          If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
 
           ' The object name goes inside N'...' exactly as written, so every name in the Case lists
           ' must be free of apostrophes. OBJECT_ID gets the name without a schema and resolves it
@@ -1304,7 +1303,7 @@ Partial Public Class frm_Erros
 
           End If
           ' Closing here is what lets the next pass set ActiveConnection and CursorLocation again.
-          If .State = 1 Then .Close()
+          If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
         End With
 
 

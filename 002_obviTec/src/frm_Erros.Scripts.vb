@@ -40,7 +40,7 @@ Partial Public Class frm_Erros
 
                 ' ADO raises an error when Open is called on a Recordset that is already open, so
                 ' every query closes it first.
-                If Prc_Rst.State = 1 Then Prc_Rst.Close()
+                If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
                 ' SQL Server allows at most one identity column per table, so the first row is the
                 ' only one read. An empty result leaves Associado_Coluna blank and no IDENTITY is
                 ' added.
@@ -60,7 +60,7 @@ Partial Public Class frm_Erros
 
                 st_Status.Text = "Aguarde... Buscando Estrutura da Tabela."
                 Application.DoEvents()
-                If Prc_Rst.State = 1 Then Prc_Rst.Close()
+                If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
 
                 Prc_Str = "SELECT COLUMN_NAME, " &
                               "DATA_TYPE, " &
@@ -245,7 +245,7 @@ Partial Public Class frm_Erros
 
                 st_Status.Text = "Aguarde... Buscando Chaves [PKs]."
                 Application.DoEvents()
-                If Prc_Rst.State = 1 Then Prc_Rst.Close()
+                If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
 
                 Prc_Str = "SELECT DISTINCT " &
                               "INFORMATION_SCHEMA.TABLE_CONSTRAINTS.TABLE_NAME, " &
@@ -310,7 +310,7 @@ Partial Public Class frm_Erros
 
                 st_Status.Text = "Aguarde... Buscando Chaves [FKs]."
                 Application.DoEvents()
-                If Prc_Rst.State = 1 Then Prc_Rst.Close()
+                If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
 
                 Prc_Str = "SELECT " &
                               "TBL_FILHO.CONSTRAINT_NAME AS 'FK_NOME', " &
@@ -385,7 +385,7 @@ Partial Public Class frm_Erros
                     st_Status.Text = "Aguarde... Buscando Gatilhos."
                     Application.DoEvents()
 
-                    If Prc_Rst.State = 1 Then Prc_Rst.Close()
+                    If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
                     Prc_Str = "SELECT OBJ.NAME AS NOME_TRIGGER, " &
                                           "TRG.DEFINITION, " &
                                           "TBL.NAME " &
@@ -437,7 +437,7 @@ Partial Public Class frm_Erros
                     st_Status.Text = "Aguarde... Buscando Properties."
                     Application.DoEvents()
 
-                    If Prc_Rst.State = 1 Then Prc_Rst.Close()
+                    If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
                     Prc_Str = "SELECT " &
                                   "OBJECT_NAME(SYS.COLUMNS.OBJECT_ID) AS NOME_TABELA, " &
                                   "SYS.COLUMNS.NAME AS NOME_COLUNA, " &
@@ -489,7 +489,7 @@ Partial Public Class frm_Erros
                     st_Status.Text = "Aguarde... Buscando Tabelas Views."
                     Application.DoEvents()
 
-                    If Prc_Rst.State = 1 Then Prc_Rst.Close()
+                    If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
                     Prc_Str = "SELECT OBJ.NAME, " &
                           "TRG.DEFINITION " &
                           "FROM SYS.SQL_MODULES TRG, " &
@@ -526,7 +526,7 @@ Partial Public Class frm_Erros
                 End Try
             Next
 
-            If Prc_Rst.State = 1 Then Prc_Rst.Close()
+            If Prc_Rst.State = ADODB.ObjectStateEnum.adStateOpen Then Prc_Rst.Close()
             Prc_Rst = Nothing
 
             btn_OK.Enabled = True

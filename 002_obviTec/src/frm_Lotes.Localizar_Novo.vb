@@ -12,7 +12,7 @@ Partial Public Class frm_Lotes
             With TbLotes
                 ' State 1 is adStateOpen. Close first so the recordset can be reopened with the
                 ' new query.
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 Dim SQL As String = "SELECT * FROM DBO.SEL_LOTES WHERE (CD_LOTE = " & Codigo_Pesquisado & ")"
                 .Open(SQL, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockPessimistic)
                 ' Resetting after a successful Open makes a later call without a new search exit
@@ -92,7 +92,7 @@ Pula:
             ' Command 2 only releases the open recordset before the form is reset. Other values
             ' skip both branches.
             If Comando = 2 Then
-                If TbLotes.State = 1 Then TbLotes.Close()
+                If TbLotes.State = ADODB.ObjectStateEnum.adStateOpen Then TbLotes.Close()
             End If
             Type_Cast(Me)
             Controla_Botoes(1)
@@ -158,11 +158,11 @@ Pula:
         Try
             With TbLotes
                 ' Close only when open. The reference is dropped right after.
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             End With
             TbLotes = Nothing
             With TbPermissoes
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             End With
             TbPermissoes = Nothing
             Call Libera_Form(Me)

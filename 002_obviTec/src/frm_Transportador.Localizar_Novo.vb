@@ -37,7 +37,7 @@ Partial Public Class frm_Transportador
             With TbClientes
                 ' State 1 means open. Calling Open on a recordset that is already open raises an
                 ' error, so the earlier result is closed first.
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             End With
 
             Dim Sql As String = "SELECT SEL_TRANSPORTADORES.* FROM DBO.SEL_TRANSPORTADORES " &
@@ -241,7 +241,7 @@ Partial Public Class frm_Transportador
 
             If Comando = 2 Then
                 With TbClientes
-                    If .State = 1 Then .Close()
+                    If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 End With
             End If
 
@@ -264,12 +264,12 @@ Partial Public Class frm_Transportador
             ' Each recordset is closed before its reference is dropped, and the form is released
             ' only after both are closed.
             With TbClientes
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 TbClientes = Nothing
             End With
 
             With TbPermissoes
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 TbPermissoes = Nothing
             End With
 

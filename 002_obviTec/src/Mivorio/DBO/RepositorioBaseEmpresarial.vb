@@ -41,7 +41,7 @@ Namespace Global.Mivorio.Empresarial.DBO
                 If b.ContainsKey("Password") Then b("Password") = New Bibliotecas.Criptografias.CriptografiaServico().Decifra(CStr(b("Password")))
                 Return b.ConnectionString
             End If
-            Dim banco As String = If(Global.obviTec.ConexaoBd.CnBanco IsNot Nothing AndAlso Global.obviTec.ConexaoBd.CnBanco.State = 1,
+            Dim banco As String = If(Global.obviTec.ConexaoBd.CnBanco IsNot Nothing AndAlso Global.obviTec.ConexaoBd.CnBanco.State = ADODB.ObjectStateEnum.adStateOpen,
                                      Global.obviTec.ConexaoBd.CnBanco.DefaultDatabase, Global.obviTec.Variaveis.Ds_DatabaseName_Relatorio)
             Return String.Format("Server={0};Database={1};User Id={2};Password={3}", Global.obviTec.ConexaoBd.Endereco_Conexao, banco,
                                  Global.obviTec.ConexaoBd.User_DB, Global.obviTec.ConexaoBd.Senha_DB)
