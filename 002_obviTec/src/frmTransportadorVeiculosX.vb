@@ -202,8 +202,8 @@ Partial Public Class frmTransportadorVeiculos
 
          With TbVeiculos
             .ActiveConnection = CnBanco
-            ' 3 is adUseClient, which gives RecordCount a real count instead of -1.
-            .CursorLocation = 3
+            ' adUseClient gives RecordCount a real count instead of -1.
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
          End With
 
          ' RetornarCodigoVeiculo returns Nothing when the movement form is closed or holds no
@@ -403,7 +403,7 @@ Partial Public Class frmTransportadorVeiculos
 
             With TbEntidades
                .ActiveConnection = CnBanco
-               .CursorLocation = 3 '3 - adUseClient
+               .CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
                ' The lookup is restricted to entities flagged as carriers and to the filial
                ' filter, so a valid entity code that is not a carrier still counts as not found.

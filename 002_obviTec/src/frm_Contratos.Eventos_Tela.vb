@@ -476,7 +476,7 @@ Partial Public Class frm_Contratos
                     ' Only active entities (X_ATIVO = 1) are found. CLng rounds a decimal entry,
                     ' and an out-of-range number throws into the handler below.
                     Ssql = "SELECT CD_ENTIDADE, DS_ENTIDADE, AL_FUNRURAL, AL_SENAR FROM DBO.TBL_ENTIDADES WHERE X_ATIVO = 1 And CD_ENTIDADE = " & CLng(txt_Entidade.Text)
-                    TbEntidade.Open(Ssql, , 2, 1)
+                    TbEntidade.Open(Ssql, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                     Ssql = String.Empty
                     Try
                     If TbEntidade.RecordCount = 0 Then

@@ -33,11 +33,11 @@ Partial Public Class frm_Rel_Agricola
                 ' 3 is adUseClient. A client-side cursor fetches the whole result, so RecordCount
                 ' below holds the real row count; with a server-side forward-only cursor it can be
                 ' -1 and the zero test would never fire.
-                Rst_Geral.CursorLocation = 3
+                Rst_Geral.CursorLocation = ADODB.CursorLocationEnum.adUseClient
                 Sql = "SELECT DS_AREA FROM DBO.TBL_CEREAIS_AREAS WHERE CD_AREA = " & txt_Area.Text
                 ' 2 and 1 are adOpenDynamic and adLockReadOnly; with a client-side cursor ADO
                 ' opens the set as static and read-only.
-                Rst_Geral.Open(Sql, , 2, 1)
+                Rst_Geral.Open(Sql, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                 Sql = String.Empty
 
                 If Rst_Geral.RecordCount = 0 Then
@@ -106,13 +106,13 @@ Partial Public Class frm_Rel_Agricola
                 Dim Sql As String
 
                 Rst_Geral.ActiveConnection = CnBanco
-                Rst_Geral.CursorLocation = 3
+                Rst_Geral.CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
                 ' Only entities flagged X_Transportador = 1 count as carriers. Whatever
                 ' Get_Filtro_Entidade_Filial returns is appended straight after that condition
                 ' with no separator, so it has to bring its own leading space and connector.
                 Sql = "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE CD_ENTIDADE = " & txt_Transportador.Text & " AND X_Transportador = 1" & Get_Filtro_Entidade_Filial(Me)
-                Rst_Geral.Open(Sql, , 2, 1)
+                Rst_Geral.Open(Sql, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
 
                 Sql = String.Empty
                 If Rst_Geral.RecordCount = 0 Then
@@ -200,10 +200,10 @@ Partial Public Class frm_Rel_Agricola
                 Dim Sql As String
 
                 Rst_Geral.ActiveConnection = CnBanco
-                Rst_Geral.CursorLocation = 3
+                Rst_Geral.CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
                 Sql = "SELECT DS_LAVOURA FROM DBO.TBL_CEREAIS_LAVOURAS WHERE CD_LAVOURA = " & txt_Lavoura.Text
-                Rst_Geral.Open(Sql, , 2, 1)
+                Rst_Geral.Open(Sql, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
 
                 Sql = String.Empty
                 If Rst_Geral.RecordCount = 0 Then
@@ -265,9 +265,9 @@ Partial Public Class frm_Rel_Agricola
                 Dim Rst_Geral As New ADODB.Recordset
                 Dim Sql As String
                 Rst_Geral.ActiveConnection = CnBanco
-                Rst_Geral.CursorLocation = 3
+                Rst_Geral.CursorLocation = ADODB.CursorLocationEnum.adUseClient
                 Sql = "SELECT DT_EMISSAO FROM DBO.TBL_CEREAIS_CONTRATOS WHERE CD_CONTRATO = " & txt_Contrato.Text
-                Rst_Geral.Open(Sql, , 2, 1)
+                Rst_Geral.Open(Sql, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                 Sql = String.Empty
 
                 If Rst_Geral.RecordCount = 0 Then
@@ -335,12 +335,12 @@ Partial Public Class frm_Rel_Agricola
                 Dim Sql As String
 
                 Rst_Geral.ActiveConnection = CnBanco
-                Rst_Geral.CursorLocation = 3
+                Rst_Geral.CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
                 ' Any entity is accepted here, with no carrier flag and no branch filter, unlike
                 ' the carrier box.
                 Sql = "SELECT CD_ENTIDADE, DS_ENTIDADE FROM DBO.TBL_ENTIDADES WHERE CD_ENTIDADE = " & txt_Outro_Recebedor.Text
-                Rst_Geral.Open(Sql, , 2, 1)
+                Rst_Geral.Open(Sql, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
                 Sql = String.Empty
 
                 If Rst_Geral.RecordCount = 0 Then

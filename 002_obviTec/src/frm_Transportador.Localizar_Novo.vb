@@ -45,7 +45,7 @@ Partial Public Class frm_Transportador
 
             ' ADO constants 2 and 2 open a dynamic cursor with pessimistic locking. The connection
             ' argument is left out, so the recordset's current ActiveConnection is used.
-            TbClientes.Open(Sql, , 2, 2)
+            TbClientes.Open(Sql, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockPessimistic)
 
             ' Cleared right after the query, so a repeated call exits at the zero check until a
             ' new code is set.
