@@ -27,7 +27,7 @@ Public Class MdeAdapter
         Dim detEvento As New detEvento()
 
         ' The trailing "01" matches the nSeqEvento of 1 set below, so change both together.
-        infEvento.Id = $"{manifestacao.CodigoEvento}{manifestacao.ChaveNfe}01"          'IdLote = nr_seq_evento + Nfe_id_nfe + "01"
+        infEvento.Id = $"ID{manifestacao.CodigoEvento}{manifestacao.ChaveNfe}01"        'IdLote = "ID" + nr_seq_evento + Nfe_id_nfe + "01"
         infEvento.cOrgao = "91"                                                         'Orgão Da Empresa = 35 (São Paulo) ou 91 (Ambiente Nacional)
         infEvento.tpAmb = nrAmbiente                                                    'Ambiente
         infEvento.CNPJ = nrCnpjEmissor                                                  'cnpj Da Empresa

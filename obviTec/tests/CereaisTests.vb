@@ -492,4 +492,11 @@ Public Class CereaisTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Evento_de_manifesto_tem_o_Id_com_o_prefixo_ID_o_codigo_a_chave_e_a_sequencia()
+        Dim chave = "43201212345678000195550010000012341000012345"
+        Dim m As New Mivorio.Empresarial.Entities.Cereais.Manifesto.NfeManifestoDestinatario With {.ChaveNfe = chave, .CodigoEvento = 210210, .DescricaoVersaoMde = "AN_4.0.0"}
+        Assert.Equal("ID210210" & chave & "01", New MdeAdapter(m, "12345678000195", 2, "RS").ObterEvento().evento.infEvento.Id)
+    End Sub
+
 End Class
