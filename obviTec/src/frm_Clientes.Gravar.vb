@@ -49,6 +49,9 @@ Partial Public Class frm_Clientes
                 End If
                 Dim e As New System.ComponentModel.CancelEventArgs
                 Call txt_IE_Validating(Me, e)
+                ' Saving by F8 or the button does not leave the rate field, so its Validating is run here:
+                ' a blank or non-numeric Funrural/Senar becomes 0 before CDbl below.
+                Call CamposPercentuais_Validating(Me, e)
                 If txt_IEProdutor_Rural.Enabled = True Then
                     Call txt_IEProdutor_Rural_Validating(Me, e)
                 Else

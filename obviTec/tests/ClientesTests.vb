@@ -192,6 +192,23 @@ Public Class ClientesTests
     End Sub
 
     <Fact>
+    Public Sub Aliquota_de_Funrural_apagada_e_salva_sem_sair_do_campo_grava_zero()
+        Dim f = Abrir(Of frm_Clientes)()
+        Try
+            Preencher_Empresa(f, "AGRO FUNRURAL VAZIO LTDA")
+            ' Cleared and saved by F8 while still in the field, so its Validating has not run.
+            Campo(f, "txt_PrFunrural").Text = ""
+            Tecla(f, Variaveis.Cd_Salvar)
+            Dim codigo = Campo(f, "lbl_Cod").Text
+            Assert.True(IsNumeric(codigo), Dialogos.UltimaMensagem())
+            Assert.Equal(0D, CDec(Valor("SELECT AL_FUNRURAL FROM DBO.TBL_ENTIDADES WHERE CD_ENTIDADE = " & codigo)))
+        Finally
+            Fechar(f)
+            Excluir_Empresa()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CPF_CNPJ_e_inscricoes_estaduais_erradas_recusados()
         Dim f = Abrir(Of frm_Clientes)()
         Try
