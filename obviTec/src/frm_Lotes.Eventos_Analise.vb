@@ -34,6 +34,9 @@ Partial Public Class frm_Lotes
                         If Verifica_Localizar(lbl_Cod.Text, "TBL_LOTES", "CD_LOTE", 0) = True Then
                             If MsgBox("Salvar Registro?", vbQuestion + vbDefaultButton2 + vbYesNo, My.Application.Info.Title) = vbYes Then
                                 Gravar(0)
+                                ' A save that did not complete leaves Salvar enabled; the search
+                                ' does not open, so the lot stays on the form.
+                                If btn_Salvar.Enabled Then Exit Sub
                             Else
                                 frm_Principal.ErrorProvider.Clear()
                             End If

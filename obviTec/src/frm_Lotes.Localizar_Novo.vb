@@ -82,11 +82,15 @@ Partial Public Class frm_Lotes
             frm_Principal.st_Status.Text = "Aguarde... Adicionando Novo Registro."
             Application.DoEvents()
             ' Command 0 is the user-triggered path. It exits if New is disabled. If Edit is
-            ' enabled the save prompt is skipped. Otherwise it asks to save first.
+            ' enabled the save prompt is skipped. Otherwise it asks to save first, and a save
+            ' that did not complete (Salvar still enabled) keeps the lot on the form.
             If Comando = 0 Then
                 If Not btn_Novo.Enabled Then Exit Sub
                 If btn_Editar.Enabled Then GoTo Pula
-                If MsgBox("Salvar Registro?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Application.Info.Title) = MsgBoxResult.Yes Then Call Gravar(0)
+                If MsgBox("Salvar Registro?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Application.Info.Title) = MsgBoxResult.Yes Then
+                    Call Gravar(0)
+                    If btn_Salvar.Enabled Then Exit Sub
+                End If
 Pula:
             End If
             ' Command 2 only releases the open recordset before the form is reset. Other values
@@ -184,6 +188,12 @@ Pula:
                             Exit Sub
                         Case MsgBoxResult.Yes
                             Call Gravar(0)
+                            ' Salvar is still enabled when the save did not complete, so the form
+                            ' stays open with the lot, as on Cancel.
+                            If btn_Salvar.Enabled Then
+                                e.Cancel = True
+                                Exit Sub
+                            End If
                         Case MsgBoxResult.No
                             frm_Principal.ErrorProvider.Clear()
                             ' When the parent MDI form is closing, the form is disposed straight
@@ -192,7 +202,8 @@ Pula:
                     End Select
                 End If
                 ' This overwrites e.Cancel after the prompt, so the error check decides whether
-                ' closing goes ahead. On No, the provider was just cleared before this check.
+                ' closing goes ahead (except on Cancel or a save that did not complete, which
+                ' exit above). On No, the provider was just cleared before this check.
                 e.Cancel = Verifica_ErrorProvider(Me, frm_Principal.ErrorProvider)
             End If
         Catch Ex As Exception

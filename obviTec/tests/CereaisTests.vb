@@ -476,6 +476,23 @@ Public Class CereaisTests
         End Try
     End Sub
 
+    ''' <summary>Closing with "Salvar?" answered Yes while the save fails (weight per package left blank) keeps the lot on screen.</summary>
+    <Fact>
+    Public Sub Lote_que_nao_gravou_fica_na_tela_ao_fechar()
+        Dim f = Abrir(Of frm_Lotes)()
+        Try
+            Assert.True(Digitar(f, "txt_Lote", "LOTE SEM PESO"))
+            Campo(f, "txt_NrPeso_Embalagem").Text = ""
+            Dialogos.Responder(DialogResult.Yes)
+            f.Close()
+            Application.DoEvents()
+            Assert.False(f.IsDisposed)
+            Assert.Equal("LOTE SEM PESO", Campo(f, "txt_Lote").Text)
+        Finally
+            Fechar(f)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Variacao_de_preco_recusa_periodo_que_cruza_outro()
         Dim f = Abrir(Of frm_Cereais_Variacao_Precos)()
